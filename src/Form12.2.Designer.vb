@@ -1,0 +1,49 @@
+Partial Class Form12
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents ComboBox29 As System.Windows.Forms.ComboBox
+    Friend WithEvents TreeView15 As System.Windows.Forms.TreeView
+    Friend WithEvents TreeView14 As System.Windows.Forms.TreeView
+    Friend WithEvents TreeView13 As System.Windows.Forms.TreeView
+    Friend WithEvents TreeView12 As System.Windows.Forms.TreeView
+    Friend WithEvents TreeView11 As System.Windows.Forms.TreeView
+    Friend WithEvents TreeView10 As System.Windows.Forms.TreeView
+    Friend WithEvents TreeView9 As System.Windows.Forms.TreeView
+    Friend WithEvents TreeView8 As System.Windows.Forms.TreeView
+    Friend WithEvents TreeView7 As System.Windows.Forms.TreeView
+    Friend WithEvents TreeView6 As System.Windows.Forms.TreeView
+    Friend WithEvents TreeView5 As System.Windows.Forms.TreeView
+    Friend WithEvents TreeView4 As System.Windows.Forms.TreeView
+    Friend WithEvents TreeView3 As System.Windows.Forms.TreeView
+    Friend WithEvents TreeView2 As System.Windows.Forms.TreeView
+    Friend WithEvents TreeView1 As System.Windows.Forms.TreeView
+    Friend WithEvents Button20 As System.Windows.Forms.Button
+    Friend WithEvents Button19 As System.Windows.Forms.Button
+    Friend WithEvents Button18 As System.Windows.Forms.Button
+    Friend WithEvents Button17 As System.Windows.Forms.Button
+    Friend WithEvents Button16 As System.Windows.Forms.Button
+    Friend WithEvents Button15 As System.Windows.Forms.Button
+    Friend WithEvents Button14 As System.Windows.Forms.Button
+    Friend WithEvents Button13 As System.Windows.Forms.Button
+    Friend WithEvents Button12 As System.Windows.Forms.Button
+    Friend WithEvents Button11 As System.Windows.Forms.Button
+    Friend WithEvents Button10 As System.Windows.Forms.Button
+    Friend WithEvents Button9 As System.Windows.Forms.Button
+    Friend WithEvents Button8 As System.Windows.Forms.Button
+    Friend WithEvents Button7 As System.Windows.Forms.Button
+    Friend WithEvents Button6 As System.Windows.Forms.Button
+    Friend WithEvents RadioButton2 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton1 As System.Windows.Forms.RadioButton
+    Friend WithEvents ListBox1 As System.Windows.Forms.ListBox
+    Friend WithEvents Button5 As System.Windows.Forms.Button
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents HaigoKind15 As System.Windows.Forms.TextBox
+    Friend WithEvents HaigoKind14 As System.Windows.Forms.TextBox
+    Friend WithEvents HaigoKind13 As System.Windows.Forms.TextBox
+    Friend WithEvents HaigoKind12 As System.Windows.Forms.TextBox
+    Friend WithEvents HaigoKind11 As System.Windows.Forms.TextBox
+    Friend WithEvents HaigoKind10 As System.Windows.Forms.TextBox
+    Friend WithEvents HaigoKind9 As System.Windows.Forms.TextBox
+End Class

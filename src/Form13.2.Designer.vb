@@ -1,0 +1,49 @@
+Partial Class Form13
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents TreeView15 As TreeView
+    Friend WithEvents TreeView14 As TreeView
+    Friend WithEvents TreeView13 As TreeView
+    Friend WithEvents TreeView12 As TreeView
+    Friend WithEvents TreeView11 As TreeView
+    Friend WithEvents TreeView10 As TreeView
+    Friend WithEvents TreeView18 As TreeView
+    Friend WithEvents TreeView17 As TreeView
+    Friend WithEvents TreeView16 As TreeView
+    Friend WithEvents TreeView6 As TreeView
+    Friend WithEvents TreeView5 As TreeView
+    Friend WithEvents TreeView4 As TreeView
+    Friend WithEvents TreeView3 As TreeView
+    Friend WithEvents TreeView2 As TreeView
+    Friend WithEvents TreeView1 As TreeView
+    Friend WithEvents TextBox53 As TextBox
+    Friend WithEvents TextBox52 As TextBox
+    Friend WithEvents TextBox51 As TextBox
+    Friend WithEvents TextBox54 As TextBox
+    Friend WithEvents TextBox24 As TextBox
+    Friend WithEvents TextBox23 As TextBox
+    Friend WithEvents TextBox22 As TextBox
+    Friend WithEvents TextBox25 As TextBox
+    Friend WithEvents TextBox21 As TextBox
+    Friend WithEvents Label29 As Label
+    Friend WithEvents ComboBox29 As ComboBox
+    Friend WithEvents Button53 As Button
+    Friend WithEvents Button52 As Button
+    Friend WithEvents Button51 As Button
+    Friend WithEvents Button50 As Button
+    Friend WithEvents Button49 As Button
+    Friend WithEvents Button48 As Button
+    Friend WithEvents Button47 As Button
+    Friend WithEvents Button46 As Button
+    Friend WithEvents Button45 As Button
+    Friend WithEvents Button44 As Button
+    Friend WithEvents Button43 As Button
+    Friend WithEvents Button42 As Button
+    Friend WithEvents Button41 As Button
+    Friend WithEvents Button40 As Button
+    Friend WithEvents Button39 As Button
+    Friend WithEvents Button38 As Button
+    Friend WithEvents Button20 As Button
+    Friend WithEvents Button19 As Button
+    Friend WithEvents Button18 As Button
+End Class
