@@ -23,7 +23,7 @@ Partial Public Class Form1
              }
             If sfd.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 ' When File2 does not exist, the handler ends with no message and no file written.
-                If File.Exists(File2) Then
+                If IO.File.Exists(File2) Then
                     FileOpen(1, File2, OpenMode.Input)
                     ' An empty file exits right after the message. The inner Finally resets the
                     ' progress bar and status text, and the outer Finally closes file number 1.

@@ -34,7 +34,7 @@ Partial Public Class Form1
     '印刷ToolStripMenuItem1
     Private WithEvents 印刷ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
     'ListBox2
-    Private WithEvents ListBox2 As System.Windows.Forms.ListBox
+    Friend WithEvents ListBox2 As System.Windows.Forms.ListBox
     'ContextMenuStrip2
     Private WithEvents ContextMenuStrip2 As System.Windows.Forms.ContextMenuStrip
     '訂正削除ToolStripMenuItem1
@@ -42,7 +42,7 @@ Partial Public Class Form1
     '印刷ToolStripMenuItem
     Private WithEvents 印刷ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     'ListBox1
-    Private WithEvents ListBox1 As System.Windows.Forms.ListBox
+    Friend WithEvents ListBox1 As System.Windows.Forms.ListBox
     'ContextMenuStrip1
     Private WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
     '訂正削除ToolStripMenuItem
@@ -88,7 +88,7 @@ Partial Public Class Form1
     '原材料一覧ToolStripMenuItem
     Private WithEvents 原材料一覧ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     'ListBox3
-    Private WithEvents ListBox3 As System.Windows.Forms.ListBox
+    Friend WithEvents ListBox3 As System.Windows.Forms.ListBox
     'ListBox4
     Private WithEvents ListBox4 As System.Windows.Forms.ListBox
     'ComboBox1
@@ -140,7 +140,7 @@ Partial Public Class Form1
     'ListBox6
     Private WithEvents ListBox6 As System.Windows.Forms.ListBox
     'ListBox5
-    Private WithEvents ListBox5 As System.Windows.Forms.ListBox
+    Friend WithEvents ListBox5 As System.Windows.Forms.ListBox
     'ComboBox6
     Private WithEvents ComboBox6 As System.Windows.Forms.ComboBox
     'ComboBox7
@@ -208,7 +208,7 @@ Partial Public Class Form1
     '製造者情報ToolStripMenuItem
     Private WithEvents 製造者情報ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     'ListBox8
-    Private WithEvents ListBox8 As System.Windows.Forms.ListBox
+    Friend WithEvents ListBox8 As System.Windows.Forms.ListBox
     'ListBox7
     Private WithEvents ListBox7 As System.Windows.Forms.ListBox
     'ListBox9
@@ -238,7 +238,7 @@ Partial Public Class Form1
     'ListBox14
     Private WithEvents ListBox14 As System.Windows.Forms.ListBox
     'ListBox15
-    Private WithEvents ListBox15 As System.Windows.Forms.ListBox
+    Friend WithEvents ListBox15 As System.Windows.Forms.ListBox
     'Button4
     Private WithEvents Button4 As System.Windows.Forms.Button
     'ContextMenuStrip3

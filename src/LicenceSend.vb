@@ -17,7 +17,7 @@ Public Class LicenceSend
             My.Computer.FileSystem.CreateDirectory(AppDataDir)
         End If
 
-        If File.Exists(licenceFile) = True _
+        If IO.File.Exists(licenceFile) = True _
             AndAlso (Regex.IsMatch(TextBox1.Text, "^(\d+)m-") = True _
             Or Regex.IsMatch(TextBox1.Text, "^(\d+)y-") = True) Then
                 MsgBox("無料体験ライセンスは、初めてのライセンス認証にしか使えません。", , "お知らせ")
@@ -26,7 +26,7 @@ Public Class LicenceSend
 
         Dim ricence_line As String = ""
 
-        If File.Exists(licenceFile) = True Then
+        If IO.File.Exists(licenceFile) = True Then
 
             FileOpen(1, licenceFile, OpenMode.Input)
 
@@ -156,7 +156,7 @@ Public Class LicenceSend
             End If
 
 
-            If File.Exists(licenceFile) = False Then
+            If IO.File.Exists(licenceFile) = False Then
 
                 If remote_kigen <> "" Then
                     If CDate(remote_kigen) >= TheDayToday Then

@@ -43,6 +43,87 @@ Namespace My
                 Return defaultInstance
             End Get
         End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:8931/gkj/licence.php")>  _
+        Public ReadOnly Property RemoteDatabase() As String
+            Get
+                Return CType(Me("RemoteDatabase"),String)
+            End Get
+        End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:8931/gkj/update.xml")>  _
+        Public ReadOnly Property Update_Xml_Url() As String
+            Get
+                Return CType(Me("Update_Xml_Url"),String)
+            End Get
+        End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("localhost")>  _
+        Public ReadOnly Property Domain() As String
+            Get
+                Return CType(Me("Domain"),String)
+            End Get
+        End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:8931/gkj/files/buy.html")>  _
+        Public ReadOnly Property Bl_Url() As String
+            Get
+                Return CType(Me("Bl_Url"),String)
+            End Get
+        End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:8931/gkj/files/index.html")>  _
+        Public ReadOnly Property Official_Url() As String
+            Get
+                Return CType(Me("Official_Url"),String)
+            End Get
+        End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:8931/gkj/files/manual.html")>  _
+        Public ReadOnly Property Manual_Url() As String
+            Get
+                Return CType(Me("Manual_Url"),String)
+            End Get
+        End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:8931/gkj/files/fooddb.csv")>  _
+        Public ReadOnly Property Fooddb_Url() As String
+            Get
+                Return CType(Me("Fooddb_Url"),String)
+            End Get
+        End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("gkj")>  _
+        Public ReadOnly Property HtId() As String
+            Get
+                Return CType(Me("HtId"),String)
+            End Get
+        End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("gkj")>  _
+        Public ReadOnly Property HtPass() As String
+            Get
+                Return CType(Me("HtPass"),String)
+            End Get
+        End Property
     End Class
 End Namespace
 

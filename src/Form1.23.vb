@@ -1,0 +1,13 @@
+Partial Public Class Form1
+
+    ''' <summary>初期画面: brings the main window back to its start state for the current data.</summary>
+    Private Sub ShikiGamen()
+        Item_Load()
+        Genzairyo_Load()
+        Houzaitou_Load()
+        WebBrowser1.Navigate("about:blank")
+        ToolStripStatusLabel1.Text = ""
+        ToolStripProgressBar1.Visible = False
+    End Sub
+
+End Class
