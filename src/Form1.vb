@@ -25,6 +25,41 @@ Partial Public Class Form1
     ''' </summary>
     Dim IngStrBuff As String               '文字列
 
+    '--- ItemKeisan's results (製品の計算値), read by the pages, lists and CSV files ---------------
+    ''' <summary>
+    ''' The plain rounded numbers of the StShow* display strings (Module1), which the CSV exports
+    ''' write where the display string holds no 計算不可.
+    ''' </summary>
+    Dim ShowGenka1 As String = "", ShowGenka2 As String = "", ShowGenka22 As String = "", ShowDai2Genka1 As String = "", ShowDai2Genka2 As String = "", ShowDai2Genka22 As String = ""
+    Dim ShowGenkaRitsu As String = "", ShowDai2GenkaRitsu As String = "", ShowItemJuryo As String = "", ShowPkgP As String = "", ShowPkgP2 As String = "", ShowPkgKomiGenka As String = ""
+    Dim ShowDai2PkgKomiGenka As String = "", ShowPkgKomiGenkaRitsu As String = "", ShowPkgKomiDai2GenkaRitsu As String = "", ShowCalory1 As String = "", ShowCalory2 As String = "", ShowCalory22 As String = ""
+    Dim ShowFat1 As String = "", ShowFat2 As String = "", ShowFat22 As String = "", ShowSeni1 As String = "", ShowSeni2 As String = "", ShowSeni22 As String = ""
+    Dim ShowShio1 As String = "", ShowShio2 As String = "", ShowShio22 As String = "", ShowTanpaku1 As String = "", ShowTanpaku2 As String = "", ShowTanpaku22 As String = ""
+    Dim ShowTansui1 As String = "", ShowTansui2 As String = "", ShowTansui22 As String = "", ShowYobi11 As String = "", ShowYobi12 As String = "", ShowYobi122 As String = ""
+    Dim ShowYobi21 As String = "", ShowYobi22 As String = "", ShowYobi222 As String = "", ShowYobi31 As String = "", ShowYobi32 As String = "", ShowYobi322 As String = ""
+    ''' <summary>Per-piece nutrients (dough share and fillings), unrounded: the per-100 g columns scale them by 100 / ItemJuryo.</summary>
+    Dim Calory2PlusFill As Decimal, Fat2PlusFill As Decimal, Seni2PlusFill As Decimal, Shio2PlusFill As Decimal, Tanpaku2PlusFill As Decimal, Tansui2PlusFill As Decimal, Yobi12PlusFill As Decimal, Yobi22PlusFill As Decimal, Yobi32PlusFill As Decimal
+    ''' <summary>Finished weight of one piece in g ((分割重量 + fillings) × 仕上り重量比), 0 when not computable; packaging weight per piece in g.</summary>
+    Dim ItemJuryo As Decimal, PkgJ As Decimal
+    ''' <summary>"yes" when a packaging item used has no weight; the number of packaging items used that are deleted.</summary>
+    Dim Public_J_nashi As String = "", Public_PkgDel As Integer
+    ''' <summary>Sum of the dough amounts and of the filling amounts of the entries found.</summary>
+    Dim HaigoAll As Double, FillHaigoAll As Double
+    ''' <summary>HTML rows of the dough, filling and packaging recipe tables.</summary>
+    Dim HaigoShow As String = "", Haigo2Show As String = "", PkgShow As String = ""
+    ''' <summary>HTML rows of the packaging in the cost breakdown, their sum row, rows of deleted packaging there, and the deleted-packaging notice.</summary>
+    Dim PkgShowPUchiwake As String = "", PkgShowPUchiwakeGoukei As String = "", PkgDelTell As String = "", PkgDelTell2 As String = ""
+    ''' <summary>Recipe entries not found, at the top level and at nesting depths 2-7; per-entry match counters of the recipe walk.</summary>
+    Dim IngCheck, IngCheck_2, IngCheck_3, IngCheck_4, IngCheck_5, IngCheck_6, IngCheck_7 As Integer
+    Dim PreIngCheck, PreIngCheck_2, PreIngCheck_3, PreIngCheck_4, PreIngCheck_5, PreIngCheck_6, PreIngCheck_7 As Integer
+    ''' <summary>IDs of the top-level recipe entries not found.</summary>
+    Dim List3 As New List(Of String)
+    ''' <summary>HTML tables of the recipes of the home-made ingredients met at depth 2-7 of the dough (1_) and the fillings (2_).</summary>
+    Dim List_jikagen_table1_2 As New List(Of String), List_jikagen_table1_3 As New List(Of String), List_jikagen_table1_4 As New List(Of String)
+    Dim List_jikagen_table1_5 As New List(Of String), List_jikagen_table1_6 As New List(Of String), List_jikagen_table1_7 As New List(Of String)
+    Dim List_jikagen_table2_2 As New List(Of String), List_jikagen_table2_3 As New List(Of String), List_jikagen_table2_4 As New List(Of String)
+    Dim List_jikagen_table2_5 As New List(Of String), List_jikagen_table2_6 As New List(Of String), List_jikagen_table2_7 As New List(Of String)
+
 #Region " Windows フォーム デザイナで生成されたコード "
 
 
