@@ -25,6 +25,18 @@ Partial Module Module1
         Return lines
     End Function
 
+    ''' <summary>The entries of a recipe string ("&lt;&gt;" between entries, "#" between parts), each with at least four parts.</summary>
+    Public Function RecipeEntries(ByVal haigo As String) As List(Of String())
+        Dim entries As New List(Of String())
+        For Each entry As String In Split(haigo, "<>")
+            If entry = "" Then Continue For
+            Dim part() As String = Split(entry, "#")
+            If part.Length < 4 Then ReDim Preserve part(3)
+            entries.Add(part)
+        Next
+        Return entries
+    End Function
+
     ''' <summary>
     ''' The record of a recipe entry's ingredient: the raw material or home-made ingredient whose ID
     ''' and name both equal the entry's. Nothing when neither file holds it (it was deleted).
@@ -38,13 +50,13 @@ Partial Module Module1
     End Function
 
     ''' <summary>Field i of a record, or "" when the record is shorter.</summary>
-    Private Function Field(ByVal rec() As String, ByVal i As Integer) As String
+    Public Function RecField(ByVal rec() As String, ByVal i As Integer) As String
         If i < rec.Length Then Return rec(i)
         Return ""
     End Function
 
     ''' <summary>value / weight as plain numeric text, or "-" when either is missing or the weight is 0.</summary>
-    Private Function PerGram(ByVal value As String, ByVal weight As String) As String
+    Public Function PerUnit(ByVal value As String, ByVal weight As String) As String
         If IsNumeric(value) And IsNumeric(weight) Then
             If CDec(weight) <> 0 Then Return DecText(CDec(value) / CDec(weight))
         End If
@@ -69,14 +81,14 @@ Partial Module Module1
             Dim valueFields() As Integer = {10, 34, 15, 17, 19, 21, 23, 25, 27, 29, 31}
             Dim weightFields() As Integer = {11, 11, 16, 18, 20, 22, 24, 26, 28, 30, 32}
             For k As Integer = 0 To 10
-                v(k) = PerGram(Field(rec, valueFields(k)), Field(rec, weightFields(k)))
+                v(k) = PerUnit(RecField(rec, valueFields(k)), RecField(rec, weightFields(k)))
             Next
         Else
-            v(0) = PerGram(If(IsNumeric(Field(rec, 31)), Field(rec, 31), Field(rec, 2)), Field(rec, 3))
-            v(1) = PerGram(If(IsNumeric(Field(rec, 32)), Field(rec, 32), Field(rec, 29)), Field(rec, 3))
+            v(0) = PerUnit(If(IsNumeric(RecField(rec, 31)), RecField(rec, 31), RecField(rec, 2)), RecField(rec, 3))
+            v(1) = PerUnit(If(IsNumeric(RecField(rec, 32)), RecField(rec, 32), RecField(rec, 29)), RecField(rec, 3))
             Dim valueFields() As Integer = {4, 11, 13, 15, 18, 20, 22, 24, 26}
             For k As Integer = 2 To 10
-                v(k) = PerGram(Field(rec, valueFields(k - 2)), Field(rec, valueFields(k - 2) + 1))
+                v(k) = PerUnit(RecField(rec, valueFields(k - 2)), RecField(rec, valueFields(k - 2) + 1))
             Next
         End If
         Return v
@@ -99,12 +111,12 @@ Partial Module Module1
             v = PerGramValues(rec)
             If rec(0).Contains(JikaGenNameIni) Then
                 name = name & JikaAddWord
-                note = Field(rec, 3)
+                note = RecField(rec, 3)
             Else
-                note = Field(rec, 10)
+                note = RecField(rec, 10)
             End If
         End If
-        Return part(0) & "," & Field(part, 3) & "," & name & "," & String.Join(",", v) & "," & grams & "," & note
+        Return part(0) & "," & RecField(part, 3) & "," & name & "," & String.Join(",", v) & "," & grams & "," & note
     End Function
 
     ''' <summary>
@@ -119,13 +131,9 @@ Partial Module Module1
     Public Sub JikaGenKeisan(ByVal haigo As String, ByVal budomari As Decimal)
         Dim rawLines As List(Of String) = DataLines(File)
         Dim jikaLines As List(Of String) = DataLines(File6)
-        Dim entries As New List(Of String())
+        Dim entries As List(Of String()) = RecipeEntries(haigo)
         Dim total As Decimal = 0
-        For Each entry As String In Split(haigo, "<>")
-            If entry = "" Then Continue For
-            Dim part() As String = Split(entry, "#")
-            If part.Length < 3 Then ReDim Preserve part(2)
-            entries.Add(part)
+        For Each part() As String In entries
             If IsNumeric(part(2)) Then total = total + CDec(part(2))
         Next
 
