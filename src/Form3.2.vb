@@ -6,7 +6,7 @@ Partial Public Class Form3
     ''' buttons and labels are left as they are. Any tree field that is Nothing throws here, and
     ''' every tree after it stays visible.
     ''' </summary>
-    Private Sub Form3_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Form3_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Click
 
         ' Collapse before hiding. Hiding alone keeps each node's expanded state, so the tree would
         ' reopen where it was left. Collapsing first makes it reopen with every node closed.

@@ -5,7 +5,7 @@ Partial Public Class Form3
     Inherits Form
 
 
-    Private Sub Form3_Load(sender As Object, e As EventArgs)
+    Private Sub Form3_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Try
             ' With Option Strict Off, Nothing converts to False, so both radio buttons are left
             ' out of the tab order.

@@ -4,6 +4,568 @@ Partial Public Class Form3
     Inherits Form
 
     ''' <summary>
+    ''' Toggles the tree picker for ComboBox1, as Button26 does for ComboBox16. Rows 1 to 10 open
+    ''' the tree under the combo box; rows 11 to 15 and 15_1 to 15_5 open it above, as Button36
+    ''' and Button37 do, so it stays inside the form.
+    ''' </summary>
+    Private Sub Button6_Click(sender As Object, e As EventArgs) Handles Button6.Click
+        If TreeView1.Visible = False Then
+            TreeView1.Left = ComboBox1.Location.X
+
+            TreeView1.Top = ComboBox1.Location.Y + ComboBox1.Height
+            TreeView1.Width = ComboBox1.Width + 35
+            TreeView1.Visible = True
+            TreeView1.Focus()
+        Else
+            TreeView1.Visible = False
+        End If
+    End Sub
+    Private Sub TreeView1_LostFocus(sender As Object, e As EventArgs) Handles TreeView1.LostFocus
+        If Not Button6.Focused Then
+
+            TreeView1.CollapseAll()
+            TreeView1.Visible = False
+        End If
+    End Sub
+    Private Sub TreeView1_NodeMouseDoubleClick(sender As Object, e As TreeNodeMouseClickEventArgs) Handles TreeView1.NodeMouseDoubleClick
+        ComboBox1.Text = TreeView1.SelectedNode.Text
+        TreeView1.CollapseAll()
+        TreeView1.Visible = False
+    End Sub
+
+    ''' <summary>
+    ''' Same picker as Button26, for TreeView2 under ComboBox2.
+    ''' </summary>
+    Private Sub Button7_Click(sender As Object, e As EventArgs) Handles Button7.Click
+        If TreeView2.Visible = False Then
+            TreeView2.Left = ComboBox2.Location.X
+
+            TreeView2.Top = ComboBox2.Location.Y + ComboBox2.Height
+            TreeView2.Width = ComboBox2.Width + 35
+            TreeView2.Visible = True
+            TreeView2.Focus()
+        Else
+            TreeView2.Visible = False
+        End If
+    End Sub
+    Private Sub TreeView2_LostFocus(sender As Object, e As EventArgs) Handles TreeView2.LostFocus
+        If Not Button7.Focused Then
+
+            TreeView2.CollapseAll()
+            TreeView2.Visible = False
+        End If
+    End Sub
+    Private Sub TreeView2_NodeMouseDoubleClick(sender As Object, e As TreeNodeMouseClickEventArgs) Handles TreeView2.NodeMouseDoubleClick
+        ComboBox2.Text = TreeView2.SelectedNode.Text
+        TreeView2.CollapseAll()
+        TreeView2.Visible = False
+    End Sub
+
+    ''' <summary>
+    ''' Same picker as Button26, for TreeView3 under ComboBox3.
+    ''' </summary>
+    Private Sub Button8_Click(sender As Object, e As EventArgs) Handles Button8.Click
+        If TreeView3.Visible = False Then
+            TreeView3.Left = ComboBox3.Location.X
+
+            TreeView3.Top = ComboBox3.Location.Y + ComboBox3.Height
+            TreeView3.Width = ComboBox3.Width + 35
+            TreeView3.Visible = True
+            TreeView3.Focus()
+        Else
+            TreeView3.Visible = False
+        End If
+    End Sub
+    Private Sub TreeView3_LostFocus(sender As Object, e As EventArgs) Handles TreeView3.LostFocus
+        If Not Button8.Focused Then
+
+            TreeView3.CollapseAll()
+            TreeView3.Visible = False
+        End If
+    End Sub
+    Private Sub TreeView3_NodeMouseDoubleClick(sender As Object, e As TreeNodeMouseClickEventArgs) Handles TreeView3.NodeMouseDoubleClick
+        ComboBox3.Text = TreeView3.SelectedNode.Text
+        TreeView3.CollapseAll()
+        TreeView3.Visible = False
+    End Sub
+
+    ''' <summary>
+    ''' Same picker as Button26, for TreeView4 under ComboBox4.
+    ''' </summary>
+    Private Sub Button9_Click(sender As Object, e As EventArgs) Handles Button9.Click
+        If TreeView4.Visible = False Then
+            TreeView4.Left = ComboBox4.Location.X
+
+            TreeView4.Top = ComboBox4.Location.Y + ComboBox4.Height
+            TreeView4.Width = ComboBox4.Width + 35
+            TreeView4.Visible = True
+            TreeView4.Focus()
+        Else
+            TreeView4.Visible = False
+        End If
+    End Sub
+    Private Sub TreeView4_LostFocus(sender As Object, e As EventArgs) Handles TreeView4.LostFocus
+        If Not Button9.Focused Then
+
+            TreeView4.CollapseAll()
+            TreeView4.Visible = False
+        End If
+    End Sub
+    Private Sub TreeView4_NodeMouseDoubleClick(sender As Object, e As TreeNodeMouseClickEventArgs) Handles TreeView4.NodeMouseDoubleClick
+        ComboBox4.Text = TreeView4.SelectedNode.Text
+        TreeView4.CollapseAll()
+        TreeView4.Visible = False
+    End Sub
+
+    ''' <summary>
+    ''' Same picker as Button26, for TreeView5 under ComboBox5.
+    ''' </summary>
+    Private Sub Button10_Click(sender As Object, e As EventArgs) Handles Button10.Click
+        If TreeView5.Visible = False Then
+            TreeView5.Left = ComboBox5.Location.X
+
+            TreeView5.Top = ComboBox5.Location.Y + ComboBox5.Height
+            TreeView5.Width = ComboBox5.Width + 35
+            TreeView5.Visible = True
+            TreeView5.Focus()
+        Else
+            TreeView5.Visible = False
+        End If
+    End Sub
+    Private Sub TreeView5_LostFocus(sender As Object, e As EventArgs) Handles TreeView5.LostFocus
+        If Not Button10.Focused Then
+
+            TreeView5.CollapseAll()
+            TreeView5.Visible = False
+        End If
+    End Sub
+    Private Sub TreeView5_NodeMouseDoubleClick(sender As Object, e As TreeNodeMouseClickEventArgs) Handles TreeView5.NodeMouseDoubleClick
+        ComboBox5.Text = TreeView5.SelectedNode.Text
+        TreeView5.CollapseAll()
+        TreeView5.Visible = False
+    End Sub
+
+    ''' <summary>
+    ''' Same picker as Button26, for TreeView6 under ComboBox6.
+    ''' </summary>
+    Private Sub Button11_Click(sender As Object, e As EventArgs) Handles Button11.Click
+        If TreeView6.Visible = False Then
+            TreeView6.Left = ComboBox6.Location.X
+
+            TreeView6.Top = ComboBox6.Location.Y + ComboBox6.Height
+            TreeView6.Width = ComboBox6.Width + 35
+            TreeView6.Visible = True
+            TreeView6.Focus()
+        Else
+            TreeView6.Visible = False
+        End If
+    End Sub
+    Private Sub TreeView6_LostFocus(sender As Object, e As EventArgs) Handles TreeView6.LostFocus
+        If Not Button11.Focused Then
+
+            TreeView6.CollapseAll()
+            TreeView6.Visible = False
+        End If
+    End Sub
+    Private Sub TreeView6_NodeMouseDoubleClick(sender As Object, e As TreeNodeMouseClickEventArgs) Handles TreeView6.NodeMouseDoubleClick
+        ComboBox6.Text = TreeView6.SelectedNode.Text
+        TreeView6.CollapseAll()
+        TreeView6.Visible = False
+    End Sub
+
+    ''' <summary>
+    ''' Same picker as Button26, for TreeView7 under ComboBox7.
+    ''' </summary>
+    Private Sub Button12_Click(sender As Object, e As EventArgs) Handles Button12.Click
+        If TreeView7.Visible = False Then
+            TreeView7.Left = ComboBox7.Location.X
+
+            TreeView7.Top = ComboBox7.Location.Y + ComboBox7.Height
+            TreeView7.Width = ComboBox7.Width + 35
+            TreeView7.Visible = True
+            TreeView7.Focus()
+        Else
+            TreeView7.Visible = False
+        End If
+    End Sub
+    Private Sub TreeView7_LostFocus(sender As Object, e As EventArgs) Handles TreeView7.LostFocus
+        If Not Button12.Focused Then
+
+            TreeView7.CollapseAll()
+            TreeView7.Visible = False
+        End If
+    End Sub
+    Private Sub TreeView7_NodeMouseDoubleClick(sender As Object, e As TreeNodeMouseClickEventArgs) Handles TreeView7.NodeMouseDoubleClick
+        ComboBox7.Text = TreeView7.SelectedNode.Text
+        TreeView7.CollapseAll()
+        TreeView7.Visible = False
+    End Sub
+
+    ''' <summary>
+    ''' Same picker as Button26, for TreeView8 under ComboBox8.
+    ''' </summary>
+    Private Sub Button13_Click(sender As Object, e As EventArgs) Handles Button13.Click
+        If TreeView8.Visible = False Then
+            TreeView8.Left = ComboBox8.Location.X
+
+            TreeView8.Top = ComboBox8.Location.Y + ComboBox8.Height
+            TreeView8.Width = ComboBox8.Width + 35
+            TreeView8.Visible = True
+            TreeView8.Focus()
+        Else
+            TreeView8.Visible = False
+        End If
+    End Sub
+    Private Sub TreeView8_LostFocus(sender As Object, e As EventArgs) Handles TreeView8.LostFocus
+        If Not Button13.Focused Then
+
+            TreeView8.CollapseAll()
+            TreeView8.Visible = False
+        End If
+    End Sub
+    Private Sub TreeView8_NodeMouseDoubleClick(sender As Object, e As TreeNodeMouseClickEventArgs) Handles TreeView8.NodeMouseDoubleClick
+        ComboBox8.Text = TreeView8.SelectedNode.Text
+        TreeView8.CollapseAll()
+        TreeView8.Visible = False
+    End Sub
+
+    ''' <summary>
+    ''' Same picker as Button26, for TreeView9 under ComboBox9.
+    ''' </summary>
+    Private Sub Button14_Click(sender As Object, e As EventArgs) Handles Button14.Click
+        If TreeView9.Visible = False Then
+            TreeView9.Left = ComboBox9.Location.X
+
+            TreeView9.Top = ComboBox9.Location.Y + ComboBox9.Height
+            TreeView9.Width = ComboBox9.Width + 35
+            TreeView9.Visible = True
+            TreeView9.Focus()
+        Else
+            TreeView9.Visible = False
+        End If
+    End Sub
+    Private Sub TreeView9_LostFocus(sender As Object, e As EventArgs) Handles TreeView9.LostFocus
+        If Not Button14.Focused Then
+
+            TreeView9.CollapseAll()
+            TreeView9.Visible = False
+        End If
+    End Sub
+    Private Sub TreeView9_NodeMouseDoubleClick(sender As Object, e As TreeNodeMouseClickEventArgs) Handles TreeView9.NodeMouseDoubleClick
+        ComboBox9.Text = TreeView9.SelectedNode.Text
+        TreeView9.CollapseAll()
+        TreeView9.Visible = False
+    End Sub
+
+    ''' <summary>
+    ''' Same picker as Button26, for TreeView10 under ComboBox10.
+    ''' </summary>
+    Private Sub Button15_Click(sender As Object, e As EventArgs) Handles Button15.Click
+        If TreeView10.Visible = False Then
+            TreeView10.Left = ComboBox10.Location.X
+
+            TreeView10.Top = ComboBox10.Location.Y + ComboBox10.Height
+            TreeView10.Width = ComboBox10.Width + 35
+            TreeView10.Visible = True
+            TreeView10.Focus()
+        Else
+            TreeView10.Visible = False
+        End If
+    End Sub
+    Private Sub TreeView10_LostFocus(sender As Object, e As EventArgs) Handles TreeView10.LostFocus
+        If Not Button15.Focused Then
+
+            TreeView10.CollapseAll()
+            TreeView10.Visible = False
+        End If
+    End Sub
+    Private Sub TreeView10_NodeMouseDoubleClick(sender As Object, e As TreeNodeMouseClickEventArgs) Handles TreeView10.NodeMouseDoubleClick
+        ComboBox10.Text = TreeView10.SelectedNode.Text
+        TreeView10.CollapseAll()
+        TreeView10.Visible = False
+    End Sub
+
+    ''' <summary>
+    ''' Same upward-opening picker as Button36, for TreeView11 above ComboBox11.
+    ''' </summary>
+    Private Sub Button16_Click(sender As Object, e As EventArgs) Handles Button16.Click
+        If TreeView11.Visible = False Then
+            TreeView11.Left = ComboBox11.Location.X
+
+            TreeView11.Top = ComboBox11.Location.Y - TreeView11.Height
+            TreeView11.Width = ComboBox11.Width + 35
+            TreeView11.Visible = True
+            TreeView11.Focus()
+        Else
+            TreeView11.Visible = False
+        End If
+    End Sub
+    Private Sub TreeView11_LostFocus(sender As Object, e As EventArgs) Handles TreeView11.LostFocus
+        If Not Button16.Focused Then
+
+            TreeView11.CollapseAll()
+            TreeView11.Visible = False
+        End If
+    End Sub
+    Private Sub TreeView11_NodeMouseDoubleClick(sender As Object, e As TreeNodeMouseClickEventArgs) Handles TreeView11.NodeMouseDoubleClick
+        ComboBox11.Text = TreeView11.SelectedNode.Text
+        TreeView11.CollapseAll()
+        TreeView11.Visible = False
+    End Sub
+
+    ''' <summary>
+    ''' Same picker as Button36, for TreeView12 above ComboBox12.
+    ''' </summary>
+    Private Sub Button17_Click(sender As Object, e As EventArgs) Handles Button17.Click
+        If TreeView12.Visible = False Then
+            TreeView12.Left = ComboBox12.Location.X
+
+            TreeView12.Top = ComboBox12.Location.Y - TreeView12.Height
+            TreeView12.Width = ComboBox12.Width + 35
+            TreeView12.Visible = True
+            TreeView12.Focus()
+        Else
+            TreeView12.Visible = False
+        End If
+    End Sub
+    Private Sub TreeView12_LostFocus(sender As Object, e As EventArgs) Handles TreeView12.LostFocus
+        If Not Button17.Focused Then
+
+            TreeView12.CollapseAll()
+            TreeView12.Visible = False
+        End If
+    End Sub
+    Private Sub TreeView12_NodeMouseDoubleClick(sender As Object, e As TreeNodeMouseClickEventArgs) Handles TreeView12.NodeMouseDoubleClick
+        ComboBox12.Text = TreeView12.SelectedNode.Text
+        TreeView12.CollapseAll()
+        TreeView12.Visible = False
+    End Sub
+
+    ''' <summary>
+    ''' Same picker as Button36, for TreeView13 above ComboBox13.
+    ''' </summary>
+    Private Sub Button18_Click(sender As Object, e As EventArgs) Handles Button18.Click
+        If TreeView13.Visible = False Then
+            TreeView13.Left = ComboBox13.Location.X
+
+            TreeView13.Top = ComboBox13.Location.Y - TreeView13.Height
+            TreeView13.Width = ComboBox13.Width + 35
+            TreeView13.Visible = True
+            TreeView13.Focus()
+        Else
+            TreeView13.Visible = False
+        End If
+    End Sub
+    Private Sub TreeView13_LostFocus(sender As Object, e As EventArgs) Handles TreeView13.LostFocus
+        If Not Button18.Focused Then
+
+            TreeView13.CollapseAll()
+            TreeView13.Visible = False
+        End If
+    End Sub
+    Private Sub TreeView13_NodeMouseDoubleClick(sender As Object, e As TreeNodeMouseClickEventArgs) Handles TreeView13.NodeMouseDoubleClick
+        ComboBox13.Text = TreeView13.SelectedNode.Text
+        TreeView13.CollapseAll()
+        TreeView13.Visible = False
+    End Sub
+
+    ''' <summary>
+    ''' Same picker as Button36, for TreeView14 above ComboBox14.
+    ''' </summary>
+    Private Sub Button19_Click(sender As Object, e As EventArgs) Handles Button19.Click
+        If TreeView14.Visible = False Then
+            TreeView14.Left = ComboBox14.Location.X
+
+            TreeView14.Top = ComboBox14.Location.Y - TreeView14.Height
+            TreeView14.Width = ComboBox14.Width + 35
+            TreeView14.Visible = True
+            TreeView14.Focus()
+        Else
+            TreeView14.Visible = False
+        End If
+    End Sub
+    Private Sub TreeView14_LostFocus(sender As Object, e As EventArgs) Handles TreeView14.LostFocus
+        If Not Button19.Focused Then
+
+            TreeView14.CollapseAll()
+            TreeView14.Visible = False
+        End If
+    End Sub
+    Private Sub TreeView14_NodeMouseDoubleClick(sender As Object, e As TreeNodeMouseClickEventArgs) Handles TreeView14.NodeMouseDoubleClick
+        ComboBox14.Text = TreeView14.SelectedNode.Text
+        TreeView14.CollapseAll()
+        TreeView14.Visible = False
+    End Sub
+
+    ''' <summary>
+    ''' Same picker as Button36, for TreeView15 above ComboBox15.
+    ''' </summary>
+    Private Sub Button20_Click(sender As Object, e As EventArgs) Handles Button20.Click
+        If TreeView15.Visible = False Then
+            TreeView15.Left = ComboBox15.Location.X
+
+            TreeView15.Top = ComboBox15.Location.Y - TreeView15.Height
+            TreeView15.Width = ComboBox15.Width + 35
+            TreeView15.Visible = True
+            TreeView15.Focus()
+        Else
+            TreeView15.Visible = False
+        End If
+    End Sub
+    Private Sub TreeView15_LostFocus(sender As Object, e As EventArgs) Handles TreeView15.LostFocus
+        If Not Button20.Focused Then
+
+            TreeView15.CollapseAll()
+            TreeView15.Visible = False
+        End If
+    End Sub
+    Private Sub TreeView15_NodeMouseDoubleClick(sender As Object, e As TreeNodeMouseClickEventArgs) Handles TreeView15.NodeMouseDoubleClick
+        ComboBox15.Text = TreeView15.SelectedNode.Text
+        TreeView15.CollapseAll()
+        TreeView15.Visible = False
+    End Sub
+
+    ''' <summary>
+    ''' Same upward-opening picker as Button36, for TreeView16 above ComboBox15_1; TreeView16 to
+    ''' TreeView20 serve ComboBox15_1 to ComboBox15_5.
+    ''' </summary>
+    Private Sub Button21_Click(sender As Object, e As EventArgs) Handles Button21.Click
+        If TreeView16.Visible = False Then
+            TreeView16.Left = ComboBox15_1.Location.X
+
+            TreeView16.Top = ComboBox15_1.Location.Y - TreeView16.Height
+            TreeView16.Width = ComboBox15_1.Width + 35
+            TreeView16.Visible = True
+            TreeView16.Focus()
+        Else
+            TreeView16.Visible = False
+        End If
+    End Sub
+    Private Sub TreeView16_LostFocus(sender As Object, e As EventArgs) Handles TreeView16.LostFocus
+        If Not Button21.Focused Then
+
+            TreeView16.CollapseAll()
+            TreeView16.Visible = False
+        End If
+    End Sub
+    Private Sub TreeView16_NodeMouseDoubleClick(sender As Object, e As TreeNodeMouseClickEventArgs) Handles TreeView16.NodeMouseDoubleClick
+        ComboBox15_1.Text = TreeView16.SelectedNode.Text
+        TreeView16.CollapseAll()
+        TreeView16.Visible = False
+    End Sub
+
+    ''' <summary>
+    ''' Same picker as Button36, for TreeView17 above ComboBox15_2.
+    ''' </summary>
+    Private Sub Button22_Click(sender As Object, e As EventArgs) Handles Button22.Click
+        If TreeView17.Visible = False Then
+            TreeView17.Left = ComboBox15_2.Location.X
+
+            TreeView17.Top = ComboBox15_2.Location.Y - TreeView17.Height
+            TreeView17.Width = ComboBox15_2.Width + 35
+            TreeView17.Visible = True
+            TreeView17.Focus()
+        Else
+            TreeView17.Visible = False
+        End If
+    End Sub
+    Private Sub TreeView17_LostFocus(sender As Object, e As EventArgs) Handles TreeView17.LostFocus
+        If Not Button22.Focused Then
+
+            TreeView17.CollapseAll()
+            TreeView17.Visible = False
+        End If
+    End Sub
+    Private Sub TreeView17_NodeMouseDoubleClick(sender As Object, e As TreeNodeMouseClickEventArgs) Handles TreeView17.NodeMouseDoubleClick
+        ComboBox15_2.Text = TreeView17.SelectedNode.Text
+        TreeView17.CollapseAll()
+        TreeView17.Visible = False
+    End Sub
+
+    ''' <summary>
+    ''' Same picker as Button36, for TreeView18 above ComboBox15_3.
+    ''' </summary>
+    Private Sub Button23_Click(sender As Object, e As EventArgs) Handles Button23.Click
+        If TreeView18.Visible = False Then
+            TreeView18.Left = ComboBox15_3.Location.X
+
+            TreeView18.Top = ComboBox15_3.Location.Y - TreeView18.Height
+            TreeView18.Width = ComboBox15_3.Width + 35
+            TreeView18.Visible = True
+            TreeView18.Focus()
+        Else
+            TreeView18.Visible = False
+        End If
+    End Sub
+    Private Sub TreeView18_LostFocus(sender As Object, e As EventArgs) Handles TreeView18.LostFocus
+        If Not Button23.Focused Then
+
+            TreeView18.CollapseAll()
+            TreeView18.Visible = False
+        End If
+    End Sub
+    Private Sub TreeView18_NodeMouseDoubleClick(sender As Object, e As TreeNodeMouseClickEventArgs) Handles TreeView18.NodeMouseDoubleClick
+        ComboBox15_3.Text = TreeView18.SelectedNode.Text
+        TreeView18.CollapseAll()
+        TreeView18.Visible = False
+    End Sub
+
+    ''' <summary>
+    ''' Same picker as Button36, for TreeView19 above ComboBox15_4.
+    ''' </summary>
+    Private Sub Button24_Click(sender As Object, e As EventArgs) Handles Button24.Click
+        If TreeView19.Visible = False Then
+            TreeView19.Left = ComboBox15_4.Location.X
+
+            TreeView19.Top = ComboBox15_4.Location.Y - TreeView19.Height
+            TreeView19.Width = ComboBox15_4.Width + 35
+            TreeView19.Visible = True
+            TreeView19.Focus()
+        Else
+            TreeView19.Visible = False
+        End If
+    End Sub
+    Private Sub TreeView19_LostFocus(sender As Object, e As EventArgs) Handles TreeView19.LostFocus
+        If Not Button24.Focused Then
+
+            TreeView19.CollapseAll()
+            TreeView19.Visible = False
+        End If
+    End Sub
+    Private Sub TreeView19_NodeMouseDoubleClick(sender As Object, e As TreeNodeMouseClickEventArgs) Handles TreeView19.NodeMouseDoubleClick
+        ComboBox15_4.Text = TreeView19.SelectedNode.Text
+        TreeView19.CollapseAll()
+        TreeView19.Visible = False
+    End Sub
+
+    ''' <summary>
+    ''' Same picker as Button36, for TreeView20 above ComboBox15_5.
+    ''' </summary>
+    Private Sub Button25_Click(sender As Object, e As EventArgs) Handles Button25.Click
+        If TreeView20.Visible = False Then
+            TreeView20.Left = ComboBox15_5.Location.X
+
+            TreeView20.Top = ComboBox15_5.Location.Y - TreeView20.Height
+            TreeView20.Width = ComboBox15_5.Width + 35
+            TreeView20.Visible = True
+            TreeView20.Focus()
+        Else
+            TreeView20.Visible = False
+        End If
+    End Sub
+    Private Sub TreeView20_LostFocus(sender As Object, e As EventArgs) Handles TreeView20.LostFocus
+        If Not Button25.Focused Then
+
+            TreeView20.CollapseAll()
+            TreeView20.Visible = False
+        End If
+    End Sub
+    Private Sub TreeView20_NodeMouseDoubleClick(sender As Object, e As TreeNodeMouseClickEventArgs) Handles TreeView20.NodeMouseDoubleClick
+        ComboBox15_5.Text = TreeView20.SelectedNode.Text
+        TreeView20.CollapseAll()
+        TreeView20.Visible = False
+    End Sub
+    ''' <summary>
     ''' Toggles the tree picker for ComboBox16. A click while the tree is hidden drops it open under
     ''' the combo box, and a click while it is shown hides it again.
     ''' </summary>

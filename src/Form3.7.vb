@@ -28,7 +28,7 @@ Partial Public Class Form3
     End Sub
 
 
-    Private Sub Form3_Shown(sender As Object, e As EventArgs)
+    Private Sub Form3_Shown(sender As Object, e As EventArgs) Handles Me.Shown
         Dim screenWidth As Integer = SystemInformation.WorkingArea.Width 'スクリーンの幅を取得
         Dim screenHeight As Integer = SystemInformation.WorkingArea.Height 'スクリーンの高さを取得
         Dim formWidth As Integer = Me.Width 'このフォームの幅を取得

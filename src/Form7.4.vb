@@ -387,7 +387,7 @@ Partial Public Class Form7
     ''' Collapses and hides all thirty-seven drop-down trees, so each one starts collapsed the next
     ''' time it opens.
     ''' </summary>
-    Private Sub Form7_Click(sender As Object, e As EventArgs)
+    Private Sub Form7_Click(sender As Object, e As EventArgs) Handles Me.Click
 
         TreeView1.CollapseAll()
         TreeView1.Visible = False
@@ -510,7 +510,7 @@ Partial Public Class Form7
     ''' or every filled weight box equals it. Individual is chosen as soon as one filled weight
     ''' differs. Empty weight boxes never count as a difference.
     ''' </summary>
-    Private Sub Form7_Shown(sender As Object, e As EventArgs)
+    Private Sub Form7_Shown(sender As Object, e As EventArgs) Handles Me.Shown
 
 
         If TextBox20.Text = "" Then
@@ -560,7 +560,7 @@ Partial Public Class Form7
     ''' <summary>
     ''' Setting TabStop to False keeps the Tab key from stopping on the two radio buttons.
     ''' </summary>
-    Private Sub Form7_Load(sender As Object, e As EventArgs)
+    Private Sub Form7_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         RadioButton1.TabStop = False
         RadioButton2.TabStop = False
