@@ -68,4 +68,108 @@ Partial Module Module1
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Makes a free-text entry of a raw-material form safe for the record: ",", "<>" and "#" (the
+    ''' separators of records and recipe entries) become full-width, and line breaks become "<br>".
+    ''' </summary>
+    Public Function GenMojiretsu(ByVal s As String) As String
+        s = Replace(s, ",", "，")
+        s = Replace(s, "<>", "＜＞")
+        s = Replace(s, "#", "＃")
+        s = Replace(s, vbCrLf, "<br>")
+        s = Replace(s, vbCr, "<br>")
+        s = Replace(s, vbLf, "<br>")
+        Return s
+    End Function
+
+    ''' <summary>
+    ''' Checks the entries of the raw-material forms (Form2, Form5) as Form26 checks packaging: name,
+    ''' category and tax rate required; the numbers (Pairs: each value and its weight in turn, the
+    ''' price first; then the yield) 0 or more; each value with its weight; no weight 0; the yield
+    ''' empty or from 1 to 100. Shows the first fault and returns False.
+    ''' </summary>
+    Public Function GenNyuryoku_Check(ByVal Namae As String, ByVal Bunrui As String, ByVal Zeiritsu As String,
+                                      ByVal Pairs() As TextBox, ByVal Budomari As String) As Boolean
+        If Namae = "" Then
+            MsgBox("原材料名は必ず入力してください。", , "お知らせ")
+            Return False
+        ElseIf Bunrui = "" Then
+            MsgBox("原材料の分類は必ず入力してください。", , "お知らせ")
+            Return False
+        End If
+
+        Dim Suuji As New List(Of String)
+        For Each t In Pairs
+            Suuji.Add(t.Text)
+        Next
+        Suuji.Add(Budomari)
+        For Each v In Suuji
+            If v = "" Then Continue For
+            ' Dots are removed so decimals pass the digit check; "1.2.3" is caught by IsNumeric.
+            For Each c As Char In v.Replace(".", "").Replace("．", "")
+                If Char.IsDigit(c) = False Then
+                    MsgBox("価格などには、0以上の数字以外は入力できません。また、分母の数字には0より大きい数字以外は入力できません", , "お知らせ")
+                    Return False
+                End If
+            Next
+            If IsNumeric(v) = False Then
+                MsgBox(v & "は、数字ではありません。", , "お知らせ")
+                Return False
+            End If
+        Next
+
+        If Zeiritsu = "" Then
+            MsgBox("税率は、必ず入力してください。", , "お知らせ")
+            Return False
+        End If
+
+        For i = 0 To Pairs.Length - 2 Step 2
+            If Pairs(i).Text <> "" And Pairs(i + 1).Text = "" Or Pairs(i).Text = "" And Pairs(i + 1).Text <> "" Then
+                MsgBox("価格や栄養成分などの値と、その重量は必ずペアで入力してください", , "お知らせ")
+                Return False
+            End If
+            If Pairs(i + 1).Text <> "" AndAlso CDbl(Pairs(i + 1).Text) = 0 Then
+                MsgBox("分母に0は入力できません", , "お知らせ")
+                Return False
+            End If
+        Next
+
+        If Budomari <> "" AndAlso (CDbl(Budomari) > 100 Or CDbl(Budomari) < 1) Then
+            MsgBox("歩留まりは、1以上100以下の数字でなくてはなりません。", , "お知らせ")
+            Return False
+        End If
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Fields 29 to 32 of a raw-material record, from the price (in the Config1 basis), the tax rate
+    ''' ("8%" or "10%") and the yield (empty = 100): the price in the other tax basis (converted as
+    ''' Form26 and Form7.3 convert), the rate as a fraction, and the edible-part price
+    ''' (price × 100 / yield) in both bases; prices rounded to 2 places as Form7.3 rounds. An empty
+    ''' price leaves the prices empty.
+    ''' </summary>
+    Public Function GenZei(ByVal Kakaku As String, ByVal Zeiritsu As String, ByVal Budomari As String) As String()
+        Dim TaxAdd As Decimal = 0.08
+        If Zeiritsu = "10%" Then TaxAdd = 0.1
+
+        Dim Tax2 As String = ""
+        Dim Kashoku As String = ""
+        Dim Kashoku2 As String = ""
+        If Kakaku <> "" Then
+            Dim Tax As Decimal = 0
+            ' At 8%, an entered 100 without tax becomes 108, and an entered 108 with tax 100.
+            If Config1 = "税抜き" Or Config1 = "" Then
+                Tax = Kakaku + (Kakaku * CDbl(TaxAdd))
+            ElseIf Config1 = "税込み" Then
+                Tax = Kakaku / CDbl(TaxAdd + 1)
+            End If
+            Dim Bud As Double = 100
+            If Budomari <> "" Then Bud = CDbl(Budomari)
+            Tax2 = Math.Round(Tax, 2, MidpointRounding.AwayFromZero)
+            Kashoku = Math.Round(CDec(Kakaku * 100 / Bud), 2, MidpointRounding.AwayFromZero)
+            Kashoku2 = Math.Round(CDec(Tax * 100 / Bud), 2, MidpointRounding.AwayFromZero)
+        End If
+        Return {Tax2, CStr(TaxAdd), Kashoku, Kashoku2}
+    End Function
+
 End Module
