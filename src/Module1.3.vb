@@ -5,7 +5,8 @@ Partial Module Module1
 
     ''' <summary>
     ''' Deletes the raw material whose field 0 is id from File, after a Yes to the confirmation, and
-    ''' sends its image (Dir\IngImage\ID and field 9) to the recycle bin; then reloads Form1's list.
+    ''' sends its image (Dir\IngImage\ID and field 9) to the recycle bin; then reloads Form1's list and
+    ''' refreshes the product forms (Form3, Form7) that are open.
     ''' Recipes that use it keep their entries, which then show as deleted.
     ''' </summary>
     Public Sub GenSakujo(ByVal id As String)
@@ -63,6 +64,12 @@ Partial Module Module1
             MsgBox("削除しました。", MsgBoxStyle.Information, "お知らせ")
 
             Genzairyo_Load()
+            If Form3.Visible = True Then
+                Form3.Shokika()
+            End If
+            If Form7.Visible = True Then
+                Form7.Shokika()
+            End If
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try

@@ -16,6 +16,14 @@ Public Class RawMaterialTests
         CloseAll()
     End Sub
 
+    ''' <summary>Clicks an item of Form1's main menu.</summary>
+    Private Sub ClickMenu(ByVal name As String)
+        Run(Sub()
+                Dim items = CType(App.Form1.Controls.Find("MenuStrip1", True)(0), MenuStrip).Items.OfType(Of ToolStripMenuItem)
+                items.SelectMany(Function(m) m.DropDownItems.OfType(Of ToolStripItem)).First(Function(m) m.Name = name).PerformClick()
+            End Sub)
+    End Sub
+
     ''' <summary>Fills the form's text boxes and combo boxes named by the pairs (name, value).</summary>
     Private Sub Fill(ByVal f As Func(Of Form), ParamArray pairs() As String)
         Run(Sub()
@@ -29,7 +37,7 @@ Public Class RawMaterialTests
     Public Sub RegisteringTwoRawMaterialsAppendsTwoRecordsWithFreeIDs()
         ' A product still uses raw ID 1 (deleted since), so the first new ID is 2.
         WriteData(File2, "1,あんパン,,,,1#古い粉#100#生地#####,60,,,,,100,%,パン,,,100,108,0.08,<><><><><><><>,,,,,,,,削除厳禁")
-        Run(Sub() App.Form2.Show())
+        ClickMenu("原材料の登録ToolStripMenuItem")
         Fill(Function() App.Form2, "TextBox1", "強力粉", "TextBox6", "キョウリキコ", "ComboBox1", "粉類", "TextBox2", "250", "TextBox3", "1000",
              "TextBox4", "3370", "TextBox5", "1000", "TextBox21", "118", "TextBox22", "1000", "TextBox29", "90", "TextBox7", "パン用," & vbCrLf & "#1")
         Post(Sub() App.Form2.Button1.PerformClick())
@@ -42,6 +50,12 @@ Public Class RawMaterialTests
         Assert.Equal({"2,強力粉,250,1000,3370,1000,キョウリキコ,,,,パン用，<br>＃1,,,,,,,粉類,118,1000,,,,,,,,,90,270,0.08,277.78,300,,,,,削除厳禁",
                       "3,上白糖,200,1000,,,,,,,,,,,,,,糖類,,,,,,,,,,,,220,0.1,200,220,,,,,削除厳禁"}, ReadData(Module1.File))
         Assert.Equal("3,上白糖", Run(Function() App.Form1.ListBox2.SelectedItem))
+        Assert.Contains("<B>価格：</B><BR>200円<small>(税抜き)</small>/1000ｸﾞﾗﾑ<br>220円<small>(税込み)</small>", IO.File.ReadAllText(File3, Sjis))
+        Run(Sub() App.Form1.ListBox2.SelectedItem = "2,強力粉")
+        Dim page = IO.File.ReadAllText(File3, Sjis)
+        Assert.Contains("<B>分類：</B>粉類</TD><TD align=right><B>ID：</B>2／<B>税率：</B>8%／<B>歩留まり：</B>90%", page)
+        Assert.Contains("<B>可食部価格：</B><BR>277.78円<small>(税抜き)</small>/1000ｸﾞﾗﾑ<br>300円<small>(税込み)</small>", page)
+        Assert.Contains("<B>たんぱく質：</B><BR>118ｸﾞﾗﾑ/1000ｸﾞﾗﾑ", page)
     End Sub
 
     <Fact>
