@@ -43,7 +43,7 @@ Public Module Module1
 
     '--- Settings read by ConfigData_Read -----------------------------------------------------
     Public Config1 As String = ""       '税抜き or 税込み
-    Public Config4 As String = ""       '製造者情報, <>-separated
+    Public Config4 As String = "<><><>" '製造者情報, <>-separated
 
     '--- Words and categories -----------------------------------------------------------------
     Public GenName As String = "原材料"
@@ -86,10 +86,10 @@ Public Module Module1
 
     '--- Settings ----------------------------------------------------------------------------
 
-    ''' <summary>Reads Config1 (line 1) and Config4 (line 2) from File11; no file leaves both empty.</summary>
+    ''' <summary>Reads Config1 (line 1) and Config4 (line 2) from File11; without them, no tax basis and three empty manufacturer parts.</summary>
     Public Sub ConfigData_Read()
         Config1 = ""
-        Config4 = ""
+        Config4 = "<><><>"
         If Not My.Computer.FileSystem.FileExists(File11) Then Exit Sub
         Dim n As Integer = FreeFile()
         Try

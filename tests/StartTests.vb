@@ -31,7 +31,7 @@ Public Class StartTests
         Config1 = "税込み"
         Run(Sub() ConfigData_Read())
         Assert.Equal("", Config1)
-        Assert.Equal("", Config4)
+        Assert.Equal("<><><>", Config4)
     End Sub
 
     <Fact>
