@@ -1,6 +1,10 @@
 Partial Class Form12
     Inherits System.Windows.Forms.Form
 
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
     Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
     Friend WithEvents Label22 As System.Windows.Forms.Label
     Friend WithEvents ComboBox29 As System.Windows.Forms.ComboBox
@@ -46,4 +50,57 @@ Partial Class Form12
     Friend WithEvents HaigoKind11 As System.Windows.Forms.TextBox
     Friend WithEvents HaigoKind10 As System.Windows.Forms.TextBox
     Friend WithEvents HaigoKind9 As System.Windows.Forms.TextBox
+    Friend WithEvents HaigoKind8 As System.Windows.Forms.TextBox
+    Friend WithEvents HaigoKind7 As System.Windows.Forms.TextBox
+    Friend WithEvents HaigoKind6 As System.Windows.Forms.TextBox
+    Friend WithEvents HaigoKind5 As System.Windows.Forms.TextBox
+    Friend WithEvents HaigoKind4 As System.Windows.Forms.TextBox
+    Friend WithEvents HaigoKind3 As System.Windows.Forms.TextBox
+    Friend WithEvents HaigoKind2 As System.Windows.Forms.TextBox
+    Friend WithEvents HaigoKind1 As System.Windows.Forms.TextBox
+    Friend WithEvents Button4 As System.Windows.Forms.Button
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Button3 As System.Windows.Forms.Button
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents TextBox24 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox23 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox22 As System.Windows.Forms.TextBox
+    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents TextBox21 As System.Windows.Forms.TextBox
+    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents TextBox19 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox18 As System.Windows.Forms.TextBox
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents TextBox11 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox10 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox9 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox8 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox7 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox6 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox12 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox17 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox16 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox15 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox14 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox13 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox5 As System.Windows.Forms.TextBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents TextBox2 As System.Windows.Forms.TextBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents Label30 As System.Windows.Forms.Label
+    Friend WithEvents TextBox50 As System.Windows.Forms.TextBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents TextBox4 As System.Windows.Forms.TextBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents TextBox3 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox51 As System.Windows.Forms.TextBox
+    Friend WithEvents Button52 As System.Windows.Forms.Button
+    Friend WithEvents Button51 As System.Windows.Forms.Button
+    Friend WithEvents Button50 As System.Windows.Forms.Button
+    Friend WithEvents Button49 As System.Windows.Forms.Button
+    Friend WithEvents Button48 As System.Windows.Forms.Button
+    Friend WithEvents Button47 As System.Windows.Forms.Button
 End Class

@@ -35,6 +35,10 @@ Partial Public Class Form12
     Friend WithEvents Label9 As System.Windows.Forms.Label
 
     Dim StrBuff As String
+    Dim StrBuff2 As String
+    Dim ID2 As String
+    Dim Haigo As String
+    Dim PERORG As String
 
     Private Sub Form12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Click
         'セグメント指定ツリーを閉じる
