@@ -3,8 +3,8 @@ Partial Module Module1
     ''' <summary>
     ''' 製品の削除: finds the product whose ID (field 0) is id in File2 and, after a Yes to the
     ''' confirmation, rewrites File2 without that line, sends its image (Dir\ItemsImage\ID & field 9)
-    ''' to the Recycle Bin and reloads Form1's product list. Recipes are not touched. An empty id or
-    ''' an ID no longer in File2 only shows a message.
+    ''' to the Recycle Bin, reloads Form1's product list and closes an edit form (Form7) open on it.
+    ''' Recipes are not touched. An empty id or an ID no longer in File2 only shows a message.
     ''' </summary>
     Public Sub ItemSakujo(ByVal id As String)
         If id = "" Then
@@ -71,6 +71,11 @@ Partial Module Module1
         Form1.ListBox3.Items.Clear()
         Form1.ListBox5.Items.Clear()
         Item_Load()
+
+        ' The edit form of the deleted product has nothing left to save, so it is closed.
+        For Each f As Form7 In Application.OpenForms.OfType(Of Form7)().ToList()
+            If f.TextBox21.Text = id Then f.Close()
+        Next
     End Sub
 
 End Module

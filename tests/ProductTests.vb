@@ -32,15 +32,29 @@ Public Class ProductTests
     ''' <summary>Writes two products, the second in category 菓子パン, and reloads Form1's product list.</summary>
     Private Sub TwoProducts()
         WriteData(File2, "1,あんパン,アンパン,,,1#強力粉#100######,60,,,,,100,%,パン,,,100,108,0.08,<><><><><><><>,,,,,,,,削除厳禁",
-                         "2,メロンパン,メロンパン,,,1#強力粉#100######<>2#上白糖#20######,60,,,,J1#カスタード#30#60#####,150,%,菓子パン,,,100,162,0.08,<><><><><><><>,H1#パン袋#1######,,,,,,,削除厳禁")
+                         "2,メロンパン,メロンパン,,,1#強力粉#100######<>2#上白糖#20######,60,2,2,.png,J1#カスタード#30#60#####,150,%,菓子パン,,,100,162,0.08,<><><><><><><>,H1#パン袋#1######,,,,,,,削除厳禁")
         Run(Sub() Item_Load())
+    End Sub
+
+    ''' <summary>Clicks a menu item of Form1 (its fields are Private) as a user does.</summary>
+    Private Shared Sub ClickMenu(ByVal name As String)
+        CType(GetType(Form1).GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(App.Form1), ToolStripItem).PerformClick()
+    End Sub
+
+    ''' <summary>Selects product 2 in Form1 and opens it in Form7 through the menu 製品の修正・削除.</summary>
+    Private Sub OpenForm7()
+        TwoProducts()
+        Run(Sub()
+                App.Form1.ListBox1.SelectedItem = "2,メロンパン"
+                ClickMenu("商品の修正削除ToolStripMenuItem")
+            End Sub)
     End Sub
 
     ''' <summary>Fills Form3 with a product of two dough rows (the second picked from its list), a filling row and a packaging item.</summary>
     Private Sub FillForm3(ByVal name As String)
         Run(Sub()
+                ClickMenu("商品の登録ToolStripMenuItem1")
                 Dim f = App.Form3
-                f.Show()
                 f.TextBox1.Text = name
                 f.TextBox2.Text = "メロンパン"
                 f.ComboBox29.Text = "菓子パン"
@@ -83,9 +97,68 @@ Public Class ProductTests
     End Sub
 
     <Fact>
+    Public Sub EditingAProductInForm7RewritesItsLine()
+        OpenForm7()
+        Run(Sub()
+                App.Form7.TextBox26.Text = "180"
+                App.Form7.ComboBox2.SelectedItem = ""
+                App.Form7.TextBox6.Text = ""
+            End Sub)
+        Post(Sub() App.Form7.Button1.PerformClick())
+        Assert.Equal("修正しました。", Answer())
+        Dim selected = Run(Function() App.Form1.ListBox1.SelectedItem)
+        Dim lines = ReadData(File2)
+        Dim rec = Split(lines(1), ",")
+        Assert.Equal(2, lines.Length)
+        Assert.StartsWith("1,あんパン,", lines(0))
+        Assert.Equal(28, rec.Length)
+        Assert.Equal({"2", "メロンパン", "1#強力粉#100######", "J1#カスタード#30#60#####", "180", "H1#パン袋#1######", "削除厳禁"},
+                     {rec(0), rec(1), rec(5), rec(10), rec(11), rec(20), rec(27)})
+        Assert.Equal("2,メロンパン", selected)
+    End Sub
+
+    <Fact>
+    Public Sub DeletingAProductInForm7RemovesItsLineAndImage()
+        Dim image = Module1.Dir & "/ItemsImage/2.png"
+        Using b As New Drawing.Bitmap(2, 2), m As New IO.MemoryStream()
+            b.Save(m, Drawing.Imaging.ImageFormat.Png)
+            IO.File.WriteAllBytes(image, m.ToArray())
+        End Using
+        OpenForm7()
+        Post(Sub() App.Form7.Button2.PerformClick())
+        Assert.Contains("「メロンパン」を削除しますか？", Answer(DialogResult.No))
+        Assert.Equal(2, Run(Function() ReadData(File2).Length))
+        Post(Sub() App.Form7.Button2.PerformClick())
+        Assert.Contains("「メロンパン」を削除しますか？", Answer(DialogResult.Yes))
+        Assert.Equal("削除しました。", Answer())
+        Assert.Equal({"1,あんパン"}, Run(Function() App.Form1.ListBox1.Items.Cast(Of String).ToArray()))
+        Assert.Single(ReadData(File2))
+        Assert.StartsWith("1,あんパン,", ReadData(File2)(0))
+        Assert.False(IO.File.Exists(image))
+        Assert.False(Run(Function() App.Form7.Visible))
+    End Sub
+
+    <Fact>
+    Public Sub Form10PutsTheIngredientPickedIntoTheForm7RowOfItsButton()
+        OpenForm7()
+        Run(Sub()
+                App.Form7.Button41.PerformClick()
+                App.Form10.TextBox3.Text = "ｶｽﾀ"
+                App.Form10.Button2.PerformClick()
+                DoubleClick(App.Form10.TreeView1, "J1,カスタード" & JikaAddWord)
+                App.Form7.Button60.PerformClick()
+                App.Form10.TextBox1.Text = "かすたーど"
+            End Sub)
+        Post(Sub() App.Form10.Button1.PerformClick())
+        Assert.Contains("[J1,カスタード" & JikaAddWord & "]が見つかりました。", Answer(DialogResult.Yes))
+        Assert.Equal({"2,上白糖", "J1,カスタード" & JikaAddWord, "", "J1,カスタード" & JikaAddWord, "J1,カスタード" & JikaAddWord},
+                     Run(Function() {App.Form7.ComboBox2.Text, App.Form7.ComboBox3.Text, App.Form7.ComboBox4.Text, App.Form7.ComboBox16.Text, App.Form7.ComboBox17.Text}))
+    End Sub
+
+    <Fact>
     Public Sub Form9PutsTheIngredientPickedIntoTheRowOfItsButton()
         Run(Sub()
-                App.Form3.Show()
+                ClickMenu("商品の登録ToolStripMenuItem1")
                 App.Form3.Button40.PerformClick()
                 App.Form9.TextBox3.Text = "ｶｽﾀ"
                 App.Form9.Button2.PerformClick()
