@@ -172,7 +172,7 @@ Public Class ProductTests
     Public Sub SearchingProductsFindsKatakanaByHiraganaAndSelectsTheHit()
         TwoProducts()
         Run(Sub()
-                App.Form6.Show()
+                ClickMenu("商品検索KToolStripMenuItem")
                 App.Form6.TextBox1.Text = "めろん"
                 App.Form6.Button1.PerformClick()
             End Sub)
@@ -190,7 +190,7 @@ Public Class ProductTests
     <Fact>
     Public Sub Form4ListsProductsByCategoryAndSelectsThePick()
         TwoProducts()
-        Run(Sub() App.Form4.Show())
+        Run(Sub() ClickMenu("商品の分野BToolStripMenuItem"))
         Dim tree = Run(Function() App.Form4.TreeView1.Nodes.Cast(Of TreeNode).Where(Function(r) r.Nodes.Count > 0).Select(Function(r) r.Text & ":" & String.Join("|", r.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))).ToArray())
         Assert.Equal({"パン:1,あんパン", "菓子パン:2,メロンパン"}, tree)
         Run(Sub() DoubleClick(App.Form4.TreeView1, "2,メロンパン"))
