@@ -17,8 +17,8 @@ Public Class PackagingTests
 
     ''' <summary>Fills Form26 and presses 登録 (the message box it opens is left to the caller).</summary>
     Private Sub Register(ByVal name As String, ByVal price As String, ByVal count As String)
+        Menu("包材等の登録RToolStripMenuItem")
         Run(Sub()
-                App.Form26.Show()
                 App.Form26.TextBox1.Text = name
                 App.Form26.TextBox4.Text = price
                 App.Form26.TextBox5.Text = count
@@ -31,23 +31,14 @@ Public Class PackagingTests
         Return Run(Function() App.Form1.ListBox15.Items.Cast(Of String).ToArray())
     End Function
 
-    ''' <summary>Opens Form27 on H1 and fills it as Form1's 包材等の修正削除 menu does (Form1.14.vb, not yet in the build).</summary>
-    Private Sub OpenForm27(ByVal image As String)
-        Run(Sub()
-                Dim f = App.Form27
-                For Each c In PkgBunrui
-                    f.ComboBox1.Items.Add(c)
-                Next
-                f.Show()
-                f.TextBox11.Text = "H1" : f.TextBox1.Text = "パン袋" : f.TextBox2.Text = "パンブクロ" : f.TextBox3.Text = "薄い袋"
-                f.TextBox4.Text = "500" : f.TextBox5.Text = "100" : f.TextBox6.Text = "2" : f.ComboBox1.Text = "袋" : f.ComboBox2.Text = "10%"
-                If image <> "" Then
-                    f.TextBox12.Text = "1" : f.TextBox13.Text = "1" : f.TextBox14.Text = ".png" : f.TextBox15.Text = image
-                    Using fs As New IO.FileStream(image, IO.FileMode.Open)
-                        f.PictureBox1.Image = Drawing.Image.FromStream(fs)
-                    End Using
-                End If
-            End Sub)
+    ''' <summary>Clicks a menu item of Form1 by its name, as the user picks it from the menu.</summary>
+    Private Sub Menu(ByVal item As String, Optional ByVal wait As Boolean = True)
+        Dim click As Action = Sub() CType(GetType(Form1).GetProperty(item, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(App.Form1), ToolStripMenuItem).PerformClick()
+        If wait Then Run(click) Else Post(click)
+    End Sub
+
+    Private Sub SelectItem(ByVal text As String)
+        Run(Sub() App.Form1.ListBox15.SelectedItem = text)
     End Sub
 
     Private Function Selected() As String
@@ -78,10 +69,11 @@ Public Class PackagingTests
     <Fact>
     Public Sub CorrectingAnItemThroughForm27RewritesItsRecordAndItsNameInProducts()
         WriteData(File12, Bag, Box)
-        WriteData(File2, "1,あんパン,アンパン,,,,60,,,,,100,%,パン,,,100,108,0.08,<>,H1#パン袋#1######<>H2#ケーキ箱#1######,,,,,,,削除厳禁")
+        WriteData(File2, "1,あんパン,アンパン,,,,60,,,,,100,%,パン,,,100,108,0.08,<><><><><><><>,H1#パン袋#1######<>H2#ケーキ箱#1######,,,,,,,削除厳禁")
         OpenMain()
         Run(Sub() App.Form3.Show())
-        OpenForm27("")
+        SelectItem("H1,パン袋" & HouAddWord)
+        Menu("包材等の修正削除UToolStripMenuItem")
         Dim f = Run(Function() App.Form27)
         Assert.Equal({"H1", "薄い袋", "袋", "10%"}, Run(Function() {f.TextBox11.Text, f.TextBox3.Text, f.ComboBox1.Text, f.ComboBox2.Text}))
         Run(Sub()
@@ -98,12 +90,13 @@ Public Class PackagingTests
     End Sub
 
     <Fact>
-    Public Sub DeletingThroughForm27RemovesTheRecordAndItsImage()
+    Public Sub DeletingThroughForm27AndThroughTheMenuRemovesTheRecordAndItsImage()
         WriteData(File12, Replace(Bag, ",袋,,,,", ",袋,1,1,.png,"), Box)
         Dim image = Module1.Dir & "\PkgImage\H1.png"
         IO.File.Copy(IO.Path.Combine(RepoDir(), "src", "Resources", "blank.png"), image)
         OpenMain()
-        OpenForm27(image)
+        SelectItem("H1,パン袋" & HouAddWord)
+        Menu("包材等の修正削除SToolStripMenuItem")
         Post(Sub() App.Form27.Button2.PerformClick())
         Assert.Contains("「パン袋」を削除", Answer(DialogResult.Yes))
         Assert.Equal("削除しました。", Answer())
@@ -111,13 +104,56 @@ Public Class PackagingTests
         Assert.False(IO.File.Exists(image))
         Assert.Equal({"H2,ケーキ箱" & HouAddWord}, Items())
         Assert.False(Run(Function() Application.OpenForms.OfType(Of Form27).Any()))
+        SelectItem("H2,ケーキ箱" & HouAddWord)
+        Menu("包材等の削除DToolStripMenuItem", False)
+        Answer(DialogResult.Yes)
+        Assert.Equal("削除しました。", Answer())
+        Assert.Empty(ReadData(File12))
+        Assert.Empty(Items())
+    End Sub
+
+    <Fact>
+    Public Sub AnItemsPageAndThePackagingListAreWritten()
+        WriteData(File12, Box, Bag)
+        OpenMain()
+        SelectItem("H1,パン袋" & HouAddWord)
+        Dim page = String.Join("", ReadData(File3))
+        Assert.Contains("<font size=+3>パン袋" & HouAddWord & "</font>", page)
+        Assert.Contains("<B>分類：</B>袋</TD><TD align=right><B>ID：</B>H1／<B>税率：</B>10%", page)
+        Assert.Contains("500円<small>(税抜き)</small>/100個<br>550円<small>(税込み)</small>/100個", page)
+        Menu("包材等一覧PToolStripMenuItem")
+        Dim list = String.Join("", ReadData(File5))
+        Assert.Contains("<TD>1</TD><TD>H1</TD><TD>パン袋</TD><TD>パンブクロ</TD><TD>10%</TD><TD>500/100=2<small> (税抜き)</small><br>550/100=2<small> (税込み)</small></TD>", list)
+        Assert.Contains("<TD>2</TD><TD>H2</TD><TD>ケーキ箱</TD>", list)
+    End Sub
+
+    <Fact>
+    Public Sub TheShowAndHideTogglesAddAndDropTheirSectionsOfTheProductPage()
+        WriteData(Module1.File, "1,強力粉,250,1000,3370,1000,キョウリキコ,,,,,15,1000,27,1000,0,1000,粉類,118,1000,718,1000,,,,,,,100,270,0.08,250,270,,,,,削除厳禁")
+        WriteData(File6, "J1,カスタード,カスタード,,,1#強力粉#100######,,,,,250,1000,g,その他,,3370,1000,15,1000,27,1000,0,1000,118,1000,718,1000,,1000,,1000,,1000,100,270,,,,,,,,,削除厳禁",
+                         "J2,クリーム,クリーム,,,J1#カスタード#100######,,,,,250,1000,g,その他,,3370,1000,15,1000,27,1000,0,1000,118,1000,718,1000,,1000,,1000,,1000,100,270,,,,,,,,,削除厳禁")
+        WriteData(File2, "1,あんパン,アンパン,,,1#強力粉#100######<>J2#クリーム#50######,60,,,,,100,%,パン,,,100,108,0.08,<><><><><><><>,H1#パン袋#1######,,,,,,,削除厳禁")
+        WriteData(File12, Bag)
+        WriteData(File11, "税抜き", "パン工房<>東京都<>03-0000-0000<>")
+        OpenMain()
+        Run(Sub() App.Form1.ListBox1.SelectedItem = "1,あんパン")
+        Dim page = Function(item As String)
+                       Menu(item)
+                       Return String.Join("", ReadData(File4))
+                   End Function
+        Assert.Contains("自家製原材料の配合に含まれる自家製原材料", page("表示ToolStripMenuItem2"))
+        Assert.DoesNotContain("自家製原材料の配合に含まれる自家製原材料", page("非表示ToolStripMenuItem2"))
+        Assert.DoesNotContain("<TD>製品原価</TD>", page("非表示ToolStripMenuItem"))
+        Assert.Contains("<TD>製品原価</TD>", page("表示ToolStripMenuItem"))
+        Assert.DoesNotContain("<TD>生地熱量</TD>", page("非表示ToolStripMenuItem1"))
+        Assert.Contains("<TD>生地熱量</TD>", page("表示ToolStripMenuItem1"))
     End Sub
 
     <Fact>
     Public Sub SearchMatchesKanaAndWidthAlikeAndPicksTheItem()
         WriteData(File12, Bag, Box)
         OpenMain()
-        Run(Sub() App.Form29.Show())
+        Menu("包材等の検索ToolStripMenuItem")
         Dim f = Run(Function() App.Form29)
         Dim search = Function(word As String) Run(Function()
                                                        f.TextBox1.Text = word
@@ -136,7 +172,7 @@ Public Class PackagingTests
     Public Sub BrowsingByCategoryShowsEachItemUnderItsCategory()
         WriteData(File12, Bag, Box)
         OpenMain()
-        Run(Sub() App.Form28.Show())
+        Menu("包材等の分野ToolStripMenuItem")
         Dim tree = Run(Function() App.Form28.TreeView1)
         Dim shown = Run(Function() tree.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text & ":" & String.Join("|", n.Nodes.Cast(Of TreeNode).Select(Function(c) c.Text))).ToArray())
         Assert.Equal({"袋:H1,パン袋" & HouAddWord, "箱:H2,ケーキ箱" & HouAddWord, "容器:", "シール・ラベル:", "その他:"}, shown)
