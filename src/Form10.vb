@@ -7,58 +7,6 @@ Option Explicit On
 ''' </summary>
 Public Class Form10
 
-    'ひらがな、カタカナ、半角全角の違いは吸収して検索する。
-
-    Private Function fKanaHan2Zen(ByVal myString As String) As String
-        '--------------------------------------
-        ' 半角カナのみ、全角カナに変換する。
-        '  ※  カナ記号類（「。、「」」）は対象外
-        '      「濁点付きは2文字で1文字」なものも対象外
-        '--------------------------------------
-        Dim Li As Integer
-        Dim w_Ret As String = ""
-        Dim w_1Char As String = ""
-        Dim w_KanaHan As String = ""
-
-        If Not myString Like "*[｡-ﾟ]*" Then
-            ' 半角カナを含んでいない場合は、そのまま戻して終了します。
-            Return myString
-        End If
-
-        For Li = 0 To myString.Length - 1
-            w_1Char = myString.Chars(Li)
-            Select Case Asc(w_1Char)
-                Case 161 To 223
-                    ' 半角カナの場合は、ワークに貯めていく事にします。
-                    w_KanaHan = w_KanaHan & w_1Char
-                Case Else
-                    ' ワークに半角カナが貯まっていたら全角にしたものを最初に連結します。
-                    If w_KanaHan.Length > 0 Then
-                        w_Ret = w_Ret & StrConv(w_KanaHan, vbWide)
-                        w_KanaHan = ""
-                    End If
-                    w_Ret = w_Ret & w_1Char
-            End Select
-        Next Li
-
-        ' 最後に、ワークに半角カナが貯まっていたら、全角にしたものを最後に連結します。
-        If w_KanaHan.Length > 0 Then
-            w_Ret = w_Ret & StrConv(w_KanaHan, vbWide)
-        End If
-        Return w_Ret
-    End Function
-
-    ''' <summary>旧字体を新字体に統一する (the same replacements as Form9, on keyword and names alike).</summary>
-    Private Function Seiki(ByVal myString As String) As String
-        Seiki = fKanaHan2Zen(myString)
-        Seiki = Seiki.Replace("斎", "斉")
-        Seiki = Seiki.Replace("齋", "斉")
-        Seiki = Seiki.Replace("齊", "斉")
-        Seiki = Seiki.Replace("樂", "楽")
-        Seiki = Seiki.Replace("邊", "辺")
-        Seiki = Seiki.Replace("邉", "辺")
-    End Function
-
     ''' <summary>
     ''' The Form7 row for the number in TextBox2: 39 to 53 are ComboBox1 to ComboBox15, 54 to 58
     ''' ComboBox15_1 to ComboBox15_5, and 59 to 70 ComboBox16 to ComboBox27 (Form7's Button38 is
@@ -107,10 +55,6 @@ Public Class Form10
     ''' named by TextBox2, No moves on, and Cancel stops.
     ''' </summary>
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        Dim ci As System.Globalization.CompareInfo =
-            System.Globalization.CultureInfo.CurrentCulture.CompareInfo
-        Dim Zenkaku1 As String = ""
-        Dim Keyword As String
         Dim Kensaku As String = ""
         Dim KariryoName As String = ""
 
@@ -119,16 +63,13 @@ Public Class Form10
             Exit Sub
         End If
 
-        Keyword = Seiki(TextBox1.Text)
-
         Dim Form7EnabledIndex As Integer = Form7.ComboBox1.Items.Count
         Dim EnabledItemIndex As Integer = 0
         ' アイテムをすべて調べる
         For Each KariryoName In Form7.ComboBox1.Items
-            Zenkaku1 = Seiki(KariryoName)
             EnabledItemIndex = EnabledItemIndex + 1
             Kensaku = ""
-            If ci.IndexOf(Zenkaku1, Keyword, Globalization.CompareOptions.IgnoreCase Or Globalization.CompareOptions.IgnoreNonSpace Or Globalization.CompareOptions.IgnoreSymbols Or Globalization.CompareOptions.IgnoreKanaType Or Globalization.CompareOptions.IgnoreWidth) <> -1 Then
+            If KensakuAtari(KariryoName, TextBox1.Text) Then
                 Kensaku = "yes"
                 Dim msgret As MsgBoxResult
                 msgret = MsgBox("[" & KariryoName & "]が見つかりました。この原材料を入力しますか？" & vbCrLf & vbCrLf &
@@ -161,32 +102,8 @@ Public Class Form10
     ''' Lists every matching item of Form7.ComboBox3 in TreeView1; picking is done by double-click.
     ''' </summary>
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
-        Dim ci As System.Globalization.CompareInfo =
-            System.Globalization.CultureInfo.CurrentCulture.CompareInfo
-        Dim Keyword As String
-
-        TreeView1.Nodes.Clear()
-
-        If TextBox3.Text = "" Then
-            MsgBox("検索用の文字列を入力して下さい。", MsgBoxStyle.Information, "お知らせ")
-            Exit Sub
-        End If
-
-        Keyword = Seiki(TextBox3.Text)
-
-        ' ComboBox の全アイテムをループで検索
-        Dim search_result As String = ""
-        Dim Kariryo As String = ""
-        For Each Kariryo In Form7.ComboBox3.Items
-            If ci.IndexOf(Seiki(Kariryo), Keyword, Globalization.CompareOptions.IgnoreCase Or Globalization.CompareOptions.IgnoreNonSpace Or Globalization.CompareOptions.IgnoreSymbols Or Globalization.CompareOptions.IgnoreKanaType Or Globalization.CompareOptions.IgnoreWidth) <> -1 Then
-                TreeView1.Nodes.Add(Kariryo)
-                search_result = "yes"
-            End If
-        Next
-
-        If search_result = "" Then
-            TreeView1.Nodes.Add("該当するデータがありません。")
-        End If
+        ' ComboBox の全アイテムを検索
+        KensakuIchiran(TreeView1, Form7.ComboBox3.Items, TextBox3.Text)
     End Sub
 
     ''' <summary>
@@ -205,13 +122,8 @@ Public Class Form10
     End Sub
 
     Private Sub TreeView1_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles TreeView1.AfterSelect
-        Try
-            'Form1の品名のリストボックス
-            Form1.ListBox2.SelectedIndex = -1
-            Form1.ListBox2.SelectedItem = TreeView1.SelectedNode.Text
-        Catch ex As Exception
-            MsgBox(ex.Message)
-        End Try
+        'Form1の品名のリストボックス
+        KensakuSentaku(Form1.ListBox2, TreeView1)
     End Sub
 
     Private Sub Form10_Shown(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Shown

@@ -18,62 +18,14 @@ Public Class Form15
         Return Nothing
     End Function
 
-    ''' <summary>
-    ''' Whether an item holds the keyword, regardless of hiragana/katakana, half/full width, case and
-    ''' symbols; half-width katakana are made full-width and old kanji forms new on both sides.
-    ''' </summary>
-    Private Function Atari(ByVal item As String, ByVal keyword As String) As Boolean
-        Dim opt As Globalization.CompareOptions = Globalization.CompareOptions.IgnoreCase Or Globalization.CompareOptions.IgnoreNonSpace Or Globalization.CompareOptions.IgnoreSymbols Or Globalization.CompareOptions.IgnoreKanaType Or Globalization.CompareOptions.IgnoreWidth
-        Return Globalization.CultureInfo.CurrentCulture.CompareInfo.IndexOf(Shinjitai(item), Shinjitai(keyword), opt) <> -1
-    End Function
-
-    Private Function Shinjitai(ByVal s As String) As String
-        s = System.Text.RegularExpressions.Regex.Replace(s, "[｡-ﾟ]+", Function(m) StrConv(m.Value, VbStrConv.Wide))
-        Return s.Replace("斎", "斉").Replace("齋", "斉").Replace("齊", "斉").Replace("樂", "楽").Replace("邊", "辺").Replace("邉", "辺")
-    End Function
-
     ''' <summary>Asks about each match in turn: Yes puts it into the row, No goes on, Cancel stops.</summary>
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
-        If TextBox1.Text = "" Then
-            MsgBox("検索用の文字列を入力して下さい。", MsgBoxStyle.Information, "お知らせ")
-            Exit Sub
-        End If
-
-        For Each item As String In Form12.ComboBox1.Items
-            If Atari(item, TextBox1.Text) Then
-                Dim msgret As MsgBoxResult = MsgBox("[" & item & "]が見つかりました。この原材料を入力しますか？" & vbCrLf & vbCrLf &
-                      "[" & item & "]を入力する場合は[はい]をクリックしてください。" & vbCrLf &
-                      "次の原材料を検索する場合は[いいえ]をクリックしてください。" & vbCrLf &
-                      "検索を中止する場合は[キャンセルをクリックしてください。", MsgBoxStyle.YesNoCancel, "検索結果")
-                If msgret = MsgBoxResult.Yes Then
-                    If Row() IsNot Nothing Then
-                        Row().SelectedItem = item
-                    End If
-                    Exit Sub
-                ElseIf msgret <> MsgBoxResult.No Then
-                    Exit Sub
-                End If
-            End If
-        Next
-        MsgBox("見つかりませんでした。", MsgBoxStyle.Information, "お知らせ")
+        KensakuTsugi(Form12.ComboBox1.Items, TextBox1.Text, AddressOf Row)
     End Sub
 
     ''' <summary>Lists every match in TreeView1.</summary>
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
-        TreeView1.Nodes.Clear()
-        If TextBox3.Text = "" Then
-            MsgBox("検索用の文字列を入力して下さい。", MsgBoxStyle.Information, "お知らせ")
-            Exit Sub
-        End If
-
-        For Each item As String In Form12.ComboBox1.Items
-            If Atari(item, TextBox3.Text) Then
-                TreeView1.Nodes.Add(item)
-            End If
-        Next
-        If TreeView1.Nodes.Count = 0 Then
-            TreeView1.Nodes.Add("該当するデータがありません。")
-        End If
+        KensakuIchiran(TreeView1, Form12.ComboBox1.Items, TextBox3.Text)
     End Sub
 
     ''' <summary>Puts the double-clicked item into the row.</summary>

@@ -131,12 +131,7 @@ Loop1:
             ' text is "ID,name".
             Genzairyo_Load()
             Form1.ListBox2.SelectedItem = ID & "," & TextBox1.Text
-            If Form3.Visible = True Then
-                Form3.Shokika()
-            End If
-            If Form7.Visible = True Then
-                Form7.Shokika()
-            End If
+            Seihin_Shokika()
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try

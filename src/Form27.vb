@@ -222,12 +222,7 @@ Public Class Form27
             Dim ItemSeq As String = TextBox11.Text & "," & TextBox1.Text & HouAddWord
             Houzaitou_Load()
             Form1.ListBox15.SelectedItem = ItemSeq
-            If Form3.Visible = True Then
-                Form3.Shokika()
-            End If
-            If Form7.Visible = True Then
-                Form7.Shokika()
-            End If
+            Seihin_Shokika()
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try

@@ -137,12 +137,7 @@ Public Class Form5
             ' The list is reloaded before selecting, so the edited entry shows its new name.
             Genzairyo_Load()
             Form1.ListBox2.SelectedItem = TextBox20.Text & "," & TextBox1.Text
-            If Form3.Visible = True Then
-                Form3.Shokika()
-            End If
-            If Form7.Visible = True Then
-                Form7.Shokika()
-            End If
+            Seihin_Shokika()
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try

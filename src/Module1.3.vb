@@ -16,60 +16,29 @@ Partial Module Module1
                 Exit Sub
             End If
 
-            Dim Nokori As String = ""
-            Dim Atta As Boolean = False
-            Dim GenName1 As String = ""
-            Dim Gazou As String = ""
-            Dim n As Integer = FreeFile()
-            Try
-                FileOpen(n, File, OpenMode.Input)
-                Do Until EOF(n)
-                    Dim StrBuff As String = LineInput(n)
-                    Dim a() As String = Split(StrBuff, ",")
-                    If a(0) = id Then
-                        Atta = True
-                        GenName1 = a(1)
-                        If a(9) <> "" Then Gazou = Dir & "\IngImage\" & a(0) & a(9)
-                    Else
-                        Nokori = Nokori & StrBuff & vbCrLf
-                    End If
-                Loop
-            Finally
-                FileClose(n)
-            End Try
+            Dim Nokori As List(Of String) = SakujoLines(File)
+            Dim Kesu As List(Of String()) = SakujoWake(Nokori, id)
+            Dim GazouExt As String = ""
+            For Each a() As String In Kesu
+                If a(9) <> "" Then GazouExt = a(9)
+            Next
 
-            If Atta = False Then
+            If Kesu.Count = 0 Then
                 MsgBox("削除する原材料が見つかりません。", MsgBoxStyle.Information, "お知らせ")
                 Exit Sub
             End If
 
-            If MsgBox("「" & GenName1 & "」を削除してもよろしいですか？", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "削除の確認") <> MsgBoxResult.Yes Then
+            If MsgBox("「" & Kesu.Last()(1) & "」を削除してもよろしいですか？", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "削除の確認") <> MsgBoxResult.Yes Then
                 Exit Sub
             End If
 
-            n = FreeFile()
-            Try
-                FileOpen(n, File, OpenMode.Output)
-                Print(n, Nokori)
-            Finally
-                FileClose(n)
-            End Try
-
-            If Gazou <> "" AndAlso My.Computer.FileSystem.FileExists(Gazou) Then
-                My.Computer.FileSystem.DeleteFile(Gazou, FileIO.UIOption.OnlyErrorDialogs,
-                                                  FileIO.RecycleOption.SendToRecycleBin,
-                                                  FileIO.UICancelOption.DoNothing)
-            End If
+            DataWrite(File, Nokori)
+            GazouSakujo("\IngImage\", id, GazouExt)
 
             MsgBox("削除しました。", MsgBoxStyle.Information, "お知らせ")
 
             Genzairyo_Load()
-            If Form3.Visible = True Then
-                Form3.Shokika()
-            End If
-            If Form7.Visible = True Then
-                Form7.Shokika()
-            End If
+            Seihin_Shokika()
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try

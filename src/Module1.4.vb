@@ -13,54 +13,38 @@ Partial Module Module1
         End If
 
         ' The lines to keep are gathered first, unchanged, and File2 is rewritten only after a Yes.
-        Dim GGG As String = ""
-        Dim Kesu() As String = Nothing
+        Dim GGG As New List(Of String)
+        Dim Kesu As New List(Of String())
         If My.Computer.FileSystem.FileExists(File2) Then
-            Dim n As Integer = FreeFile()
             Try
-                FileOpen(n, File2, OpenMode.Input)
-                Do Until EOF(n)
-                    Dim StrBuff As String = LineInput(n)
-                    Dim Seihin() As String = Split(StrBuff, ",")
-                    If Seihin(0) = id Then
-                        Kesu = Seihin
-                    Else
-                        GGG += StrBuff + vbCrLf
-                    End If
-                Loop
+                GGG = SakujoLines(File2)
+                Kesu = SakujoWake(GGG, id)
             Catch ex As Exception
                 MsgBox(ex.Message)
                 Exit Sub
-            Finally
-                FileClose(n)
             End Try
         End If
 
-        If Kesu Is Nothing Then
+        If Kesu.Count = 0 Then
             MsgBox("処理しようとしているデータはすでに削除されています。", , "お知らせ")
             Exit Sub
         End If
+        Dim Seihin() As String = Kesu.Last()
 
-        If MsgBox("「" & Kesu(1) & "」を削除しますか？" & vbCrLf & vbCrLf & "削除したデータは元に戻すことはできません。", MsgBoxStyle.YesNo, "削除の確認") <> MsgBoxResult.Yes Then
+        If MsgBox("「" & Seihin(1) & "」を削除しますか？" & vbCrLf & vbCrLf & "削除したデータは元に戻すことはできません。", MsgBoxStyle.YesNo, "削除の確認") <> MsgBoxResult.Yes Then
             Exit Sub
         End If
 
-        Dim m As Integer = FreeFile()
         Try
-            FileOpen(m, File2, OpenMode.Output)
-            Print(m, GGG)
+            DataWrite(File2, GGG)
         Catch ex As Exception
             MsgBox(ex.Message)
             Exit Sub
-        Finally
-            FileClose(m)
         End Try
 
         Try
-            If Kesu.Length > 9 AndAlso Kesu(9) <> "" Then
-                If My.Computer.FileSystem.FileExists(Dir + "\ItemsImage\" + Kesu(0) + Kesu(9)) Then
-                    My.Computer.FileSystem.DeleteFile(Dir + "\ItemsImage\" + Kesu(0) + Kesu(9), Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.SendToRecycleBin, Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing)
-                End If
+            If Seihin.Length > 9 Then
+                GazouSakujo("\ItemsImage\", Seihin(0), Seihin(9))
             End If
         Catch ex As Exception
             MsgBox(ex.Message)

@@ -96,19 +96,6 @@ Partial Module Module1
 
     '--- File6 ---------------------------------------------------------------------------------
 
-    ''' <summary>Writes the records back to File6, a line each.</summary>
-    Private Sub JikaGenWrite(ByVal lines As List(Of String))
-        Dim n As Integer = FreeFile()
-        Try
-            FileOpen(n, File6, OpenMode.Output)
-            For Each line As String In lines
-                PrintLine(n, line)
-            Next
-        Finally
-            FileClose(n)
-        End Try
-    End Sub
-
     ''' <summary>The recipe (field 5) of the home-made record id, "" when there is none.</summary>
     Private Function JikaGenRecipe(ByVal id As String, ByVal lines As List(Of String)) As String
         For Each line As String In lines
@@ -182,7 +169,7 @@ Partial Module Module1
                         lines(r) = Join(f, ",")
                     End If
                 Next
-                JikaGenWrite(lines)
+                DataWrite(File6, lines)
             Loop
         Catch ex As Exception
             MsgBox(ex.Message)
@@ -199,37 +186,26 @@ Partial Module Module1
     Public Sub JikaGenSakujo(ByVal id As String)
         Try
             Dim lines As List(Of String) = DataLines(File6)
-            Dim rec() As String = Nothing
-            For Each line As String In lines
-                If Split(line, ",")(0) = id Then
-                    rec = Split(line, ",")
-                    Exit For
-                End If
-            Next
-            If id = "" Or rec Is Nothing Then
+            Dim Kesu As List(Of String()) = SakujoWake(lines, id)
+            If id = "" Or Kesu.Count = 0 Then
                 MsgBox("削除する自家製原材料が登録されていません。", MsgBoxStyle.Information, "お知らせ")
                 Exit Sub
             End If
+            Dim rec() As String = Kesu(0)
 
             If MsgBox("「" & rec(1) & "」を削除してもよろしいですか？", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "削除の確認") <> MsgBoxResult.Yes Then
                 Exit Sub
             End If
 
-            lines.RemoveAll(Function(l) Split(l, ",")(0) = id)
-            JikaGenWrite(lines)
+            DataWrite(File6, lines)
 
             ' The image is the ID followed by the extension in field 9.
-            If rec.Length > 9 AndAlso rec(9) <> "" AndAlso My.Computer.FileSystem.FileExists(Dir & "\IngImage\" & id & rec(9)) Then
-                My.Computer.FileSystem.DeleteFile(Dir & "\IngImage\" & id & rec(9), FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin, FileIO.UICancelOption.DoNothing)
+            If rec.Length > 9 Then
+                GazouSakujo("\IngImage\", id, rec(9))
             End If
 
             Genzairyo_Load()
-            If Form3.Visible = True Then
-                Form3.Shokika()
-            End If
-            If Form7.Visible = True Then
-                Form7.Shokika()
-            End If
+            Seihin_Shokika()
 
             ' The editor showing the deleted ingredient has nothing left to save.
             If Form13.Visible And Form13.TextBox21.Text = id Then

@@ -16,60 +16,29 @@ Partial Module Module1
                 Exit Sub
             End If
 
-            Dim Nokori As String = ""
-            Dim Atta As Boolean = False
-            Dim PkgName1 As String = ""
-            Dim Gazou As String = ""
-            Dim n As Integer = FreeFile()
-            Try
-                FileOpen(n, File12, OpenMode.Input)
-                Do Until EOF(n)
-                    Dim StrBuff As String = LineInput(n)
-                    Dim a() As String = Split(StrBuff, ",")
-                    If a(0) = id Then
-                        Atta = True
-                        PkgName1 = a(1)
-                        If a(10) <> "" Then Gazou = Dir & "\PkgImage\" & a(0) & a(10)
-                    Else
-                        Nokori = Nokori & StrBuff & vbCrLf
-                    End If
-                Loop
-            Finally
-                FileClose(n)
-            End Try
+            Dim Nokori As List(Of String) = SakujoLines(File12)
+            Dim Kesu As List(Of String()) = SakujoWake(Nokori, id)
+            Dim GazouExt As String = ""
+            For Each a() As String In Kesu
+                If a(10) <> "" Then GazouExt = a(10)
+            Next
 
-            If Atta = False Then
+            If Kesu.Count = 0 Then
                 MsgBox("削除する包材等が見つかりません。", MsgBoxStyle.Information, "お知らせ")
                 Exit Sub
             End If
 
-            If MsgBox("「" & PkgName1 & "」を削除してもよろしいですか？", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "削除の確認") <> MsgBoxResult.Yes Then
+            If MsgBox("「" & Kesu.Last()(1) & "」を削除してもよろしいですか？", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "削除の確認") <> MsgBoxResult.Yes Then
                 Exit Sub
             End If
 
-            n = FreeFile()
-            Try
-                FileOpen(n, File12, OpenMode.Output)
-                Print(n, Nokori)
-            Finally
-                FileClose(n)
-            End Try
-
-            If Gazou <> "" AndAlso My.Computer.FileSystem.FileExists(Gazou) Then
-                My.Computer.FileSystem.DeleteFile(Gazou, FileIO.UIOption.OnlyErrorDialogs,
-                                                  FileIO.RecycleOption.SendToRecycleBin,
-                                                  FileIO.UICancelOption.DoNothing)
-            End If
+            DataWrite(File12, Nokori)
+            GazouSakujo("\PkgImage\", id, GazouExt)
 
             MsgBox("削除しました。", MsgBoxStyle.Information, "お知らせ")
 
             Houzaitou_Load()
-            If Form3.Visible = True Then
-                Form3.Shokika()
-            End If
-            If Form7.Visible = True Then
-                Form7.Shokika()
-            End If
+            Seihin_Shokika()
             ' The editor showing the deleted item has nothing left to save.
             If Form27.Visible = True AndAlso Form27.TextBox11.Text = id Then
                 Form27.Close()
