@@ -244,7 +244,7 @@ Public Class Form26
                       TextBox7.Text & "," & TextBox8.Text & "," & TextBox9.Text & "," & Tax2 & "," & TaxAdd &
                       "," & "," & "," & "," & "," & "," & "," & ",削除厳禁")
             FileClose(3)
-            TextBox7.Text = Replace(TextBox7.Text, "<br>", vbCrLf)
+            TextBox3.Text = Replace(TextBox3.Text, "<br>", vbCrLf)
             ' The hidden TextBox7 to TextBox9 are filled only when a picture was picked, so they
             ' act as the "has picture" flag.
             If TextBox7.Text <> "" And TextBox8.Text <> "" And TextBox9.Text <> "" Then
