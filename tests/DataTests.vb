@@ -154,6 +154,12 @@ Public Class DataTests
             Assert.Contains(ProName & "9.9", Run(Function() note.Label1.Text))
             Run(Sub() note.Button2.PerformClick())
             Assert.True(Eventually(Function() window.IsDisposed))
+
+            Update_Xml_Url = "http://127.0.0.1:8934/gkj/update.xml"
+            ClickMenu("バージョン更新ToolStripMenuItem")
+            window = CType(WaitForm(Function(x) TypeOf x Is Form23 AndAlso Not x Is window), Form23)
+            Assert.StartsWith("最新のバージョンを確認できませんでした。", Run(Function() window.Label3.Text))
+            Assert.False(Run(Function() window.Button1.Enabled))
         Finally
             Update_Xml_Url = before
             server.Kill()
@@ -184,6 +190,18 @@ Public Class DataTests
         Assert.Equal({"J1,カスタード" & JikaAddWord & "▼"}, Run(Function() App.Form17.ListBox1.Items.Cast(Of String).ToArray()))
         Run(Sub() App.Form17.ListBox1.SelectedIndex = 0)
         Assert.Equal("J1,カスタード" & JikaAddWord, Run(Function() App.Form1.ListBox2.SelectedItem))
+    End Sub
+
+    <Fact>
+    Public Sub ChecksForDeletedIngredientsSaySoWhenNoneIsUsed()
+        WriteData(Module1.File, Flour)
+        WriteData(File6, HomeMade("J1", "練り生地", "1#強力粉#100######"))
+        WriteData(File2, Bread)
+        OpenMain()
+        ClickMenu("削除原材料使用製品ToolStripMenuItem")
+        Assert.Equal("削除された原材料・自家製原材料を使用している製品はありません。", Answer())
+        ClickMenu("削除原材料使用自家原ToolStripMenuItem")
+        Assert.Equal("削除された原材料・自家製原材料を使用している自家製原材料はありません。", Answer())
     End Sub
 
     ''' <summary>Clicks an item of Form1's menu bar, found by its name at any depth.</summary>
