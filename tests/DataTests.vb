@@ -76,6 +76,8 @@ Public Class DataTests
     <Fact>
     Public Sub RestoreBringsBackTheDataAsBackedUp()
         WriteData(File2, Bread)
+        Config1 = "税込み"
+        ConfigData_Write()
         If Directory.Exists(BackUpDir) Then Directory.Delete(BackUpDir, True)
         OpenMain()
         ClickMenu("登録データをバックアップToolStripMenuItem")
@@ -83,12 +85,15 @@ Public Class DataTests
         Assert.Contains("作成しました", Answer())
 
         WriteData(File2, Product("2", "あんパン", "アンパン", "1#強力粉#100#生地#####", ""))
+        Config1 = "税抜き"
+        ConfigData_Write()
         ClickMenu("バックアップデータに復元ToolStripMenuItem")
         Answer(DialogResult.Yes)
         Answer(DialogResult.Yes)
         Assert.Contains("復元を完了しました", Answer())
         Assert.Equal({Bread}, ReadData(File2))
         Assert.Equal({"1,食パン"}, Run(Function() App.Form1.ListBox1.Items.Cast(Of String).ToArray()))
+        Assert.Equal("税込み", Config1)
     End Sub
 
     <Fact>
