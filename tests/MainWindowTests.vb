@@ -196,4 +196,25 @@ Public Class MainWindowTests
         Assert.Contains("<TD>包材等価格</TD><TD>計算不可(税抜き)/1個<br>計算不可(税込み)/1個</TD>", text)
     End Sub
 
+    <Fact>
+    Public Sub DeletingFromTheMainListsMenusRemovesTheProductAndTheRawMaterial()
+        OpenWith("page1,page1,")
+        Run(Sub() App.Form1.ListBox1.SelectedItem = "1,あんパン")
+        Click("削除ToolStripMenuItem", Sub()
+                                         Answer(DialogResult.Yes)
+                                         Answer()
+                                     End Sub)
+        Run(Sub() App.Form1.ListBox2.SelectedItem = "J1,カスタード" & JikaAddWord)
+        Click("削除ToolStripMenuItem1", Sub() Assert.Contains("自家製原材料の削除", Answer()))
+        Run(Sub() App.Form1.ListBox2.SelectedItem = "3,食塩")
+        Click("削除ToolStripMenuItem1", Sub()
+                                          Answer(DialogResult.Yes)
+                                          Answer()
+                                      End Sub)
+        Assert.Empty(ReadData(File2))
+        Assert.Equal({Flour, Sugar}, ReadData(Module1.File))
+        Assert.Empty(Run(Function() App.Form1.ListBox1.Items.Cast(Of String).ToArray()))
+        Assert.DoesNotContain("3,食塩", Run(Function() App.Form1.ListBox2.Items.Cast(Of String).ToArray()))
+    End Sub
+
 End Class
