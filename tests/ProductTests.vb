@@ -77,14 +77,18 @@ Public Class ProductTests
     <Fact>
     Public Sub RegisteringAProductWritesItsRecordAndSelectsIt()
         FillForm3("メロンパン")
-        Post(Sub() App.Form3.Button1.PerformClick())
+        ' Form3 says 登録しました。 before it closes File2 and selects the product: wait for the click to end.
+        Dim done As New Threading.ManualResetEventSlim()
+        Post(Sub()
+                 Try
+                     App.Form3.Button1.PerformClick()
+                 Finally
+                     done.Set()
+                 End Try
+             End Sub)
         Assert.Equal("登録しました。", Answer())
+        Assert.True(done.Wait(30000))
         Dim selected = Run(Function() App.Form1.ListBox1.SelectedItem)
-        ' Form3 says 登録しました。 before its Finally closes File2: wait for the line to be written.
-        Dim until = DateTime.Now.AddSeconds(10)
-        Do While ReadData(File2).Length = 0 AndAlso DateTime.Now < until
-            Threading.Thread.Sleep(100)
-        Loop
         Dim rec = Split(ReadData(File2).Single(), ",")
         Assert.Equal(28, rec.Length)
         Assert.Equal({"1", "メロンパン", "1#強力粉#100######<>2#上白糖#20######", "60", "J1#カスタード#30#60#####", "150", "菓子パン", "H1#パン袋#1######", "削除厳禁"},
