@@ -121,11 +121,13 @@ Partial Public Class Form1
 
     ''' <summary>
     ''' True when a recipe ("&lt;&gt;" between entries, "#" between ID, name, amounts) has an entry whose ID
-    ''' and name match no record: the rule of the pages, where such an entry shows as deleted.
+    ''' and name match no record: the rule of the pages, where such an entry shows as deleted and an
+    ''' empty entry is skipped.
     ''' </summary>
     Private Function Deled_Check_Names_Deleted(ByVal Haigo As String, ByVal IngKeys As List(Of String)) As Boolean
         If Haigo = "" Then Return False
         For Each Entry As String In Split(Haigo, "<>")
+            If Entry = "" Then Continue For
             Dim Parts() As String = Split(Entry, "#")
             Dim Name As String = ""
             If Parts.Length > 1 Then Name = Parts(1)

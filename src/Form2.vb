@@ -132,6 +132,7 @@ Loop1:
             Genzairyo_Load()
             Form1.ListBox2.SelectedItem = ID & "," & TextBox1.Text
             Seihin_Shokika()
+            JikaGen_Shokika()
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try

@@ -138,6 +138,7 @@ Public Class Form5
             Genzairyo_Load()
             Form1.ListBox2.SelectedItem = TextBox20.Text & "," & TextBox1.Text
             Seihin_Shokika()
+            JikaGen_Shokika()
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try

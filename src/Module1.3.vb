@@ -6,7 +6,7 @@ Partial Module Module1
     ''' <summary>
     ''' Deletes the raw material whose field 0 is id from File, after a Yes to the confirmation, and
     ''' sends its image (Dir\IngImage\ID and field 9) to the recycle bin; then reloads Form1's list and
-    ''' refreshes the product forms (Form3, Form7) that are open.
+    ''' refreshes the product and home-made ingredient forms (Form3, Form7, Form12, Form13) that are open.
     ''' Recipes that use it keep their entries, which then show as deleted.
     ''' </summary>
     Public Sub GenSakujo(ByVal id As String)
@@ -39,6 +39,7 @@ Partial Module Module1
 
             Genzairyo_Load()
             Seihin_Shokika()
+            JikaGen_Shokika()
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try

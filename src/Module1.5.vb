@@ -180,7 +180,7 @@ Partial Module Module1
 
     ''' <summary>
     ''' Deletes the home-made ingredient id after asking: its record in File6 and its image, then
-    ''' reloads Form1's list and the rows of an open Form3/Form7. Recipes that use it keep their
+    ''' reloads Form1's list and the rows of an open Form3/Form7/Form12/Form13. Recipes that use it keep their
     ''' entry, which then shows as deleted.
     ''' </summary>
     Public Sub JikaGenSakujo(ByVal id As String)
@@ -206,6 +206,7 @@ Partial Module Module1
 
             Genzairyo_Load()
             Seihin_Shokika()
+            JikaGen_Shokika()
 
             ' The editor showing the deleted ingredient has nothing left to save.
             If Form13.Visible And Form13.TextBox21.Text = id Then

@@ -99,6 +99,16 @@ Partial Module Module1
         End If
     End Sub
 
+    ''' <summary>Refreshes the ingredient pickers of the home-made ingredient forms (Form12, Form13) that are open.</summary>
+    Public Sub JikaGen_Shokika()
+        If Form12.Visible = True Then
+            Form12.Shokika()
+        End If
+        If Form13.Visible = True Then
+            Form13.Shokika()
+        End If
+    End Sub
+
     '--- Deletion ------------------------------------------------------------------------------
 
     ''' <summary>Every line of dataFile as LineInput reads it, empty ones too.</summary>

@@ -198,30 +198,33 @@ Public Class DataTests
     End Sub
 
     <Fact>
-    Public Sub ChecksForDeletedIngredientsSaySoWhenNoneIsUsed()
+    Public Sub ChecksForDeletedIngredientsSkipEmptyRecipeEntriesAndSaySoUntilOneIsDeleted()
+        ' A recipe whose first row was left empty begins with an empty entry.
         WriteData(Module1.File, Flour)
-        WriteData(File6, HomeMade("J1", "練り生地", "1#強力粉#100######"))
-        WriteData(File2, Bread)
+        WriteData(File6, HomeMade("J1", "練り生地", "<>1#強力粉#100######"))
+        WriteData(File2, Product("1", "食パン", "ショクパン", "<>1#強力粉#100#生地#####", ""))
         OpenMain()
         ClickMenu("削除原材料使用製品ToolStripMenuItem")
         Assert.Equal("削除された原材料・自家製原材料を使用している製品はありません。", Answer())
         ClickMenu("削除原材料使用自家原ToolStripMenuItem")
         Assert.Equal("削除された原材料・自家製原材料を使用している自家製原材料はありません。", Answer())
+
+        Run(Sub() App.Form1.ListBox2.SelectedItem = "1,強力粉")
+        ClickMenu("削除ToolStripMenuItem1")
+        Answer(DialogResult.Yes)
+        Assert.Equal("削除しました。", Answer())
+        ClickMenu("削除原材料使用製品ToolStripMenuItem")
+        WaitForm(Function(x) TypeOf x Is Form16)
+        Assert.Equal({"1,食パン▼"}, Run(Function() App.Form16.ListBox1.Items.Cast(Of String).ToArray()))
+        ClickMenu("削除原材料使用自家原ToolStripMenuItem")
+        WaitForm(Function(x) TypeOf x Is Form17)
+        Assert.Equal({"J1,練り生地" & JikaAddWord & "▼"}, Run(Function() App.Form17.ListBox1.Items.Cast(Of String).ToArray()))
     End Sub
 
-    ''' <summary>Clicks an item of Form1's menu bar, found by its name at any depth.</summary>
+    ''' <summary>Clicks one of Form1's menu items (they are Private), of the menu bar or a list's menu, as a user would.</summary>
     Private Shared Sub ClickMenu(ByVal name As String)
-        Post(Sub() MenuItem(CType(App.Form1.Controls.Find("MenuStrip1", True)(0), MenuStrip).Items, name).PerformClick())
+        Post(Sub() CType(GetType(Form1).GetProperty(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(App.Form1), ToolStripMenuItem).PerformClick())
     End Sub
-
-    Private Shared Function MenuItem(ByVal items As ToolStripItemCollection, ByVal name As String) As ToolStripMenuItem
-        For Each it In items.OfType(Of ToolStripMenuItem)()
-            If it.Name = name Then Return it
-            Dim found = MenuItem(it.DropDownItems, name)
-            If found IsNot Nothing Then Return found
-        Next
-        Return Nothing
-    End Function
 
     ''' <summary>Types a path into the open file dialog's file-name box and presses Save or Open.</summary>
     Private Shared Sub ChooseFile(ByVal path As String)

@@ -188,4 +188,35 @@ Public Class HomeMadeTests
         Assert.Equal("", Run(Function() App.Form13.ComboBox6.Text & App.Form13.ComboBox8.Text))
     End Sub
 
+    <Fact>
+    Public Sub OpenFormsOfferARawMaterialOnceRegisteredAndNoLongerOnceDeleted()
+        WriteData(File6, Jika("J1", "カスタード", Part("1", "強力粉", "100")))
+        OpenForm13("J1,カスタード" & JikaAddWord)
+        Run(Sub()
+                Menu("自家製原材料の登録ToolStripMenuItem")
+                Menu("原材料の登録ToolStripMenuItem")
+                App.Form2.TextBox1.Text = "米粉"
+                App.Form2.ComboBox1.Text = "粉類"
+                App.Form2.TextBox2.Text = "300"
+                App.Form2.TextBox3.Text = "1000"
+            End Sub)
+        Post(Sub() App.Form2.Button1.PerformClick())
+        Assert.Equal("登録しました。", Answer())
+        Dim item = Run(Function() CStr(App.Form1.ListBox2.SelectedItem))
+        Assert.Equal({True, True, True, True}, Offered(item))
+
+        Post(Sub() Menu("削除ToolStripMenuItem1"))
+        Answer(DialogResult.Yes)
+        Assert.Equal("削除しました。", Answer())
+        Assert.Equal({False, False, False, False}, Offered(item))
+    End Sub
+
+    ''' <summary>Whether Form12's and Form13's first drop-down and first category tree each hold the item.</summary>
+    Private Shared Function Offered(ByVal item As String) As Boolean()
+        Return Run(Function() {CType(App.Form12, Form), App.Form13}.SelectMany(
+            Function(f) {CType(f.Controls.Find("ComboBox1", True)(0), ComboBox).Items.Contains(item),
+                         CType(f.Controls.Find("TreeView1", True)(0), TreeView).Nodes.Cast(Of TreeNode).Any(
+                             Function(n) n.Nodes.Cast(Of TreeNode).Any(Function(c) c.Text = item))}).ToArray())
+    End Function
+
 End Class
