@@ -223,7 +223,7 @@ Public Class DataTests
 
     ''' <summary>Clicks one of Form1's menu items (they are Private), of the menu bar or a list's menu, as a user would.</summary>
     Private Shared Sub ClickMenu(ByVal name As String)
-        Post(Sub() CType(GetType(Form1).GetProperty(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(App.Form1), ToolStripMenuItem).PerformClick())
+        Post(Sub() Form1Menu(name).PerformClick())
     End Sub
 
     ''' <summary>Types a path into the open file dialog's file-name box and presses Save or Open.</summary>

@@ -36,7 +36,7 @@ Public Class HomeMadeTests
 
     ''' <summary>Clicks one of Form1's menu items (they are Private) as a user would.</summary>
     Private Shared Sub Menu(ByVal name As String)
-        CType(GetType(Form1).GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(App.Form1), ToolStripMenuItem).PerformClick()
+        Form1Menu(name).PerformClick()
     End Sub
 
     ''' <summary>File6's records, read on the program's thread once the click that wrote them has ended.</summary>

@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 ''' <summary>The main window's pages, lists and CSV files, and the cost calculation they rest on.</summary>
 <Collection("UI")>
 Public Class MainWindowTests
@@ -55,7 +53,7 @@ Public Class MainWindowTests
         Dim done As New Threading.ManualResetEventSlim()
         Post(Sub()
                  Try
-                     CType(GetType(Form1).GetProperty(item, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(App.Form1), ToolStripMenuItem).PerformClick()
+                     Form1Menu(item).PerformClick()
                  Finally
                      done.Set()
                  End Try

@@ -33,7 +33,7 @@ Public Class PackagingTests
 
     ''' <summary>Clicks a menu item of Form1 by its name, as the user picks it from the menu.</summary>
     Private Sub Menu(ByVal item As String, Optional ByVal wait As Boolean = True)
-        Dim click As Action = Sub() CType(GetType(Form1).GetProperty(item, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(App.Form1), ToolStripMenuItem).PerformClick()
+        Dim click As Action = Sub() Form1Menu(item).PerformClick()
         If wait Then Run(click) Else Post(click)
     End Sub
 

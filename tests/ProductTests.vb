@@ -38,7 +38,7 @@ Public Class ProductTests
 
     ''' <summary>Clicks a menu item of Form1 (its fields are Private) as a user does.</summary>
     Private Shared Sub ClickMenu(ByVal name As String)
-        CType(GetType(Form1).GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(App.Form1), ToolStripItem).PerformClick()
+        Form1Menu(name).PerformClick()
     End Sub
 
     ''' <summary>Selects product 2 in Form1 and opens it in Form7 through the menu 製品の修正・削除.</summary>

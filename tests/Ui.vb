@@ -70,6 +70,11 @@ Friend Module Ui
         Return d.FullName
     End Function
 
+    ''' <summary>One of Form1's menu items by its name (its fields are Private), for a test to click as a user does.</summary>
+    Public Function Form1Menu(ByVal name As String) As ToolStripItem
+        Return CType(GetType(Form1).GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(App.Form1), ToolStripItem)
+    End Function
+
     ''' <summary>Runs an action on the UI thread and waits for it.</summary>
     Public Sub Run(ByVal action As Action)
         EnsureStarted()
