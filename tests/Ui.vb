@@ -44,7 +44,7 @@ Friend Module Ui
 
     ''' <summary>
     ''' Starts the licence server's stand-in on 127.0.0.1 with a release folder, unless one answers on
-    ''' that port already; it ends with the test run.
+    ''' that port already; it ends when the tests' AppDomain is unloaded or the process exits.
     ''' </summary>
     Public Function StartServer(ByVal port As Integer, ByVal release As String) As Process
         Try
@@ -58,7 +58,10 @@ Friend Module Ui
             .UseShellExecute = False, .RedirectStandardOutput = True}
         Dim p = Process.Start(psi)
         p.StandardOutput.ReadLine()
-        AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() If Not p.HasExited Then p.Kill()
+        ' xunit runs the tests in an AppDomain of their own, which Mono unloads at the end without a ProcessExit there.
+        Dim endServer As EventHandler = Sub() If Not p.HasExited Then p.Kill()
+        AddHandler AppDomain.CurrentDomain.ProcessExit, endServer
+        AddHandler AppDomain.CurrentDomain.DomainUnload, endServer
         Return p
     End Function
 
