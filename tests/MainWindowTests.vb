@@ -50,14 +50,7 @@ Public Class MainWindowTests
     ''' steps given, and waits until the click has been handled.
     ''' </summary>
     Private Shared Sub Click(ByVal item As String, ParamArray steps() As Action)
-        Dim done As New Threading.ManualResetEventSlim()
-        Post(Sub()
-                 Try
-                     Form1Menu(item).PerformClick()
-                 Finally
-                     done.Set()
-                 End Try
-             End Sub)
+        Dim done = Post(Sub() Form1Menu(item).PerformClick())
         For Each s In steps
             s()
         Next

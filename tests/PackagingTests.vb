@@ -27,15 +27,7 @@ Public Class PackagingTests
                 App.Form26.TextBox5.Text = count
                 App.Form26.ComboBox1.Text = "袋"
             End Sub)
-        Dim done As New Threading.ManualResetEventSlim()
-        clicked = done
-        Post(Sub()
-                 Try
-                     App.Form26.Button1.PerformClick()
-                 Finally
-                     done.Set()
-                 End Try
-             End Sub)
+        clicked = Post(Sub() App.Form26.Button1.PerformClick())
     End Sub
 
     Private Function Items() As String()

@@ -78,14 +78,7 @@ Public Class ProductTests
     Public Sub RegisteringAProductWritesItsRecordAndSelectsIt()
         FillForm3("メロンパン")
         ' Form3 says 登録しました。 before it closes File2 and selects the product: wait for the click to end.
-        Dim done As New Threading.ManualResetEventSlim()
-        Post(Sub()
-                 Try
-                     App.Form3.Button1.PerformClick()
-                 Finally
-                     done.Set()
-                 End Try
-             End Sub)
+        Dim done = Post(Sub() App.Form3.Button1.PerformClick())
         Assert.Equal("登録しました。", Answer())
         Assert.True(done.Wait(30000))
         Dim selected = Run(Function() App.Form1.ListBox1.SelectedItem)

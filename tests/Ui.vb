@@ -89,11 +89,19 @@ Friend Module Ui
         Return CType(marshal.Invoke(f), T)
     End Function
 
-    ''' <summary>Starts an action on the UI thread without waiting: for one that opens a modal window.</summary>
-    Public Sub Post(ByVal action As Action)
+    ''' <summary>Starts an action on the UI thread without waiting: for one that opens a modal window. The event it returns is set once the action has ended.</summary>
+    Public Function Post(ByVal action As Action) As ManualResetEventSlim
         EnsureStarted()
-        marshal.BeginInvoke(action)
-    End Sub
+        Dim done As New ManualResetEventSlim()
+        marshal.BeginInvoke(Sub()
+                                Try
+                                    action()
+                                Finally
+                                    done.Set()
+                                End Try
+                            End Sub)
+        Return done
+    End Function
 
     ''' <summary>Waits for an open form that fits, up to the timeout.</summary>
     Public Function WaitForm(ByVal fits As Func(Of Form, Boolean), Optional ByVal seconds As Integer = 20) As Form
