@@ -98,8 +98,11 @@ Partial Public Class Form1
                                 If Array(9) <> "" And My.Computer.FileSystem.FileExists(Dir & "\IngImage\" & Array(0) & Array(9)) Then
                                     Dim fsBmp As System.IO.FileStream = _
           New System.IO.FileStream(Dir & "\IngImage\" & Array(0) & Array(9), IO.FileMode.Open)
-                                    Form5.PictureBox1.Image = System.Drawing.Image.FromStream(fsBmp)
-                                    fsBmp.Close()
+                                    Try
+                                        Form5.PictureBox1.Image = System.Drawing.Image.FromStream(fsBmp)
+                                    Finally
+                                        fsBmp.Close()
+                                    End Try
 
                                 End If
 
