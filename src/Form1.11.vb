@@ -688,9 +688,12 @@ Partial Public Class Form1
                                 ' exists; otherwise the picture stays empty without an error.
                                 If field(9) <> "" And My.Computer.FileSystem.FileExists(Dir & "\IngImage\" & field(0) & field(9)) Then
 
-                                    Dim IsStream As New FileStream(Dir & "\IngImage\" & field(0) & field(9), FileMode.Open)
-                                    Form13.PictureBox1.Image = Image.FromStream(IsStream)
-                                    IsStream.Close()
+                                    Using IsStream As New FileStream(Dir & "\IngImage\" & field(0) & field(9), FileMode.Open)
+                                        Using tmpImage As Image = Image.FromStream(IsStream)
+                                            Form13.PictureBox1.Image = New Bitmap(tmpImage)
+                                        End Using
+                                        IsStream.Close()
+                                    End Using
                                     Exit For
 
                                 End If
