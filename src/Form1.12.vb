@@ -79,6 +79,7 @@ Partial Public Class Form1
             End If
         Catch ex As Exception
             Me.Enabled = True
+            Form24.Close()
             MsgBox(ex.Message)
             ToolStripProgressBar1.Visible = False
             ToolStripStatusLabel1.Text = ""
@@ -230,6 +231,7 @@ Partial Public Class Form1
             End If
         Catch ex As Exception
             Me.Enabled = True
+            Form24.Close()
             MsgBox(ex.Message)
             ToolStripProgressBar1.Visible = False
             ToolStripStatusLabel1.Text = ""
