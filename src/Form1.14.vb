@@ -409,18 +409,18 @@ Partial Public Class Form1
 
                                 Form27.ComboBox1.Text = FStext(7)
 
-                                ' On the edit form an empty rate shows as 10%, while the display
+                                ' On the edit form an empty rate shows as 8%, as the display
                                 ' page reads the same empty field as 0.08.
-                                If FStext(12) = "0.1" Or FStext(12) = "" Then
+                                If FStext(12) = "0.1" Then
                                     Form27.ComboBox2.Text = "10%"
-                                ElseIf FStext(12) = "0.08" Then
+                                ElseIf FStext(12) = "0.08" Or FStext(12) = "" Then
                                     Form27.ComboBox2.Text = "8%"
                                 End If
 
                                 If Not FStext(10) = "" And My.Computer.FileSystem.FileExists(Dir & "\PkgImage\" & FStext(0) & FStext(10)) Then
-                                    Dim FileStrm As New System.IO.FileStream(Dir & "\PkgImage\" & FStext(0) & FStext(10), IO.FileMode.Open)
-                                    Form27.PictureBox1.Image = System.Drawing.Image.FromStream(FileStrm)
-                                    FileStrm.Close()
+                                    Using FileStrm As New System.IO.FileStream(Dir & "\PkgImage\" & FStext(0) & FStext(10), IO.FileMode.Open)
+                                        Form27.PictureBox1.Image = System.Drawing.Image.FromStream(FileStrm)
+                                    End Using
                                 End If
                             End If
                         Loop
