@@ -212,6 +212,8 @@ Partial Public Class Form1
                 WebBrowser1.Navigate(File5)
             Catch ex As Exception
                 MsgBox(ex.Message)
+                ToolStripStatusLabel1.Text = ""
+                ToolStripProgressBar1.Visible = False
                 Exit Sub
             Finally
                 ' The Finally block releases file numbers 1 and 2 after success, after an error,
