@@ -385,6 +385,8 @@ Partial Public Class Form1
                     outStr = outStr & Flag4 & "," & output(1) & "," & output(2) & "," & output(13) & "," & output(24) & "," & Tax & "," & output(3) & "," & output(4) & "," & output(25) & "," & output(4) & "," & output(27) & "," & output(4) & "," & output(28) & "," & output(4) & "," & output(5) & "," & output(6) & "," & output(7) & "," & output(8) & "," & output(9) & "," & output(10) & "," & output(11) & "," & output(12) & "," & output(14) & "," & output(15) & "," & output(16) & "," & output(17) & "," & output(18) & "," & output(19) & "," & output(20) &
                         "," & output(21) & "," & output(22) & "," & output(23) & "," & vbNewLine
 
+                    ToolStripProgressBar1.PerformStep()
+
                 Next
 
                 Dim sj As Encoding = Encoding.GetEncoding("sjis")
