@@ -147,7 +147,7 @@ Partial Public Class Form1
                     ' empty last column. The header holds 38 named columns, and the row appended
                     ' below writes the same 38 values in the same order; adding or moving a column
                     ' means changing both.
-                    Dim CSVData As String = "通し番号,製品ID," & SeihinName & "名,分類,仕上り重量比(%),分割重量,製品重量(1個)(g),製品重量(包材等込み)(1個)(g)," & KeijouHouhou1 & "製品原価(1個)(円)," & KeijouHouhou2 & "製品原価(1個)(円)," & KeijouHouhou1 & "製品売価(1個)(円)," & KeijouHouhou2 & "製品売価(1個)(円)," & KeijouHouhou1 & "製品原価率(1個)(%)," & KeijouHouhou2 & "製品原価率(1個)(%)," & KeijouHouhou1 & "包材等価格(1個)(円)," & KeijouHouhou2 & "包材等価格(1個)(円)," & KeijouHouhou1 & "製品原価(包材等込み)(1個)(円)," & KeijouHouhou2 & "製品原価(包材等込み)(1個)(円)," & KeijouHouhou1 & "製品原価率(包材等込み)(1個)(円)," & KeijouHouhou2 & "製品原価率(包材等込み)(1個)(円),製品熱量(1個)(kcal),製品熱量(100g)(kcal),製品脂質(1個)(g),製品脂質(100g)(g),製品食物繊維総量(1個)(g),製品食物繊維総量(100g)(g),製品食塩相当量(1個)(g),製品食塩相当量(100g)(g),製品蛋白質(1個)(g),製品蛋白質(100g)(g),製品炭水化物(1個)(g),製品炭水化物(100g)(g),製品予備項目1(1個)(g),製品予備項目1(100g)(g),製品予備項目2(1個)(g),製品予備項目2(100g)(g),製品予備項目3(1個)(g),製品予備項目3(100g)(g)," & vbCrLf
+                    Dim CSVData As String = "通し番号,製品ID," & SeihinName & "名,分類,仕上り重量比(%),分割重量,製品重量(1個)(g),製品重量(包材等込み)(1個)(g)," & KeijouHouhou1 & "製品原価(1個)(円)," & KeijouHouhou2 & "製品原価(1個)(円)," & KeijouHouhou1 & "製品売価(1個)(円)," & KeijouHouhou2 & "製品売価(1個)(円)," & KeijouHouhou1 & "製品原価率(1個)(%)," & KeijouHouhou2 & "製品原価率(1個)(%)," & KeijouHouhou1 & "包材等価格(1個)(円)," & KeijouHouhou2 & "包材等価格(1個)(円)," & KeijouHouhou1 & "製品原価(包材等込み)(1個)(円)," & KeijouHouhou2 & "製品原価(包材等込み)(1個)(円)," & KeijouHouhou1 & "製品原価率(包材等込み)(1個)(%)," & KeijouHouhou2 & "製品原価率(包材等込み)(1個)(%),製品熱量(1個)(kcal),製品熱量(100g)(kcal),製品脂質(1個)(g),製品脂質(100g)(g),製品食物繊維総量(1個)(g),製品食物繊維総量(100g)(g),製品食塩相当量(1個)(g),製品食塩相当量(100g)(g),製品蛋白質(1個)(g),製品蛋白質(100g)(g),製品炭水化物(1個)(g),製品炭水化物(100g)(g),製品予備項目1(1個)(g),製品予備項目1(100g)(g),製品予備項目2(1個)(g),製品予備項目2(100g)(g),製品予備項目3(1個)(g),製品予備項目3(100g)(g)," & vbCrLf
 
 
                     ' The whole file is built in memory and written only after the loop, so an
@@ -634,12 +634,13 @@ Partial Public Class Form1
                     Dim enc As System.Text.Encoding =
                         System.Text.Encoding.GetEncoding("sjis")
                     'ファイルを書き込む
-                    Dim sr As New System.IO.StreamWriter(
+                    Using sr As New System.IO.StreamWriter(
                         SaveFileDialog1.FileName, False, enc)
 
-                    'ダブルクォーテーションもカンマも囲わない
-                    sr.Write(CSVData)
-                    sr.Close()
+                        'ダブルクォーテーションもカンマも囲わない
+                        sr.Write(CSVData)
+                        sr.Close()
+                    End Using
 
                     ToolStripProgressBar1.Visible = False
                     ToolStripStatusLabel1.Text = "処理が完了しました。"
