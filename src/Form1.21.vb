@@ -576,9 +576,9 @@ Partial Public Class Form1
                     Dim csvCode = System.Text.Encoding.GetEncoding("sjis")
                     ' False means an existing file at the chosen path is replaced, not appended
                     ' to. The dialog has already asked before overwriting.
-                    Dim sw As New StreamWriter(sfd.FileName, False, csvCode)
-                    sw.Write(Sent)
-                    sw.Close()
+                    Using sw As New StreamWriter(sfd.FileName, False, csvCode)
+                        sw.Write(Sent)
+                    End Using
 
                     'ToolStripProgressBar1を非表示にする
                     Me.ToolStripProgressBar1.Visible = False
