@@ -569,9 +569,10 @@ Partial Public Class Form1
                     ' memory. An error during the loop therefore leaves any existing file at this
                     ' path untouched. False overwrites rather than appends, and "sjis" selects the
                     ' Shift-JIS encoding.
-                    Dim sw As New StreamWriter(sfd.FileName, False, System.Text.Encoding.GetEncoding("sjis"))
-                    sw.Write(LB5)
-                    sw.Close()
+                    Using sw As New StreamWriter(sfd.FileName, False, System.Text.Encoding.GetEncoding("sjis"))
+                        sw.Write(LB5)
+                        sw.Close()
+                    End Using
 
                     ToolStripProgressBar1.Visible = False
                     ToolStripStatusLabel1.Text = "処理が完了しました。"
