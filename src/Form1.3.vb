@@ -495,14 +495,14 @@ Partial Public Class Form1
                                     ' after baking: 80 × 0.9 = 72. It is left empty whenever any
                                     ' row lacks a numeric quantity, because the raw total is then
                                     ' unknown.
-                                    juryo6 = Convert.ToDouble(System.Math.Round(CDec(total5 * (itemArray(16) / 100)), 2, MidpointRounding.AwayFromZero))
+                                    If itemArray(16) <> "" Then juryo6 = Convert.ToDouble(System.Math.Round(CDec(total5 * (itemArray(16) / 100)), 2, MidpointRounding.AwayFromZero))
                                 Else
                                     nyuryokuT3 = "-"
                                     juryo6 = ""
                                 End If
 
                                 Dim juryo7 As String = ""
-                                If itemArray(16) = 100 Or itemArray(16) = "" Then
+                                If itemArray(16) = "" OrElse itemArray(16) = 100 Then
                                     juryo7 = nyuryokuT3
                                 Else
                                     ' When the yield is not 100, the total cell shows raw weight ⇒
@@ -535,6 +535,7 @@ Partial Public Class Form1
                             ' rows replace the cost rows. From here on, KoumokuA holds the
                             ' per-piece table and NutritionCalo2 the per-100 g table.
                             If レシピ栄養内訳ToolStripMenuItem.Checked Or 食品表示ラベルToolStripMenuItem.Checked Then
+                                If itemArray(16) = "" Then itemArray(16) = "100"
                                 KoumokuA = ""
                                 NutritionCalo2 = ""
                                 KoumokuA = "<tr><th>材料名</th><th>熱量(kcal/1g)</th><th>" &
@@ -1272,6 +1273,7 @@ Partial Public Class Form1
 
                             ' Output mode recreates File4 on every selection. If no page menu item
                             ' below is checked, the file is left empty.
+                            FileClose(2)
                             FileOpen(2, File4, OpenMode.Output)
                             ' Only one page layout is written. Checks are tried in this order:
                             ' combined page, old format, cost breakdown, nutrition breakdown,
@@ -1611,7 +1613,7 @@ Partial Public Class Form1
                             ElseIf レシピ原価内訳栄養ToolStripMenuItem.Checked Then '（原価の内訳）
 
                                 PrintLine(2, "<html>")
-                                PrintLine(2, "<head")
+                                PrintLine(2, "<head>")
                                 PrintLine(2, "<meta http-equiv=" & ControlChars.Quote & " Content-Type" & ControlChars.Quote & " content=" & ControlChars.Quote & " text/html; charset=Shift_JIS" & ControlChars.Quote & ">")
                                 PrintLine(2, "<meta http-equiv=" & ControlChars.Quote & " Content-Style-Type" & ControlChars.Quote & " content=" & ControlChars.Quote & " text/css" & ControlChars.Quote & ">")
                                 PrintLine(2, "<meta http-equiv=" & ControlChars.Quote & " X-UA-Compatible" & ControlChars.Quote & " content=" & ControlChars.Quote & " IE=edge" & ControlChars.Quote & ">")
@@ -1654,7 +1656,7 @@ Partial Public Class Form1
                                 PrintLine(2, "</body></html>")
                             ElseIf レシピ栄養内訳ToolStripMenuItem.Checked Then '（栄養の内訳）
                                 PrintLine(2, "<html>")
-                                PrintLine(2, "<head")
+                                PrintLine(2, "<head>")
                                 PrintLine(2, "<meta http-equiv=" & ControlChars.Quote & " Content-Type" & ControlChars.Quote & " content=" & ControlChars.Quote & " text/html; charset=Shift_JIS" & ControlChars.Quote & ">")
                                 PrintLine(2, "<meta http-equiv=" & ControlChars.Quote & " Content-Style-Type" & ControlChars.Quote & " content=" & ControlChars.Quote & " text/css" & ControlChars.Quote & ">")
                                 PrintLine(2, "<meta http-equiv=" & ControlChars.Quote & " X-UA-Compatible" & ControlChars.Quote & " content=" & ControlChars.Quote & " IE=edge" & ControlChars.Quote & ">")
@@ -1704,7 +1706,7 @@ Partial Public Class Form1
 
                             ElseIf 食品表示ラベルToolStripMenuItem.Checked Then '（表示ラベル）
                                 PrintLine(2, "<html>")
-                                PrintLine(2, "<head")
+                                PrintLine(2, "<head>")
                                 PrintLine(2, "<meta http-equiv=" & ControlChars.Quote & " Content-Type" & ControlChars.Quote & " content=" & ControlChars.Quote & " text/html; charset=Shift_JIS" & ControlChars.Quote & ">")
                                 PrintLine(2, "<meta http-equiv=" & ControlChars.Quote & " Content-Style-Type" & ControlChars.Quote & " content=" & ControlChars.Quote & " text/css" & ControlChars.Quote & ">")
                                 PrintLine(2, "<meta http-equiv=" & ControlChars.Quote & " X-UA-Compatible" & ControlChars.Quote & " content=" & ControlChars.Quote & " IE=edge" & ControlChars.Quote & ">")
