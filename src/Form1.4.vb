@@ -436,8 +436,8 @@ Partial Public Class Form1
                 ToolStripProgressBar1.PerformStep()
                 ToolStripProgressBar1.PerformStep()
 
-                ' Homemade pages need File6. File is optional here, but if it is missing, s7 stays
-                ' empty and the trimming below throws.
+                ' Homemade pages need File6. File is optional here. If it is missing, s7 stays
+                ' empty and no raw lines are read.
                 If My.Computer.FileSystem.FileExists(File6) = True Then
                     Dim s7 As String = ""
 
@@ -451,14 +451,14 @@ Partial Public Class Form1
 
                     ' This drops everything from the last CRLF on, so Split gives no trailing
                     ' empty element for a file that ends in a line break. Text after the last CRLF
-                    ' is dropped too. If the text is empty or has no CRLF (for example File is
-                    ' missing and s7 is still ""), LastIndexOf returns -1 and Substring throws.
-                    ' That happens outside the inner Try, so the outermost Catch shows the message
-                    ' and the progress bar is left visible.
-                    s7 = s7.Substring(0, s7.LastIndexOf(vbCrLf))
+                    ' is dropped too. Text with no CRLF is kept whole, and empty text (for example
+                    ' File is missing and s7 is still "") gives no lines.
+                    If s7.LastIndexOf(vbCrLf) >= 0 Then
+                        s7 = s7.Substring(0, s7.LastIndexOf(vbCrLf))
+                    End If
                     ' Both files are held in memory so the nested recipe checks do not reopen them
                     ' at every level.
-                    Dim lines1() As String = Split(s7, vbCrLf)
+                    Dim lines1() As String = If(s7 = "", New String() {}, Split(s7, vbCrLf))
 
                     Dim s8 As String = ""
 
@@ -717,6 +717,7 @@ Partial Public Class Form1
                                     ' All nested counters are reset for each top-level entry. That
                                     ' way i4 only marks the entry whose own sub-tree has a missing
                                     ' component.
+                                    Tax1 = 0
                                     PreIngCheck = 0
                                     PreIngCheck_2 = 0
                                     PreIngCheck_3 = 0
@@ -756,9 +757,9 @@ Partial Public Class Form1
                                                 If ss1(30) = "" Then
                                                     ss1(30) = "0.08"
                                                 End If
-                                                ' Tax1 is declared outside the entry loop and is
-                                                ' only assigned on a raw match. The rate shown for
-                                                ' an entry is the one last assigned. A blank rate
+                                                ' Tax1 is reset for each entry and is only
+                                                ' assigned on a raw match. An entry without one
+                                                ' shows 0. A blank rate
                                                 ' field is read as 0.08, which shows as 8.
                                                 Tax1 = ss1(30) * 100
                                             End If
@@ -1858,7 +1859,7 @@ Partial Public Class Form1
                                 ElseIf 原価の内訳ToolStripMenuItem.Checked = True Then
 
                                     PrintLine(2, "<html>")
-                                    PrintLine(2, "<head")
+                                    PrintLine(2, "<head>")
                                     PrintLine(2, "<meta http-equiv=" + Chr(34) + "Content-Type" + Chr(34) + " content=" + Chr(34) + "text/html; charset=Shift_JIS" + Chr(34) + ">")
                                     PrintLine(2, "<meta http-equiv=" + Chr(34) + "Content-Style-Type" + Chr(34) + " content=" + Chr(34) + "text/css" + Chr(34) + ">")
                                     PrintLine(2, "<meta http-equiv=""X-UA-Compatible"" content=""IE=edge"">")
@@ -1923,7 +1924,7 @@ Partial Public Class Form1
 
                                 ElseIf 栄養の内訳ToolStripMenuItem.Checked = True Then
                                     PrintLine(2, "<html>")
-                                    PrintLine(2, "<head")
+                                    PrintLine(2, "<head>")
                                     PrintLine(2, "<meta http-equiv=" + Chr(34) + "Content-Type" + Chr(34) + " content=" + Chr(34) + "text/html; charset=Shift_JIS" + Chr(34) + ">")
                                     PrintLine(2, "<meta http-equiv=" + Chr(34) + "Content-Style-Type" + Chr(34) + " content=" + Chr(34) + "text/css" + Chr(34) + ">")
                                     PrintLine(2, "<meta http-equiv=""X-UA-Compatible"" content=""IE=edge"">")
@@ -2011,6 +2012,8 @@ Partial Public Class Form1
                     Finally
                         FileClose(1)
                         FileClose(2)
+                        FileClose(32)
+                        FileClose(33)
                         ' HaigoShow is cleared even after an exception, so the next selection
                         ' starts empty.
                         HaigoShow = ""
