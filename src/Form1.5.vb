@@ -218,7 +218,7 @@ Partial Public Class Form1
                     If ItemNo2 >= StrMushimeNo And ItemNo2 <= EndMushimeNo Then
                         ForMax = ForMax + 1
                     Else
-                        ForMax = 10
+                        ForMax = ForMax + 1
                     End If
 
                 Next
