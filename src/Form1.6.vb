@@ -257,7 +257,7 @@ Partial Public Class Form1
                         Dim TemplateT2 As String
                         TemplateT2 = ""
 
-                        If DArray9(18) = "" Then
+                        If DArray9(17) = "" Then
                             TemplateT2 = "未入力"
                         Else
                             If Convert.ToDouble(HaigoAll) <> "0" Then
@@ -314,6 +314,7 @@ Partial Public Class Form1
 
         Catch ex As Exception
             MsgBox(ex.Message)
+            FileClose(10)
         End Try
 
 
