@@ -1453,10 +1453,12 @@ Partial Public Class Form1
 
                         If cItem(9) <> "" And My.Computer.FileSystem.FileExists(Dir & "\ItemsImage\" & cItem(0) & cItem(9)) Then   '画像があれば…
                             'PictureBox1に画像を表示
-                            Dim fs1 As System.IO.FileStream =
+                            Using fs1 As System.IO.FileStream =
                           New System.IO.FileStream(Dir & "\ItemsImage\" & cItem(0) & cItem(9), System.IO.FileMode.Open)
-                            Form7.PictureBox1.Image = System.Drawing.Image.FromStream(fs1)
-                            fs1.Close()
+                                Using img1 As System.Drawing.Image = System.Drawing.Image.FromStream(fs1)
+                                    Form7.PictureBox1.Image = New System.Drawing.Bitmap(img1)
+                                End Using
+                            End Using
                         End If
 
                         ' Only the first line whose product number matches is used. Later lines
