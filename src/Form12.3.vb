@@ -15,10 +15,12 @@ Partial Public Class Form12
         Try
             ' FileMode.Open throws if the file has gone or is locked. The outer Catch reports it,
             ' and the image and info boxes are left unchanged.
-            Dim Istream As New System.IO.FileStream(OpenFileDialog1.FileName, IO.FileMode.Open)
+            Dim Istream As New System.IO.FileStream(OpenFileDialog1.FileName, IO.FileMode.Open, IO.FileAccess.Read)
             Try
                 'Stream を画像に変換する
-                PictureBox1.Image = System.Drawing.Image.FromStream(Istream)
+                Using loaded As System.Drawing.Image = System.Drawing.Image.FromStream(Istream)
+                    PictureBox1.Image = New System.Drawing.Bitmap(loaded)
+                End Using
             Catch ex As Exception
                 MsgBox(ex.Message)
                 Exit Sub
