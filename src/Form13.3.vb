@@ -27,13 +27,18 @@ Partial Public Class Form13
             ' FileMode.Open throws if the file is gone by now. The outer Catch shows that message,
             ' and no field changes.
             Dim fs As New System.IO.FileStream _
-                (OpenFileDialog1.FileName, IO.FileMode.Open)
+                (OpenFileDialog1.FileName, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.Read)
 
             Try
                 Try
                     ' A file that is not a readable image makes FromStream throw. The inner Catch
                     ' reports it and leaves the sub before any text field is touched.
-                    Me.PictureBox1.Image = System.Drawing.Image.FromStream(fs)
+                    Dim ms As New System.IO.MemoryStream()
+                    fs.CopyTo(ms)
+                    ms.Position = 0
+                    Dim oldImage As System.Drawing.Image = Me.PictureBox1.Image
+                    Me.PictureBox1.Image = System.Drawing.Image.FromStream(ms)
+                    If oldImage IsNot Nothing Then oldImage.Dispose()
                 Catch ex As Exception
                     MsgBox(ex.Message)
                     Exit Sub
@@ -76,7 +81,9 @@ Partial Public Class Form13
     ''' the fifteen combo boxes keep their values.
     ''' </summary>
     Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
+        Dim oldImage As System.Drawing.Image = PictureBox1.Image
         PictureBox1.Image = Nothing
+        If oldImage IsNot Nothing Then oldImage.Dispose()
         TextBox22.Text = ""
         TextBox23.Text = ""
         TextBox24.Text = ""
