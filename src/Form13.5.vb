@@ -266,9 +266,10 @@ Partial Public Class Form13
 
                     StrBuff = LineInput(1)
 
-                    ' Every line must have at least 18 comma-separated fields, or row(17) throws
-                    ' and the catch below ends the whole reload.
+                    ' Lines with fewer than 18 comma-separated fields are skipped, since row(17)
+                    ' is read below.
                     row = Split(StrBuff, ",")
+                    If row.Length < 18 Then Continue Do
 
                     ' Rows with a value in column 6 go to ListBox1, the rest to ListBox2, and
                     ' ListBox3 later takes ListBox1 first, so those rows lead every drop-down.
@@ -295,9 +296,10 @@ Partial Public Class Form13
                     StrBuff = LineInput(12)
 
                     row = Split(StrBuff, ",")
+                    If row.Length < 14 Then Continue Do
 
-                    ' This file keeps the same four-part layout from different columns and needs
-                    ' at least 14 fields per line.
+                    ' This file keeps the same four-part layout from different columns; lines
+                    ' with fewer than 14 fields are skipped, since row(13) is read.
                     If row(2) <> "" Then
                         ListBox1.Items.Add(row(2) + "," + row(0) + "," + row(1) + "," + row(13))
                     Else
