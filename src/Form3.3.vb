@@ -12,6 +12,7 @@ Partial Public Class Form3
             RadioButton1.TabStop = Nothing
             RadioButton2.TabStop = Nothing
 
+            ConfigData_Read()
             ' An empty Config1 counts as tax-excluded, and any other value except 税抜き shows
             ' tax-included.
             If Config1 = "税抜き" Or Config1 = "" Then
@@ -22,7 +23,6 @@ Partial Public Class Form3
             ' This must come after the If, because it copies the label text chosen there.
             Label8.Text = "販売価格" & Label35.Text
 
-            ConfigData_Read()
             Dim aa As String() = Split(Config4, "<>")
             '▼コードNo.生成表示用　分類名を全て付加
 
