@@ -12,9 +12,9 @@ Partial Public Class Form3
 
         Try
 
-            ' Label11 shows "(税抜き)" only when Config1 is exactly "税抜き". Every other value,
-            ' including empty, shows "(税込み)".
-            If Config1 = "税抜き" Then
+            ' Label11 shows "(税抜き)" when Config1 is "税抜き" or empty. Every other value
+            ' shows "(税込み)".
+            If Config1 = "税抜き" Or Config1 = "" Then
                 Label11.Text = "(税抜き)"
             Else
                 Label11.Text = "(税込み)"
