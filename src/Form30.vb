@@ -85,6 +85,7 @@ Partial Public Class Form30
             Dim httpReq As HttpWebRequest = CType(WebRequest.Create(ufile1), HttpWebRequest)
             ' Webサーバーからの応答を受信するためのHttpWebResponseを取得.
             Dim httpRes As HttpWebResponse = CType(httpReq.GetResponse(), HttpWebResponse)
+            httpRes.Close()
 
         Catch ex As Exception
             MsgBox(ex.Message)
