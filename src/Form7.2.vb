@@ -34,9 +34,16 @@ Partial Public Class Form7
         Try
             ' FileMode.Open throws if the picked file has since been removed or cannot be opened.
             ' That goes to the outer Catch before anything on the form has changed.
-            Dim fs = New System.IO.FileStream(OpenFileDialog1.FileName, FileMode.Open)
+            Dim fs = New System.IO.FileStream(OpenFileDialog1.FileName, FileMode.Open, FileAccess.Read)
             Try
-                PictureBox1.Image = Image.FromStream(fs)
+                ' The image keeps reading from its stream, so it is given an in-memory copy that
+                ' stays open for as long as the image lives.
+                Dim ms As New MemoryStream()
+                fs.CopyTo(ms)
+                ms.Position = 0
+                Dim oldImage = PictureBox1.Image
+                PictureBox1.Image = Image.FromStream(ms)
+                If oldImage IsNot Nothing Then oldImage.Dispose()
             Catch ex As Exception
                 MsgBox(ex.Message)
                 ' Exit Sub leaves the previous picture and all four photo fields as they were,
