@@ -12,9 +12,9 @@ Partial Public Class Form7
     ''' </summary>
     Private Sub Button38_Click(sender As Object, e As EventArgs) Handles Button38.Click
         Try
-            ' Only a Config1 of "税抜き" shows the tax-excluded mark. Any other value, empty
-            ' included, shows the tax-included mark.
-            If Config1 = "税抜き" Then
+            ' A Config1 of "税抜き", or an empty one, shows the tax-excluded mark, matching the
+            ' price conversion below. Any other value shows the tax-included mark.
+            If Config1 = "税抜き" Or Config1 = "" Then
                 Label35.Text = "(税抜き)"
             Else
                 Label35.Text = "(税込み)"
