@@ -1206,12 +1206,16 @@ BackStart:
                 ' value written in field 9. An existing file of that name is sent to the recycle
                 ' bin first, because CopyFile without the overwrite flag throws when the target
                 ' exists.
-                If My.Computer.FileSystem.FileExists(Dir & "\IngImage\" & Kizami1 & TextBox24.Text) Then '同じファイルが存在するなら一度消してから
-                    My.Computer.FileSystem.DeleteFile(Dir & "\IngImage\" & Kizami1 & TextBox24.Text, UIOption.OnlyErrorDialogs, RecycleOption.SendToRecycleBin, UICancelOption.DoNothing)
-                End If
                 ' The record line is already written at this point, so a failed copy shows its
-                ' message but the record stays.
-                My.Computer.FileSystem.CopyFile(TextBox21.Text, Dir & "\IngImage\" & Kizami1 & TextBox24.Text)
+                ' message but the record stays and the list is still refreshed below.
+                Try
+                    If My.Computer.FileSystem.FileExists(Dir & "\IngImage\" & Kizami1 & TextBox24.Text) Then '同じファイルが存在するなら一度消してから
+                        My.Computer.FileSystem.DeleteFile(Dir & "\IngImage\" & Kizami1 & TextBox24.Text, UIOption.OnlyErrorDialogs, RecycleOption.SendToRecycleBin, UICancelOption.DoNothing)
+                    End If
+                    My.Computer.FileSystem.CopyFile(TextBox21.Text, Dir & "\IngImage\" & Kizami1 & TextBox24.Text)
+                Catch ex As Exception
+                    MsgBox(ex.Message)
+                End Try
             End If
 
             MsgBox("登録しました。", MsgBoxStyle.Information, "お知らせ")
