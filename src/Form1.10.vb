@@ -97,9 +97,11 @@ Partial Public Class Form1
 
                                 If Array(9) <> "" And My.Computer.FileSystem.FileExists(Dir & "\IngImage\" & Array(0) & Array(9)) Then
                                     Dim fsBmp As System.IO.FileStream = _
-          New System.IO.FileStream(Dir & "\IngImage\" & Array(0) & Array(9), IO.FileMode.Open)
+          New System.IO.FileStream(Dir & "\IngImage\" & Array(0) & Array(9), IO.FileMode.Open, IO.FileAccess.Read)
                                     Try
-                                        Form5.PictureBox1.Image = System.Drawing.Image.FromStream(fsBmp)
+                                        Using loaded As System.Drawing.Image = System.Drawing.Image.FromStream(fsBmp)
+                                            Form5.PictureBox1.Image = New System.Drawing.Bitmap(loaded)
+                                        End Using
                                     Finally
                                         fsBmp.Close()
                                     End Try

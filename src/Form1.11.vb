@@ -688,7 +688,7 @@ Partial Public Class Form1
                                 ' exists; otherwise the picture stays empty without an error.
                                 If field(9) <> "" And My.Computer.FileSystem.FileExists(Dir & "\IngImage\" & field(0) & field(9)) Then
 
-                                    Using IsStream As New FileStream(Dir & "\IngImage\" & field(0) & field(9), FileMode.Open)
+                                    Using IsStream As New FileStream(Dir & "\IngImage\" & field(0) & field(9), FileMode.Open, FileAccess.Read)
                                         Using tmpImage As Image = Image.FromStream(IsStream)
                                             Form13.PictureBox1.Image = New Bitmap(tmpImage)
                                         End Using

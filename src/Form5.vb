@@ -160,9 +160,11 @@ Public Class Form5
 
     Private Sub OpenFileDialog1_FileOk(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles OpenFileDialog1.FileOk
         Try
-            Dim fs As New System.IO.FileStream(OpenFileDialog1.FileName, System.IO.FileMode.Open)
+            Dim fs As New System.IO.FileStream(OpenFileDialog1.FileName, System.IO.FileMode.Open, System.IO.FileAccess.Read)
             Try
-                PictureBox1.Image = Image.FromStream(fs)
+                Using loaded As Image = Image.FromStream(fs)
+                    PictureBox1.Image = New Bitmap(loaded)
+                End Using
             Catch ex As Exception
                 MsgBox(ex.Message)
                 Exit Sub
