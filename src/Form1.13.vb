@@ -294,6 +294,8 @@ Partial Public Class Form1
                 ' Short lines, non-numeric values and file errors end here. The Exit Sub skips the
                 ' completion status.
                 MsgBox(ex.Message)
+                ToolStripStatusLabel1.Text = ""
+                ToolStripProgressBar1.Visible = False
                 Exit Sub
             Finally
                 ' This runs on the early Exit Sub returns too, so file 12 is closed when there is

@@ -354,6 +354,8 @@ Partial Public Class Form1
             Catch ex As Exception
                 ' Exit Sub here still runs Finally, so both file numbers are closed.
                 MsgBox(ex.Message)
+                ToolStripStatusLabel1.Text = ""
+                ToolStripProgressBar1.Visible = False
                 Exit Sub
             Finally
                 FileClose(10)

@@ -304,6 +304,8 @@ Partial Public Class Form1
 
             Catch ex As Exception
                 MsgBox(ex.Message)
+                ToolStripStatusLabel1.Text = ""
+                ToolStripProgressBar1.Visible = False
             Finally
                 ' This also runs on the early return above, so files 2 and 10 are always released
                 ' before the method exits.

@@ -266,9 +266,9 @@ Partial Public Class Form1
 
             Catch ex As Exception
 
-                ' Exit Sub skips the status and progress updates below, so the bar keeps its state
-                ' from above.
                 MsgBox(ex.Message)
+                Me.ToolStripStatusLabel1.Text = ""
+                Me.ToolStripProgressBar1.Visible = False
                 Exit Sub
             Finally
                 ' The Finally runs on every path, including the early Exit Sub calls.
