@@ -476,9 +476,9 @@ Partial Public Class Form1
                 enc1 = System.Text.Encoding.GetEncoding("sjis")
                 ' The whole CSV is built in memory and written in one go. An error during the loop
                 ' therefore leaves the chosen file untouched.
-                Dim sw As StreamWriter = New StreamWriter(sfd.FileName, False, enc1) 'append truncate (False=Overwrite)
-                sw.Write(OutputStr)
-                sw.Close()
+                Using sw As StreamWriter = New StreamWriter(sfd.FileName, False, enc1) 'append truncate (False=Overwrite)
+                    sw.Write(OutputStr)
+                End Using
 
                 ToolStripProgressBar1.Visible = False
 

@@ -394,9 +394,9 @@ Partial Public Class Form1
                 ' The file is opened only after every row has converted, so a conversion error
                 ' never leaves a partial file. Passing False replaces any existing file.
                 ' Characters that Shift-JIS cannot encode are replaced.
-                Dim bw As New StreamWriter(sfdl.FileName, False, sj)
-                bw.Write(outStr)
-                bw.Close()
+                Using bw As New StreamWriter(sfdl.FileName, False, sj)
+                    bw.Write(outStr)
+                End Using
 
                 ToolStripProgressBar1.Visible = False
 

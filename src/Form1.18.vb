@@ -266,9 +266,9 @@ Partial Public Class Form1
                 Dim enc As Encoding = System.Text.Encoding.GetEncoding("sjis")
 
                 ' False overwrites the file; the dialog has already asked about overwriting.
-                Dim objSWriter As New StreamWriter(sfd2.FileName, False, enc)
-                objSWriter.Write(Sendstr)
-                objSWriter.Close()
+                Using objSWriter As New StreamWriter(sfd2.FileName, False, enc)
+                    objSWriter.Write(Sendstr)
+                End Using
 
 
                 ToolStripProgressBar1.Visible = False
@@ -500,9 +500,9 @@ Partial Public Class Form1
                 Next
                 'csv書き込み Encodingを指定
                 Dim enc As Encoding = System.Text.Encoding.GetEncoding("sjis")
-                Dim objSWriter As New StreamWriter(sfd2.FileName, False, enc)
-                objSWriter.Write(Sendstr)
-                objSWriter.Close()
+                Using objSWriter As New StreamWriter(sfd2.FileName, False, enc)
+                    objSWriter.Write(Sendstr)
+                End Using
 
 
                 ToolStripProgressBar1.Visible = False

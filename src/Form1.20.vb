@@ -331,9 +331,9 @@ Partial Public Class Form1
                     Next str
                     ' Shift-JIS output. Characters it cannot encode are written as replacement
                     ' characters.
-                    Dim sw As New System.IO.StreamWriter(sfd.FileName, False, System.Text.Encoding.GetEncoding("sjis"))
-                    sw.Write(csv)
-                    sw.Close()
+                    Using sw As New System.IO.StreamWriter(sfd.FileName, False, System.Text.Encoding.GetEncoding("sjis"))
+                        sw.Write(csv)
+                    End Using
                     ToolStripProgressBar1.Visible = False
                     ToolStripStatusLabel1.Text = "処理が完了しました。"
                     MsgBox(SeihinName & "表示ラベル用のデータをcsvファイルに書き出しました。", MsgBoxStyle.Information, "お知らせ")
