@@ -111,15 +111,20 @@ Loop1:
 
             ' The hidden TextBox8 to TextBox11 are filled only when a picture was picked. CopyFile
             ' without overwrite fails if the target exists, so an old picture with the same name is
-            ' sent to the recycle bin first.
+            ' sent to the recycle bin first. The record is already written, so a failed copy
+            ' shows its message and the list is still refreshed below.
             If TextBox11.Text <> "" Then
-                If My.Computer.FileSystem.FileExists(Dir & "\IngImage\" & ID & TextBox10.Text) = True Then
-                    My.Computer.FileSystem.DeleteFile(Dir & "\IngImage\" & ID & TextBox10.Text,
-                                FileIO.UIOption.OnlyErrorDialogs,
-                                FileIO.RecycleOption.SendToRecycleBin,
-                                FileIO.UICancelOption.DoNothing)
-                End If
-                My.Computer.FileSystem.CopyFile(TextBox11.Text, Dir & "\IngImage\" & ID & TextBox10.Text)
+                Try
+                    If My.Computer.FileSystem.FileExists(Dir & "\IngImage\" & ID & TextBox10.Text) = True Then
+                        My.Computer.FileSystem.DeleteFile(Dir & "\IngImage\" & ID & TextBox10.Text,
+                                    FileIO.UIOption.OnlyErrorDialogs,
+                                    FileIO.RecycleOption.SendToRecycleBin,
+                                    FileIO.UICancelOption.DoNothing)
+                    End If
+                    My.Computer.FileSystem.CopyFile(TextBox11.Text, Dir & "\IngImage\" & ID & TextBox10.Text)
+                Catch ex As Exception
+                    MsgBox(ex.Message)
+                End Try
             End If
             MsgBox("登録しました。", MsgBoxStyle.Information, "お知らせ")
         Catch ex As Exception

@@ -249,14 +249,19 @@ Public Class Form26
             ' act as the "has picture" flag.
             If TextBox7.Text <> "" And TextBox8.Text <> "" And TextBox9.Text <> "" Then
                 ' CopyFile without overwrite fails if the target exists, so an old picture with
-                ' the same name is sent to the recycle bin first.
-                If My.Computer.FileSystem.FileExists(Dir & "\PkgImage\" & Seq & TextBox9.Text) = True Then
-                    My.Computer.FileSystem.DeleteFile(Dir & "\PkgImage\" & Seq & TextBox9.Text,
-                     FileIO.UIOption.OnlyErrorDialogs,
-                                FileIO.RecycleOption.SendToRecycleBin,
-                                FileIO.UICancelOption.DoNothing)
-                End If
-                My.Computer.FileSystem.CopyFile(TextBox10.Text, Dir & "\PkgImage\" & Seq & TextBox9.Text)
+                ' the same name is sent to the recycle bin first. The record is already written,
+                ' so a failed copy shows its message and the list is still refreshed below.
+                Try
+                    If My.Computer.FileSystem.FileExists(Dir & "\PkgImage\" & Seq & TextBox9.Text) = True Then
+                        My.Computer.FileSystem.DeleteFile(Dir & "\PkgImage\" & Seq & TextBox9.Text,
+                         FileIO.UIOption.OnlyErrorDialogs,
+                                    FileIO.RecycleOption.SendToRecycleBin,
+                                    FileIO.UICancelOption.DoNothing)
+                    End If
+                    My.Computer.FileSystem.CopyFile(TextBox10.Text, Dir & "\PkgImage\" & Seq & TextBox9.Text)
+                Catch ex As Exception
+                    MsgBox(ex.Message)
+                End Try
             End If
             MsgBox("登録しました。", MsgBoxStyle.Information, "お知らせ")
         Catch ex As Exception

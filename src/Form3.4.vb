@@ -1709,18 +1709,22 @@ Partial Public Class Form3
                 ' TextBox24's text. A file already at that name is sent to the Recycle Bin first,
                 ' because CopyFile without the overwrite flag throws when the target exists. The
                 ' record is already appended at this point. A failed copy therefore leaves the
-                ' product saved without its image, shows the exception message instead of the
-                ' success message, and skips the list refresh.
-                If My.Computer.FileSystem.FileExists(Dir & "\ItemsImage\" & ID2 & TextBox24.Text) Then
-                    My.Computer.FileSystem.DeleteFile(Dir & "\ItemsImage\" & ID2 & TextBox24.Text, Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.SendToRecycleBin, Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing)
-                End If
+                ' product saved without its image, shows the exception message, and the list is
+                ' still refreshed below.
+                Try
+                    If My.Computer.FileSystem.FileExists(Dir & "\ItemsImage\" & ID2 & TextBox24.Text) Then
+                        My.Computer.FileSystem.DeleteFile(Dir & "\ItemsImage\" & ID2 & TextBox24.Text, Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.SendToRecycleBin, Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing)
+                    End If
 
-                My.Computer.FileSystem.CopyFile(TextBox21.Text, Dir & "\ItemsImage\" & ID2 & TextBox24.Text)
+                    My.Computer.FileSystem.CopyFile(TextBox21.Text, Dir & "\ItemsImage\" & ID2 & TextBox24.Text)
+                Catch ex As Exception
+                    MsgBox(ex.Message)
+                End Try
 
             End If
 
-            ' This message appears only after both the record write and the image copy have
-            ' succeeded.
+            ' This message appears once the record is written, after the image copy has been
+            ' tried.
             MsgBox("登録しました。", MsgBoxStyle.Information, "お知らせ")
 
         Catch ex As Exception
