@@ -281,12 +281,13 @@ Partial Public Class Form1
                         ' An explicit net content in jfields(5) wins. Otherwise it is Fields15(6)
                         ' × Fields15(16) / 100, rounded half away from zero to 2 places, with "g"
                         ' appended. For example, 123.45 and 33 give 40.7385, which becomes
-                        ' "40.74g". A non-numeric or empty Fields15(16) throws, and the outer
-                        ' Catch ends the whole export.
+                        ' "40.74g". An empty Fields15(16) counts as 100; a non-numeric one throws,
+                        ' and the outer Catch ends the whole export.
                         If jfields(5) <> "" Then
                             GenryoTotal = jfields(5)
                         ElseIf Fields15(6) <> "" Then
                             Dim dTensaryo As Decimal = 0
+                            If Fields15(16) = "" Then Fields15(16) = "100"
                             dTensaryo = CDec(Fields15(6) * (Fields15(16) / 100))
                             dTensaryo = Math.Round(dTensaryo, 2, System.MidpointRounding.AwayFromZero)
 
