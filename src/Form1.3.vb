@@ -275,7 +275,7 @@ Partial Public Class Form1
                             Dim UchiwakeWords As String = ""
                             If レシピ原価内訳栄養ToolStripMenuItem.Checked Then
                                 Dim NyuryokuZeiritsu As String = ""
-                                If Config1 = "税抜き" Then
+                                If Config1 = "税抜き" Or Config1 = "" Then
                                     NyuryokuZeiritsu = "税抜価格"
                                     UchiwakeWords = "税込価格"
                                 Else

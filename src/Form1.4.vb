@@ -1021,7 +1021,7 @@ Partial Public Class Form1
 
                                     Dim TaxText As String = ""
 
-                                    If Config1 = "税抜き" Then
+                                    If Config1 = "税抜き" Or Config1 = "" Then
                                         TaxText = "税抜価格"
                                         error3 = "税込価格"
                                     Else
