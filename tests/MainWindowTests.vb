@@ -79,6 +79,7 @@ Public Class MainWindowTests
         OpenWith("page1,page2,")
         Run(Sub() App.Form1.ListBox2.SelectedItem = "J1,カスタード" & JikaAddWord)
         Dim text = Page(File7)
+        Assert.Contains("<head>" & vbLf & "<meta http-equiv=""Content-Type"" content=""text/html; charset=Shift_JIS"">", text)
         ' 400 g 強力粉 and 600 g 砂糖 per 1000 g of dough: 100 + 120 = 220円, 108 + 129.6 = 237.6円, over 0.8.
         Assert.Contains("<th>合計</th><th>-</th><th>-</th><th nowrap>1250 &#8658; 1000", text)
         Assert.Contains("</th><th>275</th><th>297</th><th>-</th></tr>", text)
@@ -107,6 +108,7 @@ Public Class MainWindowTests
         Run(Sub() App.Form1.ListBox1.SelectedItem = "1,あんパン")
         Click("レシピ原価内訳栄養ToolStripMenuItem")
         Dim text = Page(File4)
+        Assert.Contains("<head>" & vbLf & "<meta http-equiv="" Content-Type"" content="" text/html; charset=Shift_JIS"">", text)
         Assert.Contains("<th>合計</th><th>-</th><th>-</th><th nowrap>91 &#8658; 81.9", text)
         Assert.Contains("</th><th>22.85</th><th>24.68</th><th>-</th></tr><tr bgcolor=skyblue><td>パン袋</td><td>5</td><td>5.5</td><td>1</td><td>5</td><td>5.5</td>", text)
         Click("食品表示ラベルToolStripMenuItem")

@@ -73,7 +73,9 @@ Public Class PackagingTests
 
     <Fact>
     Public Sub CorrectingAnItemThroughForm27RewritesItsRecordAndItsNameInProducts()
-        WriteData(File12, Bag, Box)
+        ' ケーキ箱 has no rate stored: the page reads it as 8%, and so must Form27.
+        Dim untaxedBox = Replace(Box, ",0.08,", ",,")
+        WriteData(File12, Bag, untaxedBox)
         WriteData(File2, "1,あんパン,アンパン,,,,60,,,,,100,%,パン,,,100,108,0.08,<><><><><><><>,H1#パン袋#1######<>H2#ケーキ箱#1######,,,,,,,削除厳禁")
         OpenMain()
         Run(Sub() App.Form3.Show())
@@ -88,10 +90,14 @@ Public Class PackagingTests
         Post(Sub() f.Button1.PerformClick())
         Assert.Contains("包材等名が変更されました", Answer())
         Assert.Equal("修正しました。", Answer())
-        Assert.Equal({"H1,ポリ袋,パンブクロ,500,100,2,薄い袋,袋,,,,540,0.08,,,,,,,,削除厳禁", Box}, ReadData(File12))
+        Assert.Equal({"H1,ポリ袋,パンブクロ,500,100,2,薄い袋,袋,,,,540,0.08,,,,,,,,削除厳禁", untaxedBox}, ReadData(File12))
         Assert.Contains(",H1#ポリ袋#1######<>H2#ケーキ箱#1######,", ReadData(File2)(0))
         Assert.Equal("H1,ポリ袋" & HouAddWord, Selected())
         Assert.Contains("H1,ポリ袋" & HouAddWord, Run(Function() App.Form3.ComboBox31.Items.Cast(Of String).ToArray()))
+        SelectItem("H2,ケーキ箱" & HouAddWord)
+        Assert.Contains("<B>税率：</B>8%", String.Join("", ReadData(File3)))
+        Menu("包材等の修正削除UToolStripMenuItem")
+        Assert.Equal("8%", Run(Function() App.Form27.ComboBox2.Text))
     End Sub
 
     <Fact>
