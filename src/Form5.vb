@@ -1,5 +1,5 @@
 ''' <summary>
-''' Edit and delete screen for one raw material (原材料). Form1 (Form1.10.vb) fills the categories and
+''' Edit and delete screen for one raw material (原材料). Form1 (Form1.RawMaterialEdit.vb) fills the categories and
 ''' the fields from the record before and after Show, so Load and Shown leave them alone. TextBox20
 ''' holds the record's ID, TextBox30 to TextBox32 its stored image width, height and extension and
 ''' TextBox33 the stored image's path; TextBox8 to TextBox11 a newly picked image.

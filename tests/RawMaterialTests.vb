@@ -70,7 +70,7 @@ Public Class RawMaterialTests
         Assert.False(IO.File.Exists(Module1.File))
     End Sub
 
-    ''' <summary>Opens Form5 on a raw material as Form1.10.vb's menu handler fills it.</summary>
+    ''' <summary>Opens Form5 on a raw material as the menu handler in Form1.RawMaterialEdit.vb fills it.</summary>
     Private Sub OpenForm5(ByVal line As String)
         Run(Sub()
                 App.Form1.ListBox2.SelectedItem = Split(line, ",")(0) & "," & Split(line, ",")(1)

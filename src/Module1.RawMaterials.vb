@@ -121,8 +121,8 @@ Partial Module Module1
     ''' <summary>
     ''' Fields 29 to 32 of a raw-material record, from the price (in the Config1 basis), the tax rate
     ''' ("8%" or "10%") and the yield (empty = 100): the price in the other tax basis (converted as
-    ''' Form26 and Form7.3 convert), the rate as a fraction, and the edible-part price
-    ''' (price × 100 / yield) in both bases; prices rounded to 2 places as Form7.3 rounds. An empty
+    ''' Form26 and Form7.RegisterAsNew.vb convert), the rate as a fraction, and the edible-part price
+    ''' (price × 100 / yield) in both bases; prices rounded to 2 places as Form7.RegisterAsNew.vb rounds. An empty
     ''' price leaves the prices empty.
     ''' </summary>
     Public Function GenZei(ByVal Kakaku As String, ByVal Zeiritsu As String, ByVal Budomari As String) As String()
