@@ -300,7 +300,7 @@ Partial Public Class Form1
                         End If
 
                         Dim visan2 As String = ""
-                        If strbunkatu(18) = "" Then
+                        If strbunkatu(17) = "" Then
                             visan2 = "未入力"
                         ElseIf CDbl(HaigoAll) <> 0 Then
                             visan2 = strbunkatu(17) & "円" & util99utiwake1 & "/1個(重量" & StShowItemJuryo & "g)"
