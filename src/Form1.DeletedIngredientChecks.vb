@@ -6,9 +6,9 @@ Partial Public Class Form1
     ''' (field 10) recipe names an ingredient that no raw-material or home-made record holds any more,
     ''' as "ID,name▼", in the order of Form1.ListBox1. Nothing is written.
     ''' </summary>
-    Private Sub Item_Load_Include_Deled_Check()
+    Private Sub Item_Load_Include_Deleted_Check()
         Try
-            Dim IngKeys As List(Of String) = Deled_Check_IngKeys()
+            Dim IngKeys As List(Of String) = Deleted_Check_IngKeys()
             Dim Keyed As New List(Of String)
             Dim Rest As New List(Of String)
             If My.Computer.FileSystem.FileExists(File2) Then
@@ -17,7 +17,7 @@ Partial Public Class Form1
                     FileOpen(n, File2, OpenMode.Input)
                     Do Until EOF(n)
                         Dim fields() As String = Split(LineInput(n), ",")
-                        If Deled_Check_Names_Deleted(fields(5), IngKeys) Or Deled_Check_Names_Deleted(fields(10), IngKeys) Then
+                        If Deleted_Check_Names_Deleted(fields(5), IngKeys) Or Deleted_Check_Names_Deleted(fields(10), IngKeys) Then
                             If fields(2) <> "" Then
                                 Keyed.Add(fields(2) & "," & fields(0) & "," & fields(1))
                             Else
@@ -55,9 +55,9 @@ Partial Public Class Form1
     ''' (field 5) names an ingredient that no record holds any more, as "ID,name" &amp; JikaAddWord &amp; "▼",
     ''' in the order of Form1.ListBox2. Nothing is written.
     ''' </summary>
-    Private Sub Genzairyo_Load_Include_Deled_Check()
+    Private Sub Genzairyo_Load_Include_Deleted_Check()
         Try
-            Dim IngKeys As List(Of String) = Deled_Check_IngKeys()
+            Dim IngKeys As List(Of String) = Deleted_Check_IngKeys()
             Dim Keyed As New List(Of String)
             Dim Rest As New List(Of String)
             If My.Computer.FileSystem.FileExists(File6) Then
@@ -66,7 +66,7 @@ Partial Public Class Form1
                     FileOpen(n, File6, OpenMode.Input)
                     Do Until EOF(n)
                         Dim fields() As String = Split(LineInput(n), ",")
-                        If Deled_Check_Names_Deleted(fields(5), IngKeys) Then
+                        If Deleted_Check_Names_Deleted(fields(5), IngKeys) Then
                             If fields(2) <> "" Then
                                 Keyed.Add(fields(2) & "," & fields(0) & "," & fields(1))
                             Else
@@ -100,7 +100,7 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>"ID,name" of every raw-material (File) and home-made (File6) record.</summary>
-    Private Function Deled_Check_IngKeys() As List(Of String)
+    Private Function Deleted_Check_IngKeys() As List(Of String)
         Dim IngKeys As New List(Of String)
         For Each DataFile As String In {File, File6}
             If My.Computer.FileSystem.FileExists(DataFile) Then
@@ -124,7 +124,7 @@ Partial Public Class Form1
     ''' and name match no record: the rule of the pages, where such an entry shows as deleted and an
     ''' empty entry is skipped.
     ''' </summary>
-    Private Function Deled_Check_Names_Deleted(ByVal Haigo As String, ByVal IngKeys As List(Of String)) As Boolean
+    Private Function Deleted_Check_Names_Deleted(ByVal Haigo As String, ByVal IngKeys As List(Of String)) As Boolean
         If Haigo = "" Then Return False
         For Each Entry As String In Split(Haigo, "<>")
             If Entry = "" Then Continue For

@@ -30,11 +30,11 @@ Partial Public Class Form1
                     ToolStripStatusLabel1.Text = "処理中です..."
                     ToolStripProgressBar1.Value = 2
                     Threading.Thread.Sleep(500)
-                    ' Makes sure the DataNmae file is in Dir before zipping, so the archive always
-                    ' holds the entry DirName/DataNmae that the import uses to recognise the
+                    ' Makes sure the DataName file is in Dir before zipping, so the archive always
+                    ' holds the entry DirName/DataName that the import uses to recognise the
                     ' folder-based format.
-                    If My.Computer.FileSystem.FileExists(Dir & "\" & DataNmae) = False Then
-                        FileOpen(200, Dir & "\" & DataNmae, OpenMode.Output)
+                    If My.Computer.FileSystem.FileExists(Dir & "\" & DataName) = False Then
+                        FileOpen(200, Dir & "\" & DataName, OpenMode.Output)
                         PrintLine(200, "Done")
                         FileClose(200)
                     End If
@@ -58,7 +58,7 @@ Partial Public Class Form1
                     ' call throws.
                     Me.Enabled = False
                     ' includeBaseDirectory True puts every entry under the folder name, for
-                    ' example "DirName/DataNmae". Entry names are written in Shift_JIS, and the
+                    ' example "DirName/DataName". Entry names are written in Shift_JIS, and the
                     ' import reads them with the same encoding, so the two must stay in step.
                     ZipFile.CreateFromDirectory(Dir, dialog.FileName, CompressionLevel.Optimal, True, Encoding.GetEncoding("shift_jis"))
                     Me.Enabled = True
@@ -116,7 +116,7 @@ Partial Public Class Form1
                     Dim ver30yesno As Boolean = False
                     Dim ver41yesno As Boolean = False
                     Using alch As ZipArchive = ZipFile.OpenRead(dialog.FileName)
-                        Dim entry1 As ZipArchiveEntry = alch.GetEntry(DirName & "/" & DataNmae)
+                        Dim entry1 As ZipArchiveEntry = alch.GetEntry(DirName & "/" & DataName)
                         Dim entry2 As ZipArchiveEntry = alch.GetEntry(DirName & "/GKJ3.05.dat")
                         Dim entry30 As ZipArchiveEntry = alch.GetEntry(DirName & "/GKJ3.0.dat")
                         Dim entry41A As ZipArchiveEntry = alch.GetEntry("IngData.csv")
@@ -272,10 +272,10 @@ Partial Public Class Form1
     End Sub
 
     Private Sub 削除原材料使用製品ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 削除原材料使用製品ToolStripMenuItem.Click
-        Call Item_Load_Include_Deled_Check()
+        Call Item_Load_Include_Deleted_Check()
     End Sub
 
     Private Sub 削除原材料使用自家原ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 削除原材料使用自家原ToolStripMenuItem.Click
-        Call Genzairyo_Load_Include_Deled_Check()
+        Call Genzairyo_Load_Include_Deleted_Check()
     End Sub
 End Class

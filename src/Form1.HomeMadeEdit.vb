@@ -91,7 +91,7 @@ Partial Public Class Form1
                                 Form13.Show()
                                 Form13.Activate()
 
-                                'ラジオボタンnGトップオンモードをオフにする
+                                'ラジオボタンのTabStopをオフにする
                                 Form13.RadioButton1.TabStop = False
                                 Form13.RadioButton2.TabStop = False
 

@@ -22,7 +22,7 @@ Partial Public Class Form1
             ToolStripProgressBar1.PerformStep()
             ToolStripProgressBar1.PerformStep()
 
-            Dim Roop1 As String = ""
+            Dim RowsHtml As String = ""
             Dim Mmm As String = ""
             Dim StrWork As String = ""
 
@@ -257,7 +257,7 @@ Partial Public Class Form1
                     End If
                     ' Cell text is inserted as-is, without escaping. That is what lets the <SMALL>
                     ' placeholder render as markup.
-                    Roop1 = Roop1 & "<TR bgcolor=" & Color1 & ">" _
+                    RowsHtml = RowsHtml & "<TR bgcolor=" & Color1 & ">" _
 & "<TD>" & NumHyoji & "</TD><TD>" & fields(1) & "</TD><TD>" & fields(2) & "</TD><TD>" & fields(13) & "</TD><TD>" & fields(24) & "</TD><TD>" & fields(3) & "/" & fields(4) & ZEIKOMI_Price & "<br>" & fields(25) & "/" & fields(4) & ZEINUKI_Price & "</TD><TD>" & fields(5) & "/" & fields(6) & "</TD><TD>" & fields(7) & "/" & fields(8) & "</TD><TD>" & fields(9) & "/" & fields(10) & "</TD><TD>" & fields(11) & "/" & fields(12) & "</TD><TD>" & fields(14) & "/" & fields(15) & "</TD><TD>" & fields(16) & "/" & fields(17) & "</TD><TD>" & fields(18) & "/" & fields(19) & "</TD><TD>" & fields(20) & "/" & fields(21) & "</TD><TD>" & fields(22) & "/" & fields(23) & "</TD>" _
                    & "</TR>"
 
@@ -283,7 +283,7 @@ Partial Public Class Form1
                 PrintLine(2, "<TR bgcolor=#0080ff style='font-weight:bold;'><TD><FONT color=#ffffff>通し番号</FONT></TD><TD><FONT color=#ffffff>ID</FONT></TD><TD><FONT color=#ffffff>自家製原材料名</FONT></TD><TD nowrap><FONT color=#ffffff>分類</FONT></TD><TD><FONT color=#ffffff>仕上り重量比</FONT></TD><TD><FONT color=#ffffff>価格(円/g)</FONT></TD><TD><FONT color=#ffffff>熱量(kcal/g)</FONT></TD><TD><FONT color=#ffffff>脂質(g/g)</FONT></TD><TD><FONT color=#ffffff>食物繊維総量(g/g)</FONT></TD><TD><FONT color=#ffffff>食塩相当量(g/g)</FONT></TD><TD><FONT color=#ffffff>蛋白質(g/g)</FONT></TD><TD><FONT color=#ffffff>炭水化物(g/g)</FONT></TD><TD><FONT color=#ffffff>予備項目1(g/g)</FONT></TD><TD><FONT color=#ffffff>予備項目2(g/g)</FONT></TD><TD><FONT color=#ffffff>予備項目3(g/g)</FONT></TD></TR>")
 
                 '間の表の部分
-                Print(2, Roop1)
+                Print(2, RowsHtml)
 
                 PrintLine(2, "</TBODY></TABLE>")
                 PrintLine(2, "<HR>")

@@ -113,7 +113,7 @@ Partial Public Class Form1
                     ' The header has nine columns and ends with a comma, as every data row does,
                     ' so each line carries an empty trailing field. Rows fill them in this order:
                     ' SetNum, Nutrient(0), Nutrient(1), Nutrient(13), KalorieKilo, TanpakuKilo,
-                    ' EnerugyKilo (fat), TansuiKilo, SeniKilo (salt). Changing the header without
+                    ' FatKilo (fat), TansuiKilo, SeniKilo (salt). Changing the header without
                     ' changing the row concatenation shifts every value into the wrong column.
                     LB5 = "通し番号,製品ID,製品名,分類,エネルギー(kcal)(製品100g),たんぱく質(g)(製品100g),脂質(g)(製品100g),炭水化物(g)(製品100g),食塩相当量(g)(製品100g)," & vbCrLf
                     SetNum = 0
@@ -415,7 +415,7 @@ Partial Public Class Form1
                             StShowPkgKomiDai2GenkaRitsu = ShowPkgKomiDai2GenkaRitsu
                         End If
                         Dim KalorieKilo As String = ""
-                        Dim EnerugyKilo As String = ""
+                        Dim FatKilo As String = ""
                         Dim SeniKilo As String = ""
                         Dim TanpakuKilo As String = ""
                         Dim TansuiKilo As String = ""
@@ -424,7 +424,7 @@ Partial Public Class Form1
                         Dim Yobi32Kilo As String = ""
 
                         Dim CalorieHikou As Decimal = 0
-                        Dim EnerugyFatHikou As Decimal = 0
+                        Dim FatHikou As Decimal = 0
                         Dim SeniHikou As Decimal = 0
                         Dim ShioHikou As Decimal = 0
                         Dim TanpakuHikou As Decimal = 0
@@ -455,16 +455,16 @@ Partial Public Class Form1
 
                         End If
 
-                        ' The fat value is kept in EnerugyKilo and fills the 脂質 column.
+                        ' The fat value is kept in FatKilo and fills the 脂質 column.
                         If StShowFat22 = "" Then
-                            EnerugyKilo = ""
+                            FatKilo = ""
                         Else
 
-                            EnerugyFatHikou = Fat2PlusFill * (100 / ItemJuryo)
-                            EnerugyFatHikou = System.Math.Round(EnerugyFatHikou, 2, MidpointRounding.AwayFromZero)
-                            EnerugyFatHikou = Double.Parse(EnerugyFatHikou)
-                            EnerugyFatHikou = Decimal.Parse(EnerugyFatHikou)
-                            EnerugyKilo = EnerugyFatHikou
+                            FatHikou = Fat2PlusFill * (100 / ItemJuryo)
+                            FatHikou = System.Math.Round(FatHikou, 2, MidpointRounding.AwayFromZero)
+                            FatHikou = Double.Parse(FatHikou)
+                            FatHikou = Decimal.Parse(FatHikou)
+                            FatKilo = FatHikou
 
                         End If
 
@@ -561,7 +561,7 @@ Partial Public Class Form1
                         '標準PKG量ではないときはみんなのW設定するーおわり
 
 
-                        LB5 = LB5 & SetNum & "," & Nutrient(0) & "," & Nutrient(1) & "," & Nutrient(13) & "," & KalorieKilo & "," & TanpakuKilo & "," & EnerugyKilo & "," & TansuiKilo & "," & SeniKilo & "," & vbCrLf
+                        LB5 = LB5 & SetNum & "," & Nutrient(0) & "," & Nutrient(1) & "," & Nutrient(13) & "," & KalorieKilo & "," & TanpakuKilo & "," & FatKilo & "," & TansuiKilo & "," & SeniKilo & "," & vbCrLf
 
                     Next
 

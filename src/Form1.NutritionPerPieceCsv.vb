@@ -462,88 +462,88 @@ Partial Public Class Form1
                         End If
 
                         '製品１個、１００ｇ当たりの値を計算する
-                        Dim JuryoAjusted As Decimal = 0
-                        Dim CaloryAjusted As Decimal = 0
-                        Dim FatAjusted As Decimal = 0
-                        Dim ProteinAjusted As Decimal = 0
-                        Dim CarboAjusted As Decimal = 0
-                        Dim TansuiAjusted As Decimal = 0
-                        Dim ShioAjusted As Decimal = 0
-                        Dim DanpakuAjusted As Decimal = 0
+                        Dim JuryoAdjusted As Decimal = 0
+                        Dim CaloryAdjusted As Decimal = 0
+                        Dim FatAdjusted As Decimal = 0
+                        Dim SeniAdjusted As Decimal = 0
+                        Dim ShioAdjusted As Decimal = 0
+                        Dim TanpakuAdjusted As Decimal = 0
+                        Dim TansuiAdjusted As Decimal = 0
+                        Dim YobiAdjusted As Decimal = 0
 
 
                         Dim keta3 As Decimal = 0
 
                         If StShowCalory22 <> "" Then
-                            CaloryAjusted = (Calory2PlusFill * (100 / ItemJuryo))
-                            CaloryAjusted = Math.Round(CaloryAjusted, 2, MidpointRounding.AwayFromZero)
-                            keta3 = Double.Parse(CaloryAjusted)
+                            CaloryAdjusted = (Calory2PlusFill * (100 / ItemJuryo))
+                            CaloryAdjusted = Math.Round(CaloryAdjusted, 2, MidpointRounding.AwayFromZero)
+                            keta3 = Double.Parse(CaloryAdjusted)
                             keta3 = Decimal.Parse(keta3)
                             Dim st2 As String = keta3
                         End If
 
                         '脂質
                         If StShowFat22 <> "" Then
-                            FatAjusted = (Fat2PlusFill * (100 / ItemJuryo))
-                            FatAjusted = Math.Round(FatAjusted, 2, MidpointRounding.AwayFromZero)
-                            keta3 = Double.Parse(FatAjusted)
+                            FatAdjusted = (Fat2PlusFill * (100 / ItemJuryo))
+                            FatAdjusted = Math.Round(FatAdjusted, 2, MidpointRounding.AwayFromZero)
+                            keta3 = Double.Parse(FatAdjusted)
                             keta3 = Decimal.Parse(keta3)
                             Dim st2 As String = keta3
                         End If
 
                         If StShowSeni22 <> "" Then
-                            ProteinAjusted = (Seni2PlusFill * (100 / ItemJuryo))
-                            ProteinAjusted = Math.Round(ProteinAjusted, 2, MidpointRounding.AwayFromZero)
-                            keta3 = Double.Parse(ProteinAjusted)
+                            SeniAdjusted = (Seni2PlusFill * (100 / ItemJuryo))
+                            SeniAdjusted = Math.Round(SeniAdjusted, 2, MidpointRounding.AwayFromZero)
+                            keta3 = Double.Parse(SeniAdjusted)
                             keta3 = Decimal.Parse(keta3)
                             Dim st2 As String = keta3
                         End If
 
                         If StShowShio22 <> "" Then
-                            CarboAjusted = (Shio2PlusFill * (100 / ItemJuryo))
-                            CarboAjusted = Math.Round(CarboAjusted, 2, MidpointRounding.AwayFromZero)
-                            keta3 = Double.Parse(CarboAjusted)
+                            ShioAdjusted = (Shio2PlusFill * (100 / ItemJuryo))
+                            ShioAdjusted = Math.Round(ShioAdjusted, 2, MidpointRounding.AwayFromZero)
+                            keta3 = Double.Parse(ShioAdjusted)
                             keta3 = Decimal.Parse(keta3)
                             Dim st2 As String = keta3
                         End If
 
                         If StShowTanpaku22 <> "" Then
-                            TansuiAjusted = (Tanpaku2PlusFill * (100 / ItemJuryo))
-                            TansuiAjusted = Math.Round(TansuiAjusted, 2, MidpointRounding.AwayFromZero)
-                            keta3 = Double.Parse(TansuiAjusted)
+                            TanpakuAdjusted = (Tanpaku2PlusFill * (100 / ItemJuryo))
+                            TanpakuAdjusted = Math.Round(TanpakuAdjusted, 2, MidpointRounding.AwayFromZero)
+                            keta3 = Double.Parse(TanpakuAdjusted)
                             keta3 = Decimal.Parse(keta3)
                             Dim st2 As String = keta3
                         End If
 
                         If StShowTansui22 <> "" Then
-                            ShioAjusted = (Tansui2PlusFill * (100 / ItemJuryo))
-                            ShioAjusted = Math.Round(ShioAjusted, 2, MidpointRounding.AwayFromZero)
-                            keta3 = Double.Parse(ShioAjusted)
+                            TansuiAdjusted = (Tansui2PlusFill * (100 / ItemJuryo))
+                            TansuiAdjusted = Math.Round(TansuiAdjusted, 2, MidpointRounding.AwayFromZero)
+                            keta3 = Double.Parse(TansuiAdjusted)
                             keta3 = Decimal.Parse(keta3)
                             Dim st2 As String = keta3
                         End If
 
                         If StShowYobi122 <> "" Then
-                            DanpakuAjusted = (Yobi12PlusFill * (100 / ItemJuryo))
-                            DanpakuAjusted = Math.Round(DanpakuAjusted, 2, MidpointRounding.AwayFromZero)
-                            keta3 = Double.Parse(DanpakuAjusted)
+                            YobiAdjusted = (Yobi12PlusFill * (100 / ItemJuryo))
+                            YobiAdjusted = Math.Round(YobiAdjusted, 2, MidpointRounding.AwayFromZero)
+                            keta3 = Double.Parse(YobiAdjusted)
                             keta3 = Decimal.Parse(keta3)
                             Dim st2 As String = keta3
                         End If
 
                         If StShowYobi222 <> "" Then
-                            DanpakuAjusted = (Yobi22PlusFill * (100 / ItemJuryo))
-                            DanpakuAjusted = Math.Round(DanpakuAjusted, 2, MidpointRounding.AwayFromZero)
-                            keta3 = Double.Parse(DanpakuAjusted)
+                            YobiAdjusted = (Yobi22PlusFill * (100 / ItemJuryo))
+                            YobiAdjusted = Math.Round(YobiAdjusted, 2, MidpointRounding.AwayFromZero)
+                            keta3 = Double.Parse(YobiAdjusted)
                             keta3 = Decimal.Parse(keta3)
                             Dim st2 As String = keta3
                         End If
 
 
                         If StShowYobi322 <> "" Then
-                            DanpakuAjusted = (Yobi32PlusFill * (100 / ItemJuryo))
-                            DanpakuAjusted = Math.Round(DanpakuAjusted, 2, MidpointRounding.AwayFromZero)
-                            keta3 = Double.Parse(DanpakuAjusted)
+                            YobiAdjusted = (Yobi32PlusFill * (100 / ItemJuryo))
+                            YobiAdjusted = Math.Round(YobiAdjusted, 2, MidpointRounding.AwayFromZero)
+                            keta3 = Double.Parse(YobiAdjusted)
                             keta3 = Decimal.Parse(keta3)
                             Dim st2 As String = keta3
                         End If

@@ -311,13 +311,13 @@ Partial Public Class Form1
                                 ' piece and 15 the note, so each item needs at least 16 fields. A
                                 ' non-numeric value puts '-' in its cells and increments a
                                 ' counter. Any nonzero counter turns the matching total into '-'.
-                                For Each hairo_temp As String In ListBox8.Items
-                                    Dim hairoSplit As String() = Split(hairo_temp, ",")
+                                For Each haigo_temp As String In ListBox8.Items
+                                    Dim haigoSplit As String() = Split(haigo_temp, ",")
                                     ' Row cost is price per gram × grams per piece: 0.5 yen/g × 40
                                     ' g = 20 yen.
-                                    If IsNumeric(hairoSplit(3)) Then
-                                        If IsNumeric(hairoSplit(14)) Then
-                                            total1 = hairoSplit(3) * hairoSplit(14)
+                                    If IsNumeric(haigoSplit(3)) Then
+                                        If IsNumeric(haigoSplit(14)) Then
+                                            total1 = haigoSplit(3) * haigoSplit(14)
                                             total3 = total3 + total1
                                             ' The unrounded product goes into total3 before the
                                             ' row value is rounded. The total row is therefore the
@@ -333,10 +333,10 @@ Partial Public Class Form1
                                             ' When the quantity is missing, the unit price is
                                             ' still shown. Only the row's per-piece cost becomes
                                             ' '-', and count1 makes the column total '-'.
-                                            Nyuryoku1 = Convert.ToDouble(System.Math.Round(CDec(hairoSplit(3)), 2, MidpointRounding.AwayFromZero))
+                                            Nyuryoku1 = Convert.ToDouble(System.Math.Round(CDec(haigoSplit(3)), 2, MidpointRounding.AwayFromZero))
                                         Else
                                             juryo1 = "-"
-                                            Nyuryoku1 = Convert.ToDouble(System.Math.Round(CDec(hairoSplit(3)), 2, MidpointRounding.AwayFromZero))
+                                            Nyuryoku1 = Convert.ToDouble(System.Math.Round(CDec(haigoSplit(3)), 2, MidpointRounding.AwayFromZero))
                                             count1 = count1 + 1
                                         End If
                                     Else
@@ -345,16 +345,16 @@ Partial Public Class Form1
                                         count1 = count1 + 1
                                     End If
 
-                                    If IsNumeric(hairoSplit(4)) Then
-                                        If IsNumeric(hairoSplit(14)) Then
-                                            total2 = hairoSplit(4) * hairoSplit(14)
+                                    If IsNumeric(haigoSplit(4)) Then
+                                        If IsNumeric(haigoSplit(14)) Then
+                                            total2 = haigoSplit(4) * haigoSplit(14)
                                             total4 = total4 + total2
                                             total2 = System.Math.Round(total2, 2, MidpointRounding.AwayFromZero)
                                             juryo2 = Convert.ToDouble(total2)
-                                            Nyuryoku2 = Convert.ToDouble(System.Math.Round(CDec(hairoSplit(4)), 2, MidpointRounding.AwayFromZero))
+                                            Nyuryoku2 = Convert.ToDouble(System.Math.Round(CDec(haigoSplit(4)), 2, MidpointRounding.AwayFromZero))
                                         Else
                                             juryo2 = "-"
-                                            Nyuryoku2 = Convert.ToDouble(System.Math.Round(CDec(hairoSplit(4)), 2, MidpointRounding.AwayFromZero))
+                                            Nyuryoku2 = Convert.ToDouble(System.Math.Round(CDec(haigoSplit(4)), 2, MidpointRounding.AwayFromZero))
                                             count2 = count2 + 1
                                         End If
                                     Else
@@ -363,8 +363,8 @@ Partial Public Class Form1
                                         count2 = count2 + 1
                                     End If
 
-                                    If IsNumeric(hairoSplit(14)) Then
-                                        juryo3 = hairoSplit(14)
+                                    If IsNumeric(haigoSplit(14)) Then
+                                        juryo3 = haigoSplit(14)
                                         total5 = total5 + juryo3
                                         juryo3 = System.Math.Round(juryo3, 2, MidpointRounding.AwayFromZero)
                                         juryo4 = Convert.ToDouble(juryo3)
@@ -378,23 +378,23 @@ Partial Public Class Form1
                                     ' only when it carries the "(削除済)" mark and both of its unit
                                     ' prices are '-'. The nutrition table further down highlights
                                     ' on the mark alone.
-                                    If hairoSplit(2).Contains("(削除済)") And Nyuryoku1 = "-" And Nyuryoku2 = "-" Then '削除済なら
-                                        KoumokuA = KoumokuA & "<tr bgcolor=yellow>" & "<td>" & hairoSplit(2) & "</td><td>" &
+                                    If haigoSplit(2).Contains("(削除済)") And Nyuryoku1 = "-" And Nyuryoku2 = "-" Then '削除済なら
+                                        KoumokuA = KoumokuA & "<tr bgcolor=yellow>" & "<td>" & haigoSplit(2) & "</td><td>" &
                                         Nyuryoku1 & "</td><td>" &
                                         Nyuryoku2 & "</td><td>" &
                                         juryo4 & "</td><td>" &
                                         juryo1 & "</td><td>" &
                                         juryo2 & "</td><td>" &
-                                        hairoSplit(15) & "</td></tr>"
+                                        haigoSplit(15) & "</td></tr>"
 
                                     Else
-                                        KoumokuA = KoumokuA & "<tr>" & "<td>" & hairoSplit(2) & "</td><td>" &
+                                        KoumokuA = KoumokuA & "<tr>" & "<td>" & haigoSplit(2) & "</td><td>" &
                                         Nyuryoku1 & "</td><td>" &
                                         Nyuryoku2 & "</td><td>" &
                                         juryo4 & "</td><td>" &
                                         juryo1 & "</td><td>" &
                                         juryo2 & "</td><td>" &
-                                        hairoSplit(15) & "</td></tr>"
+                                        haigoSplit(15) & "</td></tr>"
                                     End If
                                 Next
 
@@ -402,14 +402,14 @@ Partial Public Class Form1
                                 ' rows, so one missing value in either list blanks the combined
                                 ' total. Rows are pink, and deleted ones #cd853f, to match the
                                 ' legend printed above the table.
-                                For Each hairo_temp As String In ListBox10.Items
-                                    Dim hairoSplit As String() = Split(hairo_temp, ",")
+                                For Each haigo_temp As String In ListBox10.Items
+                                    Dim haigoSplit As String() = Split(haigo_temp, ",")
 
-                                    If IsNumeric(hairoSplit(3)) Then
+                                    If IsNumeric(haigoSplit(3)) Then
 
-                                        Nyuryoku1 = Convert.ToDouble(System.Math.Round(CDec(hairoSplit(3)), 2, MidpointRounding.AwayFromZero))
-                                        If IsNumeric(hairoSplit(14)) Then
-                                            total1 = hairoSplit(3) * hairoSplit(14)
+                                        Nyuryoku1 = Convert.ToDouble(System.Math.Round(CDec(haigoSplit(3)), 2, MidpointRounding.AwayFromZero))
+                                        If IsNumeric(haigoSplit(14)) Then
+                                            total1 = haigoSplit(3) * haigoSplit(14)
                                             total3 = total3 + total1
                                             total1 = System.Math.Round(total1, 2, MidpointRounding.AwayFromZero)
                                             juryo1 = Convert.ToDouble(total1)
@@ -423,11 +423,11 @@ Partial Public Class Form1
                                         count1 = count1 + 1
                                     End If
 
-                                    If IsNumeric(hairoSplit(4)) Then
+                                    If IsNumeric(haigoSplit(4)) Then
 
-                                        Nyuryoku2 = Convert.ToDouble(System.Math.Round(CDec(hairoSplit(4)), 2, MidpointRounding.AwayFromZero))
-                                        If IsNumeric(hairoSplit(14)) Then
-                                            total2 = hairoSplit(4) * hairoSplit(14)
+                                        Nyuryoku2 = Convert.ToDouble(System.Math.Round(CDec(haigoSplit(4)), 2, MidpointRounding.AwayFromZero))
+                                        If IsNumeric(haigoSplit(14)) Then
+                                            total2 = haigoSplit(4) * haigoSplit(14)
                                             total4 = total4 + total2
                                             total2 = System.Math.Round(total2, 2, MidpointRounding.AwayFromZero)
                                             juryo2 = Convert.ToDouble(total2)
@@ -441,8 +441,8 @@ Partial Public Class Form1
                                         count2 = count2 + 1
                                     End If
 
-                                    If IsNumeric(hairoSplit(14)) Then
-                                        juryo3 = hairoSplit(14)
+                                    If IsNumeric(haigoSplit(14)) Then
+                                        juryo3 = haigoSplit(14)
                                         total5 = total5 + juryo3
                                         juryo3 = System.Math.Round(juryo3, 2, MidpointRounding.AwayFromZero)
                                         juryo4 = Convert.ToDouble(juryo3)
@@ -451,22 +451,22 @@ Partial Public Class Form1
                                         count3 = count3 + 1
                                     End If
 
-                                    If hairoSplit(2).Contains("(削除済)") And Nyuryoku1 = "-" And Nyuryoku2 = "-" Then '削除済なら
-                                        KoumokuA = KoumokuA & "<tr bgcolor=#cd853f>" & "<td>" & hairoSplit(2) & "</td><td>" &
+                                    If haigoSplit(2).Contains("(削除済)") And Nyuryoku1 = "-" And Nyuryoku2 = "-" Then '削除済なら
+                                        KoumokuA = KoumokuA & "<tr bgcolor=#cd853f>" & "<td>" & haigoSplit(2) & "</td><td>" &
                                         Nyuryoku1 & "</td><td>" &
                                         Nyuryoku2 & "</td><td>" &
                                         juryo4 & "</td><td>" &
                                         juryo1 & "</td><td>" &
                                         juryo2 & "</td><td>" &
-                                        hairoSplit(15) & "</td></tr>"
+                                        haigoSplit(15) & "</td></tr>"
                                     Else
-                                        KoumokuA = KoumokuA & "<tr bgcolor=pink>" & "<td>" & hairoSplit(2) & "</td><td>" &
+                                        KoumokuA = KoumokuA & "<tr bgcolor=pink>" & "<td>" & haigoSplit(2) & "</td><td>" &
                                         Nyuryoku1 & "</td><td>" &
                                         Nyuryoku2 & "</td><td>" &
                                         juryo4 & "</td><td>" &
                                         juryo1 & "</td><td>" &
                                         juryo2 & "</td><td>" &
-                                        hairoSplit(15) & "</td></tr>"
+                                        haigoSplit(15) & "</td></tr>"
                                     End If
                                 Next
 
@@ -587,10 +587,10 @@ Partial Public Class Form1
                                 Dim count12 As Integer = 0
                                 Dim count13 As Integer = 0
                                 Dim juryou6 As Decimal = 0.0
-                                Dim jusyo1 As String = 0
+                                Dim juryoStr1 As String = 0
                                 Dim count14 As Integer = 0
                                 Dim juryou7 As Decimal = 0.0
-                                Dim jusyo2 As String = 0
+                                Dim juryoStr2 As String = 0
                                 Dim count15 As Integer = 0
                                 Dim goukei1 As Decimal = 0.0
                                 Dim goukei2 As Decimal = 0.0
@@ -624,39 +624,39 @@ Partial Public Class Form1
                                 Dim juryoT3 As String = ""
                                 Dim juryoT4 As String = ""
                                 Dim juryou5 As Decimal = 0.0
-                                Dim shousaijusyo1 As String
-                                Dim ShousaijusyoS As String
+                                Dim shousaiJuryo1 As String
+                                Dim ShousaiJuryoS As String
                                 ' juryou5 has to be summed from the filling rows before the dough
                                 ' loop runs. Every dough row's per-100 g figure divides by field 6
                                 ' plus this total. Filling rows with a non-numeric quantity are
                                 ' skipped here but still show as '-' in the loops below.
-                                For Each hairo_temp As String In ListBox10.Items
-                                    Dim hairoSplit As String() = Split(hairo_temp, ",")
-                                    If IsNumeric(hairoSplit(14)) Then
-                                        juryou5 = juryou5 + hairoSplit(14)
+                                For Each haigo_temp As String In ListBox10.Items
+                                    Dim haigoSplit As String() = Split(haigo_temp, ",")
+                                    If IsNumeric(haigoSplit(14)) Then
+                                        juryou5 = juryou5 + haigoSplit(14)
                                     End If
                                 Next
 
-                                For Each hairo_temp As String In ListBox8.Items
-                                    Dim hairoSplit As String() = Split(hairo_temp, ",")
+                                For Each haigo_temp As String In ListBox8.Items
+                                    Dim haigoSplit As String() = Split(haigo_temp, ",")
 
                                     ' The per-gram columns come from field 5 energy, 9 protein, 6
                                     ' fat, 10 carbohydrate and 8 salt, in the order of the headers
                                     ' above. Each nutrient has its own pair of counters, one per
                                     ' piece and one per 100 g. A missing value therefore blanks
                                     ' only that nutrient's totals.
-                                    If IsNumeric(hairoSplit(5)) Then
-                                        If IsNumeric(hairoSplit(14)) Then
+                                    If IsNumeric(haigoSplit(5)) Then
+                                        If IsNumeric(haigoSplit(14)) Then
                                             ' Per-piece nutrients use raw grams with no yield
                                             ' factor. The yield changes what one piece weighs, not
                                             ' how much of each nutrient it holds. Only the per-100
                                             ' g figures, shousai6 to shousai10, are divided by the
                                             ' yield.
-                                            shousai1 = hairoSplit(5) * hairoSplit(14)
+                                            shousai1 = haigoSplit(5) * haigoSplit(14)
                                             goukei1 = goukei1 + shousai1
                                             shousai1 = System.Math.Round(shousai1, 2, MidpointRounding.AwayFromZero)
                                             Calory11 = Convert.ToDouble(shousai1)
-                                            Calory1 = Convert.ToDouble(System.Math.Round(CDec(hairoSplit(5)), 2, MidpointRounding.AwayFromZero))
+                                            Calory1 = Convert.ToDouble(System.Math.Round(CDec(haigoSplit(5)), 2, MidpointRounding.AwayFromZero))
                                             ' The per-100 g share of one dough ingredient is its
                                             ' per-gram value × grams ÷ (yield / 100) × 100 ÷
                                             ' (field 6 + juryou5). With field 6 at 60 g, fillings
@@ -666,7 +666,7 @@ Partial Public Class Form1
                                             ' the filling total, not the sum of the dough rows.
                                             ' The gram column without yield therefore totals 100
                                             ' only when the dough rows add up to field 6.
-                                            shousai6 = hairoSplit(5) * (hairoSplit(14) / (itemArray(16) / 100) * (100 / (itemArray(6) + juryou5)))
+                                            shousai6 = haigoSplit(5) * (haigoSplit(14) / (itemArray(16) / 100) * (100 / (itemArray(6) + juryou5)))
                                             goukei7 = goukei7 + shousai6
                                             shousai6 = System.Math.Round(shousai6, 2, MidpointRounding.AwayFromZero)
                                             Calory111 = Convert.ToDouble(shousai6)
@@ -675,7 +675,7 @@ Partial Public Class Form1
                                             count4 = count4 + 1
                                             Calory111 = "-"
                                             count9 = count9 + 1
-                                            Calory1 = Convert.ToDouble(System.Math.Round(CDec(hairoSplit(5)), 2, MidpointRounding.AwayFromZero))
+                                            Calory1 = Convert.ToDouble(System.Math.Round(CDec(haigoSplit(5)), 2, MidpointRounding.AwayFromZero))
                                         End If
                                     Else
                                         Calory11 = "-"
@@ -685,14 +685,14 @@ Partial Public Class Form1
                                         Calory1 = "-"
                                     End If
 
-                                    If IsNumeric(hairoSplit(9)) Then
-                                        If IsNumeric(hairoSplit(14)) Then
-                                            shousai2 = hairoSplit(9) * hairoSplit(14)
+                                    If IsNumeric(haigoSplit(9)) Then
+                                        If IsNumeric(haigoSplit(14)) Then
+                                            shousai2 = haigoSplit(9) * haigoSplit(14)
                                             goukei2 = goukei2 + shousai2
                                             shousai2 = System.Math.Round(shousai2, 2, MidpointRounding.AwayFromZero)
                                             Calory22 = Convert.ToDouble(shousai2)
-                                            Calory2 = Convert.ToDouble(System.Math.Round(CDec(hairoSplit(9)), 2, MidpointRounding.AwayFromZero))
-                                            shousai7 = hairoSplit(9) * (hairoSplit(14) / (itemArray(16) / 100) * (100 / (itemArray(6) + juryou5)))
+                                            Calory2 = Convert.ToDouble(System.Math.Round(CDec(haigoSplit(9)), 2, MidpointRounding.AwayFromZero))
+                                            shousai7 = haigoSplit(9) * (haigoSplit(14) / (itemArray(16) / 100) * (100 / (itemArray(6) + juryou5)))
                                             goukei8 = goukei8 + shousai7
                                             shousai7 = System.Math.Round(shousai7, 2, MidpointRounding.AwayFromZero)
                                             Calory222 = Convert.ToDouble(shousai7)
@@ -701,7 +701,7 @@ Partial Public Class Form1
                                             Calory222 = "-"
                                             count5 = count5 + 1
                                             count10 = count10 + 1
-                                            Calory2 = Convert.ToDouble(System.Math.Round(CDec(hairoSplit(9)), 2, MidpointRounding.AwayFromZero))
+                                            Calory2 = Convert.ToDouble(System.Math.Round(CDec(haigoSplit(9)), 2, MidpointRounding.AwayFromZero))
                                         End If
                                     Else
                                         Calory22 = "-"
@@ -711,14 +711,14 @@ Partial Public Class Form1
                                         Calory2 = "-"
                                     End If
 
-                                    If IsNumeric(hairoSplit(6)) Then
-                                        If IsNumeric(hairoSplit(14)) Then
-                                            shousai3 = hairoSplit(6) * hairoSplit(14)
+                                    If IsNumeric(haigoSplit(6)) Then
+                                        If IsNumeric(haigoSplit(14)) Then
+                                            shousai3 = haigoSplit(6) * haigoSplit(14)
                                             goukei3 = goukei3 + shousai3
                                             shousai3 = System.Math.Round(shousai3, 2, MidpointRounding.AwayFromZero)
                                             Calory33 = Convert.ToDouble(shousai3)
-                                            Calory3 = Convert.ToDouble(System.Math.Round(CDec(hairoSplit(6)), 2, MidpointRounding.AwayFromZero))
-                                            shousai8 = hairoSplit(6) * (hairoSplit(14) / (itemArray(16) / 100) * (100 / (itemArray(6) + juryou5)))
+                                            Calory3 = Convert.ToDouble(System.Math.Round(CDec(haigoSplit(6)), 2, MidpointRounding.AwayFromZero))
+                                            shousai8 = haigoSplit(6) * (haigoSplit(14) / (itemArray(16) / 100) * (100 / (itemArray(6) + juryou5)))
                                             goukei9 = goukei9 + shousai8
                                             shousai8 = System.Math.Round(shousai8, 2, MidpointRounding.AwayFromZero)
                                             Calory333 = Convert.ToDouble(shousai8)
@@ -727,7 +727,7 @@ Partial Public Class Form1
                                             Calory333 = "-"
                                             count6 = count6 + 1
                                             count11 = count11 + 1
-                                            Calory3 = Convert.ToDouble(System.Math.Round(CDec(hairoSplit(6)), 2, MidpointRounding.AwayFromZero))
+                                            Calory3 = Convert.ToDouble(System.Math.Round(CDec(haigoSplit(6)), 2, MidpointRounding.AwayFromZero))
                                         End If
 
                                     Else
@@ -738,20 +738,20 @@ Partial Public Class Form1
                                         Calory3 = "-"
                                     End If
 
-                                    If IsNumeric(hairoSplit(10)) Then
-                                        If IsNumeric(hairoSplit(14)) Then
-                                            shousai4 = hairoSplit(10) * hairoSplit(14)
+                                    If IsNumeric(haigoSplit(10)) Then
+                                        If IsNumeric(haigoSplit(14)) Then
+                                            shousai4 = haigoSplit(10) * haigoSplit(14)
                                             goukei4 = goukei4 + shousai4
                                             shousai4 = System.Math.Round(shousai4, 2, MidpointRounding.AwayFromZero)
                                             Calory44 = Convert.ToDouble(shousai4)
-                                            Calory4 = Convert.ToDouble(System.Math.Round(CDec(hairoSplit(10)), 2, MidpointRounding.AwayFromZero))
-                                            shousai9 = hairoSplit(10) * (hairoSplit(14) / (itemArray(16) / 100) * (100 / (itemArray(6) + juryou5)))
+                                            Calory4 = Convert.ToDouble(System.Math.Round(CDec(haigoSplit(10)), 2, MidpointRounding.AwayFromZero))
+                                            shousai9 = haigoSplit(10) * (haigoSplit(14) / (itemArray(16) / 100) * (100 / (itemArray(6) + juryou5)))
                                             goukei10 = goukei10 + shousai9
                                             shousai9 = System.Math.Round(shousai9, 2, MidpointRounding.AwayFromZero)
                                             Calory444 = Convert.ToDouble(shousai9)
                                         Else
                                             Calory44 = "-"
-                                            Calory4 = Convert.ToDouble(System.Math.Round(CDec(hairoSplit(10)), 2, MidpointRounding.AwayFromZero))
+                                            Calory4 = Convert.ToDouble(System.Math.Round(CDec(haigoSplit(10)), 2, MidpointRounding.AwayFromZero))
                                             count7 = count7 + 1
                                             Calory444 = "-"
                                             count12 = count12 + 1
@@ -764,20 +764,20 @@ Partial Public Class Form1
                                         count12 = count12 + 1
                                     End If
 
-                                    If IsNumeric(hairoSplit(8)) Then
-                                        If IsNumeric(hairoSplit(14)) Then
-                                            shousai5 = hairoSplit(8) * hairoSplit(14)
+                                    If IsNumeric(haigoSplit(8)) Then
+                                        If IsNumeric(haigoSplit(14)) Then
+                                            shousai5 = haigoSplit(8) * haigoSplit(14)
                                             goukei5 = goukei5 + shousai5
                                             shousai5 = System.Math.Round(shousai5, 2, MidpointRounding.AwayFromZero)
                                             Calory55 = Convert.ToDouble(shousai5)
-                                            Calory5 = Convert.ToDouble(System.Math.Round(CDec(hairoSplit(8)), 2, MidpointRounding.AwayFromZero))
-                                            shousai10 = hairoSplit(8) * (hairoSplit(14) / (itemArray(16) / 100) * (100 / (itemArray(6) + juryou5)))
+                                            Calory5 = Convert.ToDouble(System.Math.Round(CDec(haigoSplit(8)), 2, MidpointRounding.AwayFromZero))
+                                            shousai10 = haigoSplit(8) * (haigoSplit(14) / (itemArray(16) / 100) * (100 / (itemArray(6) + juryou5)))
                                             goukei11 = goukei11 + shousai10
                                             shousai10 = System.Math.Round(shousai10, 2, MidpointRounding.AwayFromZero)
                                             Calory555 = Convert.ToDouble(shousai10)
                                         Else
                                             Calory55 = "-"
-                                            Calory5 = Convert.ToDouble(System.Math.Round(CDec(hairoSplit(8)), 2, MidpointRounding.AwayFromZero))
+                                            Calory5 = Convert.ToDouble(System.Math.Round(CDec(haigoSplit(8)), 2, MidpointRounding.AwayFromZero))
                                             count8 = count8 + 1
                                             Calory555 = "-"
                                             count13 = count13 + 1
@@ -790,63 +790,63 @@ Partial Public Class Form1
                                         count13 = count13 + 1
                                     End If
 
-                                    If IsNumeric(hairoSplit(14)) Then
-                                        juryou6 = hairoSplit(14)
+                                    If IsNumeric(haigoSplit(14)) Then
+                                        juryou6 = haigoSplit(14)
                                         goukei6 = goukei6 + juryou6
                                         juryou6 = System.Math.Round(juryou6, 2, MidpointRounding.AwayFromZero)
-                                        jusyo1 = Convert.ToDouble(juryou6)
+                                        juryoStr1 = Convert.ToDouble(juryou6)
                                         ' juryou7 is the ingredient's grams per 100 g before
                                         ' yield, and kosuuG is the same after yield. For 30 g out
                                         ' of 80 g raw per piece, juryou7 = 37.5 and kosuuG at a
                                         ' yield of 90 = 41.67. The yield divides here: 80 g raw
                                         ' becomes 72 g finished, so each 100 g of finished product
                                         ' takes more than 100 g of raw material.
-                                        juryou7 = hairoSplit(14) * (100 / (itemArray(6) + juryou5))
+                                        juryou7 = haigoSplit(14) * (100 / (itemArray(6) + juryou5))
                                         goukei12 = goukei12 + juryou7
                                         juryou7 = System.Math.Round(juryou7, 2, MidpointRounding.AwayFromZero)
-                                        jusyo2 = Convert.ToDouble(juryou7)
+                                        juryoStr2 = Convert.ToDouble(juryou7)
                                         '仕上がり重量比の増減も考慮する
-                                        kosuuG = hairoSplit(14) / (itemArray(16) / 100) * (100 / (itemArray(6) + juryou5))
+                                        kosuuG = haigoSplit(14) / (itemArray(16) / 100) * (100 / (itemArray(6) + juryou5))
                                         goukei13 = goukei13 + kosuuG
                                         kosuuG = System.Math.Round(kosuuG, 2, MidpointRounding.AwayFromZero)
                                         kosuuG2 = Convert.ToDouble(kosuuG)
                                     Else
-                                        jusyo1 = "-"
+                                        juryoStr1 = "-"
                                         count14 = count14 + 1
-                                        jusyo2 = "-"
+                                        juryoStr2 = "-"
                                         count15 = count15 + 1
                                         kosuuG2 = "-"
                                         count16 = count16 + 1
                                     End If
 
                                     If itemArray(16) <> 100 Then
-                                        Shousai_juryo6 = kosuuG2 & " &#8658; " & jusyo2
+                                        Shousai_juryo6 = kosuuG2 & " &#8658; " & juryoStr2
                                     End If
 
                                     ' The per-piece and per-100 g tables must list the same rows
                                     ' in the same order, so both are extended inside one loop pass
                                     ' with the same highlight rule.
-                                    If hairoSplit(2).Contains("(削除済)") Then '削除済なら
-                                        KoumokuA = KoumokuA & "<tr bgcolor=yellow>" & "<td>" & hairoSplit(2) & "</td><td>" &
+                                    If haigoSplit(2).Contains("(削除済)") Then '削除済なら
+                                        KoumokuA = KoumokuA & "<tr bgcolor=yellow>" & "<td>" & haigoSplit(2) & "</td><td>" &
                                         Calory1 & "</td><td>" &
                                         Calory2 & "</td><td>" &
                                         Calory3 & "</td><td>" &
                                         Calory4 & "</td><td>" &
                                         Calory5 & "</td><td>" &
-                                        jusyo1 & "</td><td>" &
+                                        juryoStr1 & "</td><td>" &
                                         Calory11 & "</td><td>" &
                                         Calory22 & "</td><td>" &
                                         Calory33 & "</td><td>" &
                                         Calory44 & "</td><td>" &
                                         Calory55 & "</td></tr>"
                                     Else
-                                        KoumokuA = KoumokuA & "<tr>" & "<td>" & hairoSplit(2) & "</td><td>" &
+                                        KoumokuA = KoumokuA & "<tr>" & "<td>" & haigoSplit(2) & "</td><td>" &
                                         Calory1 & "</td><td>" &
                                         Calory2 & "</td><td>" &
                                         Calory3 & "</td><td>" &
                                         Calory4 & "</td><td>" &
                                         Calory5 & "</td><td>" &
-                                        jusyo1 & "</td><td>" &
+                                        juryoStr1 & "</td><td>" &
                                         Calory11 & "</td><td>" &
                                         Calory22 & "</td><td>" &
                                         Calory33 & "</td><td>" &
@@ -854,8 +854,8 @@ Partial Public Class Form1
                                         Calory55 & "</td></tr>"
                                     End If
 
-                                    If hairoSplit(2).Contains("(削除済)") Then '削除済なら
-                                        NutritionCalo2 = NutritionCalo2 & "<tr bgcolor=yellow>" & "<td>" & hairoSplit(2) & "</td><td>" &
+                                    If haigoSplit(2).Contains("(削除済)") Then '削除済なら
+                                        NutritionCalo2 = NutritionCalo2 & "<tr bgcolor=yellow>" & "<td>" & haigoSplit(2) & "</td><td>" &
                                         Calory1 & "</td><td>" &
                                         Calory2 & "</td><td>" &
                                         Calory3 & "</td><td>" &
@@ -868,7 +868,7 @@ Partial Public Class Form1
                                         Calory444 & "</td><td>" &
                                         Calory555 & "</td></tr>"
                                     Else
-                                        NutritionCalo2 = NutritionCalo2 & "<tr>" & "<td>" & hairoSplit(2) & "</td><td>" &
+                                        NutritionCalo2 = NutritionCalo2 & "<tr>" & "<td>" & haigoSplit(2) & "</td><td>" &
                                         Calory1 & "</td><td>" &
                                         Calory2 & "</td><td>" &
                                         Calory3 & "</td><td>" &
@@ -886,16 +886,16 @@ Partial Public Class Form1
                                 ' The filling loop sets the per-gram cell before checking the
                                 ' quantity, so a filling with no quantity still shows its per-gram
                                 ' values while its amounts are '-'.
-                                For Each hairo_temp As String In ListBox10.Items
-                                    Dim hairoSplit As String() = Split(hairo_temp, ",")
-                                    If IsNumeric(hairoSplit(5)) Then
-                                        Calory1 = Convert.ToDouble(System.Math.Round(CDec(hairoSplit(5)), 2, MidpointRounding.AwayFromZero))
-                                        If IsNumeric(hairoSplit(14)) Then
-                                            shousai1 = hairoSplit(5) * hairoSplit(14)
+                                For Each haigo_temp As String In ListBox10.Items
+                                    Dim haigoSplit As String() = Split(haigo_temp, ",")
+                                    If IsNumeric(haigoSplit(5)) Then
+                                        Calory1 = Convert.ToDouble(System.Math.Round(CDec(haigoSplit(5)), 2, MidpointRounding.AwayFromZero))
+                                        If IsNumeric(haigoSplit(14)) Then
+                                            shousai1 = haigoSplit(5) * haigoSplit(14)
                                             goukei1 = goukei1 + shousai1
                                             shousai1 = System.Math.Round(shousai1, 2, MidpointRounding.AwayFromZero)
                                             Calory11 = Convert.ToDouble(shousai1)
-                                            shousai6 = hairoSplit(5) * (hairoSplit(14) / (itemArray(16) / 100) * (100 / (itemArray(6) + juryou5)))
+                                            shousai6 = haigoSplit(5) * (haigoSplit(14) / (itemArray(16) / 100) * (100 / (itemArray(6) + juryou5)))
                                             goukei7 = goukei7 + shousai6
                                             shousai6 = System.Math.Round(shousai6, 2, MidpointRounding.AwayFromZero)
                                             Calory111 = Convert.ToDouble(shousai6)
@@ -914,14 +914,14 @@ Partial Public Class Form1
                                         count9 = count9 + 1
                                     End If
 
-                                    If IsNumeric(hairoSplit(9)) Then
-                                        Calory2 = Convert.ToDouble(System.Math.Round(CDec(hairoSplit(9)), 2, MidpointRounding.AwayFromZero))
-                                        If IsNumeric(hairoSplit(14)) Then
-                                            shousai2 = hairoSplit(9) * hairoSplit(14)
+                                    If IsNumeric(haigoSplit(9)) Then
+                                        Calory2 = Convert.ToDouble(System.Math.Round(CDec(haigoSplit(9)), 2, MidpointRounding.AwayFromZero))
+                                        If IsNumeric(haigoSplit(14)) Then
+                                            shousai2 = haigoSplit(9) * haigoSplit(14)
                                             goukei2 = goukei2 + shousai2
                                             shousai2 = System.Math.Round(shousai2, 2, MidpointRounding.AwayFromZero)
                                             Calory22 = Convert.ToDouble(shousai2)
-                                            shousai7 = hairoSplit(9) * (hairoSplit(14) / (itemArray(16) / 100) * (100 / (itemArray(6) + juryou5)))
+                                            shousai7 = haigoSplit(9) * (haigoSplit(14) / (itemArray(16) / 100) * (100 / (itemArray(6) + juryou5)))
                                             goukei8 = goukei8 + shousai7
                                             shousai7 = System.Math.Round(shousai7, 2, MidpointRounding.AwayFromZero)
                                             Calory222 = Convert.ToDouble(shousai7)
@@ -940,14 +940,14 @@ Partial Public Class Form1
                                         count10 = count10 + 1
                                     End If
 
-                                    If IsNumeric(hairoSplit(6)) Then
-                                        Calory3 = Convert.ToDouble(System.Math.Round(CDec(hairoSplit(6)), 2, MidpointRounding.AwayFromZero))
-                                        If IsNumeric(hairoSplit(14)) Then
-                                            shousai3 = hairoSplit(6) * hairoSplit(14)
+                                    If IsNumeric(haigoSplit(6)) Then
+                                        Calory3 = Convert.ToDouble(System.Math.Round(CDec(haigoSplit(6)), 2, MidpointRounding.AwayFromZero))
+                                        If IsNumeric(haigoSplit(14)) Then
+                                            shousai3 = haigoSplit(6) * haigoSplit(14)
                                             goukei3 = goukei3 + shousai3
                                             shousai3 = System.Math.Round(shousai3, 2, MidpointRounding.AwayFromZero)
                                             Calory33 = Convert.ToDouble(shousai3)
-                                            shousai8 = hairoSplit(6) * (hairoSplit(14) / (itemArray(16) / 100) * (100 / (itemArray(6) + juryou5)))
+                                            shousai8 = haigoSplit(6) * (haigoSplit(14) / (itemArray(16) / 100) * (100 / (itemArray(6) + juryou5)))
                                             goukei9 = goukei9 + shousai8
                                             shousai8 = System.Math.Round(shousai8, 2, MidpointRounding.AwayFromZero)
                                             Calory333 = Convert.ToDouble(shousai8)
@@ -966,14 +966,14 @@ Partial Public Class Form1
                                         count11 = count11 + 1
                                     End If
 
-                                    If IsNumeric(hairoSplit(10)) Then
-                                        Calory4 = Convert.ToDouble(System.Math.Round(CDec(hairoSplit(10)), 2, MidpointRounding.AwayFromZero))
-                                        If IsNumeric(hairoSplit(14)) Then
-                                            shousai4 = hairoSplit(10) * hairoSplit(14)
+                                    If IsNumeric(haigoSplit(10)) Then
+                                        Calory4 = Convert.ToDouble(System.Math.Round(CDec(haigoSplit(10)), 2, MidpointRounding.AwayFromZero))
+                                        If IsNumeric(haigoSplit(14)) Then
+                                            shousai4 = haigoSplit(10) * haigoSplit(14)
                                             goukei4 = goukei4 + shousai4
                                             shousai4 = System.Math.Round(shousai4, 2, MidpointRounding.AwayFromZero)
                                             Calory44 = Convert.ToDouble(shousai4)
-                                            shousai9 = hairoSplit(10) * (hairoSplit(14) / (itemArray(16) / 100) * (100 / (itemArray(6) + juryou5)))
+                                            shousai9 = haigoSplit(10) * (haigoSplit(14) / (itemArray(16) / 100) * (100 / (itemArray(6) + juryou5)))
                                             goukei10 = goukei10 + shousai9
                                             shousai9 = System.Math.Round(shousai9, 2, MidpointRounding.AwayFromZero)
                                             Calory444 = Convert.ToDouble(shousai9)
@@ -992,14 +992,14 @@ Partial Public Class Form1
                                         count12 = count12 + 1
                                     End If
 
-                                    If IsNumeric(hairoSplit(8)) Then
-                                        Calory5 = Convert.ToDouble(System.Math.Round(CDec(hairoSplit(8)), 2, MidpointRounding.AwayFromZero))
-                                        If IsNumeric(hairoSplit(14)) Then
-                                            shousai5 = hairoSplit(8) * hairoSplit(14)
+                                    If IsNumeric(haigoSplit(8)) Then
+                                        Calory5 = Convert.ToDouble(System.Math.Round(CDec(haigoSplit(8)), 2, MidpointRounding.AwayFromZero))
+                                        If IsNumeric(haigoSplit(14)) Then
+                                            shousai5 = haigoSplit(8) * haigoSplit(14)
                                             goukei5 = goukei5 + shousai5
                                             shousai5 = System.Math.Round(shousai5, 2, MidpointRounding.AwayFromZero)
                                             Calory55 = Convert.ToDouble(shousai5)
-                                            shousai10 = hairoSplit(8) * (hairoSplit(14) / (itemArray(16) / 100) * (100 / (itemArray(6) + juryou5)))
+                                            shousai10 = haigoSplit(8) * (haigoSplit(14) / (itemArray(16) / 100) * (100 / (itemArray(6) + juryou5)))
                                             goukei11 = goukei11 + shousai10
                                             shousai10 = System.Math.Round(shousai10, 2, MidpointRounding.AwayFromZero)
                                             Calory555 = Convert.ToDouble(shousai10)
@@ -1018,54 +1018,54 @@ Partial Public Class Form1
                                         count13 = count13 + 1
                                     End If
 
-                                    If IsNumeric(hairoSplit(14)) Then
-                                        juryou6 = hairoSplit(14)
+                                    If IsNumeric(haigoSplit(14)) Then
+                                        juryou6 = haigoSplit(14)
                                         goukei6 = goukei6 + juryou6
                                         juryou6 = System.Math.Round(juryou6, 2, MidpointRounding.AwayFromZero)
-                                        jusyo1 = Convert.ToDouble(juryou6)
-                                        juryou7 = hairoSplit(14) * (100 / (itemArray(6) + juryou5))
+                                        juryoStr1 = Convert.ToDouble(juryou6)
+                                        juryou7 = haigoSplit(14) * (100 / (itemArray(6) + juryou5))
                                         goukei12 = goukei12 + juryou7
                                         juryou7 = System.Math.Round(juryou7, 2, MidpointRounding.AwayFromZero)
-                                        jusyo2 = Convert.ToDouble(juryou7)
-                                        kosuuG = hairoSplit(14) / (itemArray(16) / 100) * (100 / (itemArray(6) + juryou5))
+                                        juryoStr2 = Convert.ToDouble(juryou7)
+                                        kosuuG = haigoSplit(14) / (itemArray(16) / 100) * (100 / (itemArray(6) + juryou5))
                                         goukei13 = goukei13 + kosuuG
                                         kosuuG = System.Math.Round(kosuuG, 2, MidpointRounding.AwayFromZero)
                                         kosuuG2 = Convert.ToDouble(kosuuG)
 
                                     Else
-                                        jusyo1 = "-"
+                                        juryoStr1 = "-"
                                         count14 = count14 + 1
-                                        jusyo2 = "-"
+                                        juryoStr2 = "-"
                                         count15 = count15 + 1
                                         kosuuG2 = "-"
                                         count16 = count16 + 1
                                     End If
 
                                     If itemArray(16) <> 100 Then
-                                        Shousai_juryo6 = kosuuG2 & " &#8658; " & jusyo2
+                                        Shousai_juryo6 = kosuuG2 & " &#8658; " & juryoStr2
                                     End If
 
-                                    If hairoSplit(2).Contains("(削除済)") Then '削除済なら
-                                        KoumokuA = KoumokuA & "<tr bgcolor=#cd853f>" & "<td>" & hairoSplit(2) & "</td><td>" &
+                                    If haigoSplit(2).Contains("(削除済)") Then '削除済なら
+                                        KoumokuA = KoumokuA & "<tr bgcolor=#cd853f>" & "<td>" & haigoSplit(2) & "</td><td>" &
                                         Calory1 & "</td><td>" &
                                         Calory2 & "</td><td>" &
                                         Calory3 & "</td><td>" &
                                         Calory4 & "</td><td>" &
                                         Calory5 & "</td><td>" &
-                                        jusyo1 & "</td><td>" &
+                                        juryoStr1 & "</td><td>" &
                                         Calory11 & "</td><td>" &
                                         Calory22 & "</td><td>" &
                                         Calory33 & "</td><td>" &
                                         Calory44 & "</td><td>" &
                                         Calory55 & "</td></tr>"
                                     Else
-                                        KoumokuA = KoumokuA & "<tr bgcolor=pink>" & "<td>" & hairoSplit(2) & "</td><td>" &
+                                        KoumokuA = KoumokuA & "<tr bgcolor=pink>" & "<td>" & haigoSplit(2) & "</td><td>" &
                                         Calory1 & "</td><td>" &
                                         Calory2 & "</td><td>" &
                                         Calory3 & "</td><td>" &
                                         Calory4 & "</td><td>" &
                                         Calory5 & "</td><td>" &
-                                        jusyo1 & "</td><td>" &
+                                        juryoStr1 & "</td><td>" &
                                         Calory11 & "</td><td>" &
                                         Calory22 & "</td><td>" &
                                         Calory33 & "</td><td>" &
@@ -1073,8 +1073,8 @@ Partial Public Class Form1
                                         Calory55 & "</td></tr>"
                                     End If
 
-                                    If hairoSplit(2).Contains("(削除済)") Then '削除済なら
-                                        NutritionCalo2 = NutritionCalo2 & "<tr bgcolor=#cd853f>" & "<td>" & hairoSplit(2) & "</td><td>" &
+                                    If haigoSplit(2).Contains("(削除済)") Then '削除済なら
+                                        NutritionCalo2 = NutritionCalo2 & "<tr bgcolor=#cd853f>" & "<td>" & haigoSplit(2) & "</td><td>" &
                                         Calory1 & "</td><td>" &
                                         Calory2 & "</td><td>" &
                                         Calory3 & "</td><td>" &
@@ -1087,7 +1087,7 @@ Partial Public Class Form1
                                         Calory444 & "</td><td>" &
                                         Calory555 & "</td></tr>"
                                     Else
-                                        NutritionCalo2 = NutritionCalo2 & "<tr bgcolor=pink>" & "<td>" & hairoSplit(2) & "</td><td>" &
+                                        NutritionCalo2 = NutritionCalo2 & "<tr bgcolor=pink>" & "<td>" & haigoSplit(2) & "</td><td>" &
                                         Calory1 & "</td><td>" &
                                         Calory2 & "</td><td>" &
                                         Calory3 & "</td><td>" &
@@ -1236,26 +1236,26 @@ Partial Public Class Form1
                                     juryoT4 = "-"
                                 End If
 
-                                shousaijusyo1 = ""
+                                shousaiJuryo1 = ""
                                 If itemArray(16) = 100 Or itemArray(16) = "" Then
-                                    shousaijusyo1 = juryoT1
+                                    shousaiJuryo1 = juryoT1
                                 Else
-                                    shousaijusyo1 = juryoT1 & " &#8658; " & juryoT3 & "<br><br><font  style='font-weight: normal;font-size: 10pt;'>仕上がり重量比" & itemArray(16) & "%</font>"
+                                    shousaiJuryo1 = juryoT1 & " &#8658; " & juryoT3 & "<br><br><font  style='font-weight: normal;font-size: 10pt;'>仕上がり重量比" & itemArray(16) & "%</font>"
                                 End If
 
-                                ShousaijusyoS = ""
+                                ShousaiJuryoS = ""
                                 If itemArray(16) <> 100 Then
                                     ' The arrow reads "grams with yield ⇒ grams without". With 80
                                     ' g raw per piece and a yield of 90, the totals show 111.11 ⇒
                                     ' 100: 111.11 g of raw material go into each 100 g of finished
                                     ' product.
-                                    ShousaijusyoS = juryoT4 & " &#8658; " & juryoT2 & "<br><br><font  style='font-weight: normal;font-size: 10pt;'>仕上がり重量比" & itemArray(16) & "%</font>"
+                                    ShousaiJuryoS = juryoT4 & " &#8658; " & juryoT2 & "<br><br><font  style='font-weight: normal;font-size: 10pt;'>仕上がり重量比" & itemArray(16) & "%</font>"
                                 Else
-                                    ShousaijusyoS = juryoT2
+                                    ShousaiJuryoS = juryoT2
                                 End If
                                 ' The per-piece total row leaves the five per-gram columns as '-',
                                 ' because a sum of per-gram values has no meaning.
-                                KoumokuA = KoumokuA & "<tr><th>合計</th><th>-</th><th>-</th><th>-</th><th>-</th><th>-</th><th nowrap>" & shousaijusyo1 & "</th><th>" &
+                                KoumokuA = KoumokuA & "<tr><th>合計</th><th>-</th><th>-</th><th>-</th><th>-</th><th>-</th><th nowrap>" & shousaiJuryo1 & "</th><th>" &
                                 goukeiStr1 & "</th><th>" &
                                 goukeiStr2 & "</th><th>" &
                                 goukeiStr3 & "</th><th>" &
@@ -1263,7 +1263,7 @@ Partial Public Class Form1
                                 goukeiStr5 & "</th></tr>"
                                 ' The per-100 g total row uses the yield-adjusted gram total
                                 ' together with the goukei7 to goukei11 sums.
-                                NutritionCalo2 = NutritionCalo2 & "<tr><th>合計</th><th>-</th><th>-</th><th>-</th><th>-</th><th>-</th><th nowrap>" & ShousaijusyoS & "</th><th>" &
+                                NutritionCalo2 = NutritionCalo2 & "<tr><th>合計</th><th>-</th><th>-</th><th>-</th><th>-</th><th>-</th><th nowrap>" & ShousaiJuryoS & "</th><th>" &
                                 goukeiStrG1 & "</th><th>" &
                                 goukeiStrG2 & "</th><th>" &
                                 goukeiStrG3 & "</th><th>" &

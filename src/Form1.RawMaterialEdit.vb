@@ -1,7 +1,7 @@
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Private Sub 訂正削除oolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 訂正削除ToolStripMenuItem1.Click, 製品の登録ToolStripMenuItem.Click
+    Private Sub 訂正削除ToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles 訂正削除ToolStripMenuItem1.Click, 製品の登録ToolStripMenuItem.Click
         Try
             ' With nothing selected, SelectedItem is Nothing, which compares equal to "" here.
             If ListBox2.SelectedItem = "" Then

@@ -513,14 +513,14 @@ Partial Public Class Form1
 
             '画面分辨度を確認し、画面の解像度より大きい表示サイズの場合は最大化する。
             Dim DisplayWidth As Integer = SystemInformation.WorkingArea.Width
-            Dim DisplayHigh As Integer = SystemInformation.WorkingArea.Height
+            Dim DisplayHeight As Integer = SystemInformation.WorkingArea.Height
 
             Dim MyWidth As Integer = Me.Width
-            Dim Myhigh As Integer = Me.Height
+            Dim MyHeight As Integer = Me.Height
 
             ' WorkingArea excludes the taskbar. A form larger than the usable screen in either
             ' direction is maximised.
-            If DisplayWidth < MyWidth Or DisplayHigh < Myhigh Then
+            If DisplayWidth < MyWidth Or DisplayHeight < MyHeight Then
                 Me.WindowState = FormWindowState.Maximized
             End If
 

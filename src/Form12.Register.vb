@@ -634,8 +634,8 @@ Partial Public Class Form12
                         Do Until EOF(1)
                             StrBuff2 = LineInput(1)
 
-                            Dim SrtBbu = Split(StrBuff2, ",")
-                            Dim StrRes As String = SrtBbu(0)
+                            Dim LineFields = Split(StrBuff2, ",")
+                            Dim StrRes As String = LineFields(0)
 
                             Dim StrRes1 = StrRes.ToCharArray
                             Dim StrRes2 = Array.FindAll(StrRes1, Function(ch) ch Like "[0-9]")
@@ -673,22 +673,22 @@ BackStart:
                     Do Until EOF(52)
                         StrBuff = LineInput(52)
 
-                        Dim SrtBbu = Split(StrBuff, ",")
-                        If SrtBbu(5) <> "" Then
-                            Dim StrBbu2() = Split(SrtBbu(5), "<>")
-                            Dim StrBbu3 = UBound(StrBbu2)
-                            For i = 0 To StrBbu3
-                                Dim StrBbu4() = Split(StrBbu2(i), "#")
-                                If StrBbu4(0).Contains("J") = True Then
-                                    Dim Gradc1 As String = StrBbu4(0)
-                                    Dim Gradc2 As Char() = Gradc1.ToCharArray
-                                    Dim Gradc3 = Array.FindAll(Gradc2, Function(ch) ch Like "[0-9]")
+                        Dim LineFields = Split(StrBuff, ",")
+                        If LineFields(5) <> "" Then
+                            Dim EntryList() = Split(LineFields(5), "<>")
+                            Dim LastIndex = UBound(EntryList)
+                            For i = 0 To LastIndex
+                                Dim EntryParts() = Split(EntryList(i), "#")
+                                If EntryParts(0).Contains("J") = True Then
+                                    Dim UsedId As String = EntryParts(0)
+                                    Dim UsedIdChars As Char() = UsedId.ToCharArray
+                                    Dim UsedIdDigits = Array.FindAll(UsedIdChars, Function(ch) ch Like "[0-9]")
                                     ' Only the digits of the ID are kept, so "J12" compares as 12.
                                     ' An ID with no digits fails this conversion and ends the
                                     ' click through the Catch.
-                                    Dim ID_Gene_Kaisou1 As Integer = New String(Gradc3)
+                                    Dim UsedIdNumber As Integer = New String(UsedIdDigits)
 
-                                    If CDbl(ID2) = ID_Gene_Kaisou1 Then
+                                    If CDbl(ID2) = UsedIdNumber Then
                                         ID2 = CDbl(ID2) + 1
                                         GoTo BackStart
                                     End If
@@ -713,19 +713,19 @@ BackStart:
                     Do Until EOF(53)
                         StrBuff = LineInput(53)
 
-                        Dim SrtBbu = Split(StrBuff, ",")
-                        If SrtBbu(10) <> "" Then
-                            Dim StrBbu2() = Split(SrtBbu(10), "<>")
-                            Dim StrBbu3 = UBound(StrBbu2)
-                            For i = 0 To StrBbu3
-                                Dim StrBbu4() = Split(StrBbu2(i), "#")
-                                If StrBbu4(0).Contains("J") = True Then
-                                    Dim Gradc1 As String = StrBbu4(0)
-                                    Dim Gradc2 As Char() = Gradc1.ToCharArray
-                                    Dim Gradc3 = Array.FindAll(Gradc2, Function(ch) ch Like "[0-9]")
-                                    Dim ID_Gene_Kaisou1 As Integer = New String(Gradc3)
+                        Dim LineFields = Split(StrBuff, ",")
+                        If LineFields(10) <> "" Then
+                            Dim EntryList() = Split(LineFields(10), "<>")
+                            Dim LastIndex = UBound(EntryList)
+                            For i = 0 To LastIndex
+                                Dim EntryParts() = Split(EntryList(i), "#")
+                                If EntryParts(0).Contains("J") = True Then
+                                    Dim UsedId As String = EntryParts(0)
+                                    Dim UsedIdChars As Char() = UsedId.ToCharArray
+                                    Dim UsedIdDigits = Array.FindAll(UsedIdChars, Function(ch) ch Like "[0-9]")
+                                    Dim UsedIdNumber As Integer = New String(UsedIdDigits)
 
-                                    If CDbl(ID2) = ID_Gene_Kaisou1 Then
+                                    If CDbl(ID2) = UsedIdNumber Then
                                         ID2 = CDbl(ID2) + 1
                                         GoTo BackStart
                                     End If
@@ -750,19 +750,19 @@ BackStart:
                     Do Until EOF(54)
 
                         StrBuff = LineInput(54)
-                        Dim SrtBbu = Split(StrBuff, ",")
-                        If SrtBbu(5) <> "" Then
-                            Dim StrBbu2() = Split(SrtBbu(5), "<>")
-                            Dim StrBbu3 = UBound(StrBbu2)
-                            For i = 0 To StrBbu3
-                                Dim StrBbu4() = Split(StrBbu2(i), "#")
-                                If StrBbu4(0).Contains("J") = True Then
-                                    Dim Gradc1 As String = StrBbu4(0)
-                                    Dim Gradc2 As Char() = Gradc1.ToCharArray
-                                    Dim Gradc3 = Array.FindAll(Gradc2, Function(ch) ch Like "[0-9]")
-                                    Dim ID_Gene_Kaisou1 As Integer = New String(Gradc3)
+                        Dim LineFields = Split(StrBuff, ",")
+                        If LineFields(5) <> "" Then
+                            Dim EntryList() = Split(LineFields(5), "<>")
+                            Dim LastIndex = UBound(EntryList)
+                            For i = 0 To LastIndex
+                                Dim EntryParts() = Split(EntryList(i), "#")
+                                If EntryParts(0).Contains("J") = True Then
+                                    Dim UsedId As String = EntryParts(0)
+                                    Dim UsedIdChars As Char() = UsedId.ToCharArray
+                                    Dim UsedIdDigits = Array.FindAll(UsedIdChars, Function(ch) ch Like "[0-9]")
+                                    Dim UsedIdNumber As Integer = New String(UsedIdDigits)
 
-                                    If CDbl(ID2) = ID_Gene_Kaisou1 Then
+                                    If CDbl(ID2) = UsedIdNumber Then
                                         ID2 = CDbl(ID2) + 1
                                         GoTo BackStart
                                     End If

@@ -34,13 +34,13 @@ Partial Public Class Form13
 
         ' The combo text is "ID,Name", so element 0 is the ID. An empty box splits to one empty
         ' string, which contains no 'J' and skips the checks.
-        Dim Strage1() As String = Split(ComboBox1.Text, ",")
+        Dim ChkBuff1() As String = Split(ComboBox1.Text, ",")
         ' Any ID containing 'J' is treated as house-made; only those can nest, so only they need
         ' the self-use and depth checks.
-        If Strage1(0).Contains("J") Then
+        If ChkBuff1(0).Contains("J") Then
             ' Direct use of the ingredient in its own recipe is caught here, before the nested
             ' search.
-            If Strage1(0) = TextBox21.Text Then
+            If ChkBuff1(0) = TextBox21.Text Then
                 MsgBox("自信と同じ自家製原材料を配合に含むことはできません。" + vbCrLf + vbCrLf + _
                        "" + "[" + ComboBox1.Text + "] は、自信と同じ自家製原材料です", , "お知らせ")
                 Exit Sub
@@ -49,7 +49,7 @@ Partial Public Class Form13
             ' component would make nesting deeper than five levels. JGC_SelfContainCheck means the
             ' ingredient being edited appears at some level of the component's recipe. The
             ' messages below give these meanings.
-            JikaGenCheck(Strage1(0), TextBox21.Text)
+            JikaGenCheck(ChkBuff1(0), TextBox21.Text)
             If JGC_atta = "yes" Then
                 MsgBox("自家製原材料の配合に自家製原材料を含むことができる階層は5階層までです。" + vbCrLf + vbCrLf + _
                        "" + "[" + ComboBox1.Text + "] を{" + TextBox1.Text + "]に配合すると、[" + TextBox1.Text + "]の配合に自家製原材料を含む階層が5階層より大きくなってしまいます。", , "お知らせ(修正できません)")
@@ -64,14 +64,14 @@ Partial Public Class Form13
 
         ' Slots 2 to 15 repeat the slot-1 checks for their own combo box; a change to one block
         ' has to be made in all fifteen.
-        Dim Strage2() As String = Split(ComboBox2.Text, ",")
-        If Strage2(0).Contains("J") Then
-            If Strage2(0) = TextBox21.Text Then
+        Dim ChkBuff2() As String = Split(ComboBox2.Text, ",")
+        If ChkBuff2(0).Contains("J") Then
+            If ChkBuff2(0) = TextBox21.Text Then
                 MsgBox("自信と同じ自家製原材料を配合に含むことはできません。" + vbCrLf + vbCrLf + _
                        "" + "[" + ComboBox2.Text + "] は、自信と同じ自家製原材料です", , "お知らせ")
                 Exit Sub
             End If
-            JikaGenCheck(Strage2(0), TextBox21.Text)
+            JikaGenCheck(ChkBuff2(0), TextBox21.Text)
             If JGC_atta = "yes" Then
                 MsgBox("自家製原材料の配合に自家製原材料を含むことができる階層は5階層までです。" + vbCrLf + vbCrLf + _
                        "" + "[" + ComboBox2.Text + "] を{" + TextBox1.Text + "]に配合すると、[" + TextBox1.Text + "]の配合に自家製原材料を含む階層が5階層より大きくなってしまいます。", , "お知らせ(修正できません)")
@@ -84,14 +84,14 @@ Partial Public Class Form13
             End If
         End If
 
-        Dim Strage3() As String = Split(ComboBox3.Text, ",")
-        If Strage3(0).Contains("J") Then
-            If Strage3(0) = TextBox21.Text Then
+        Dim ChkBuff3() As String = Split(ComboBox3.Text, ",")
+        If ChkBuff3(0).Contains("J") Then
+            If ChkBuff3(0) = TextBox21.Text Then
                 MsgBox("自信と同じ自家製原材料を配合に含むことはできません。" + vbCrLf + vbCrLf + _
                        "" + "[" + ComboBox3.Text + "] は、自信と同じ自家製原材料です", , "お知らせ")
                 Exit Sub
             End If
-            JikaGenCheck(Strage3(0), TextBox21.Text)
+            JikaGenCheck(ChkBuff3(0), TextBox21.Text)
             If JGC_atta = "yes" Then
                 MsgBox("自家製原材料の配合に自家製原材料を含むことができる階層は5階層までです。" + vbCrLf + vbCrLf + _
                        "" + "[" + ComboBox3.Text + "] を{" + TextBox1.Text + "]に配合すると、[" + TextBox1.Text + "]の配合に自家製原材料を含む階層が5階層より大きくなってしまいます。", , "お知らせ(修正できません)")
@@ -104,14 +104,14 @@ Partial Public Class Form13
             End If
         End If
 
-        Dim Strage4() As String = Split(ComboBox4.Text, ",")
-        If Strage4(0).Contains("J") Then
-            If Strage4(0) = TextBox21.Text Then
+        Dim ChkBuff4() As String = Split(ComboBox4.Text, ",")
+        If ChkBuff4(0).Contains("J") Then
+            If ChkBuff4(0) = TextBox21.Text Then
                 MsgBox("自信と同じ自家製原材料を配合に含むことはできません。" + vbCrLf + vbCrLf + _
                        "" + "[" + ComboBox4.Text + "] は、自信と同じ自家製原材料です", , "お知らせ")
                 Exit Sub
             End If
-            JikaGenCheck(Strage4(0), TextBox21.Text)
+            JikaGenCheck(ChkBuff4(0), TextBox21.Text)
             If JGC_atta = "yes" Then
                 MsgBox("自家製原材料の配合に自家製原材料を含むことができる階層は5階層までです。" + vbCrLf + vbCrLf + _
                        "" + "[" + ComboBox4.Text + "] を{" + TextBox1.Text + "]に配合すると、[" + TextBox1.Text + "]の配合に自家製原材料を含む階層が5階層より大きくなってしまいます。", , "お知らせ(修正できません)")
@@ -124,14 +124,14 @@ Partial Public Class Form13
             End If
         End If
 
-        Dim Strage5() As String = Split(ComboBox5.Text, ",")
-        If Strage5(0).Contains("J") Then
-            If Strage5(0) = TextBox21.Text Then
+        Dim ChkBuff5() As String = Split(ComboBox5.Text, ",")
+        If ChkBuff5(0).Contains("J") Then
+            If ChkBuff5(0) = TextBox21.Text Then
                 MsgBox("自信と同じ自家製原材料を配合に含むことはできません。" + vbCrLf + vbCrLf + _
                        "" + "[" + ComboBox5.Text + "] は、自信と同じ自家製原材料です", , "お知らせ")
                 Exit Sub
             End If
-            JikaGenCheck(Strage5(0), TextBox21.Text)
+            JikaGenCheck(ChkBuff5(0), TextBox21.Text)
             If JGC_atta = "yes" Then
                 MsgBox("自家製原材料の配合に自家製原材料を含むことができる階層は5階層までです。" + vbCrLf + vbCrLf + _
                        "" + "[" + ComboBox5.Text + "] を{" + TextBox1.Text + "]に配合すると、[" + TextBox1.Text + "]の配合に自家製原材料を含む階層が5階層より大きくなってしまいます。", , "お知らせ(修正できません)")
@@ -144,14 +144,14 @@ Partial Public Class Form13
             End If
         End If
 
-        Dim Strage6() As String = Split(ComboBox6.Text, ",")
-        If Strage6(0).Contains("J") Then
-            If Strage6(0) = TextBox21.Text Then
+        Dim ChkBuff6() As String = Split(ComboBox6.Text, ",")
+        If ChkBuff6(0).Contains("J") Then
+            If ChkBuff6(0) = TextBox21.Text Then
                 MsgBox("自信と同じ自家製原材料を配合に含むことはできません。" + vbCrLf + vbCrLf + _
                        "" + "[" + ComboBox6.Text + "] は、自信と同じ自家製原材料です", , "お知らせ")
                 Exit Sub
             End If
-            JikaGenCheck(Strage6(0), TextBox21.Text)
+            JikaGenCheck(ChkBuff6(0), TextBox21.Text)
             If JGC_atta = "yes" Then
                 MsgBox("自家製原材料の配合に自家製原材料を含むことができる階層は5階層までです。" + vbCrLf + vbCrLf + _
                        "" + "[" + ComboBox6.Text + "] を{" + TextBox1.Text + "]に配合すると、[" + TextBox1.Text + "]の配合に自家製原材料を含む階層が5階層より大きくなってしまいます。", , "お知らせ(修正できません)")
@@ -164,14 +164,14 @@ Partial Public Class Form13
             End If
         End If
 
-        Dim Strage7() As String = Split(ComboBox7.Text, ",")
-        If Strage7(0).Contains("J") Then
-            If Strage7(0) = TextBox21.Text Then
+        Dim ChkBuff7() As String = Split(ComboBox7.Text, ",")
+        If ChkBuff7(0).Contains("J") Then
+            If ChkBuff7(0) = TextBox21.Text Then
                 MsgBox("自信と同じ自家製原材料を配合に含むことはできません。" + vbCrLf + vbCrLf + _
                        "" + "[" + ComboBox7.Text + "] は、自信と同じ自家製原材料です", , "お知らせ")
                 Exit Sub
             End If
-            JikaGenCheck(Strage7(0), TextBox21.Text)
+            JikaGenCheck(ChkBuff7(0), TextBox21.Text)
             If JGC_atta = "yes" Then
                 MsgBox("自家製原材料の配合に自家製原材料を含むことができる階層は5階層までです。" + vbCrLf + vbCrLf + _
                        "" + "[" + ComboBox7.Text + "] を{" + TextBox1.Text + "]に配合すると、[" + TextBox1.Text + "]の配合に自家製原材料を含む階層が5階層より大きくなってしまいます。", , "お知らせ(修正できません)")
@@ -184,14 +184,14 @@ Partial Public Class Form13
             End If
         End If
 
-        Dim Strage8() As String = Split(ComboBox8.Text, ",")
-        If Strage8(0).Contains("J") Then
-            If Strage8(0) = TextBox21.Text Then
+        Dim ChkBuff8() As String = Split(ComboBox8.Text, ",")
+        If ChkBuff8(0).Contains("J") Then
+            If ChkBuff8(0) = TextBox21.Text Then
                 MsgBox("自信と同じ自家製原材料を配合に含むことはできません。" + vbCrLf + vbCrLf + _
                        "" + "[" + ComboBox8.Text + "] は、自信と同じ自家製原材料です", , "お知らせ")
                 Exit Sub
             End If
-            JikaGenCheck(Strage8(0), TextBox21.Text)
+            JikaGenCheck(ChkBuff8(0), TextBox21.Text)
             If JGC_atta = "yes" Then
                 MsgBox("自家製原材料の配合に自家製原材料を含むことができる階層は5階層までです。" + vbCrLf + vbCrLf + _
                        "" + "[" + ComboBox8.Text + "] を{" + TextBox1.Text + "]に配合すると、[" + TextBox1.Text + "]の配合に自家製原材料を含む階層が5階層より大きくなってしまいます。", , "お知らせ(修正できません)")
@@ -204,14 +204,14 @@ Partial Public Class Form13
             End If
         End If
 
-        Dim Strage9() As String = Split(ComboBox9.Text, ",")
-        If Strage9(0).Contains("J") Then
-            If Strage9(0) = TextBox21.Text Then
+        Dim ChkBuff9() As String = Split(ComboBox9.Text, ",")
+        If ChkBuff9(0).Contains("J") Then
+            If ChkBuff9(0) = TextBox21.Text Then
                 MsgBox("自信と同じ自家製原材料を配合に含むことはできません。" + vbCrLf + vbCrLf + _
                        "" + "[" + ComboBox9.Text + "] は、自信と同じ自家製原材料です", , "お知らせ")
                 Exit Sub
             End If
-            JikaGenCheck(Strage9(0), TextBox21.Text)
+            JikaGenCheck(ChkBuff9(0), TextBox21.Text)
             If JGC_atta = "yes" Then
                 MsgBox("自家製原材料の配合に自家製原材料を含むことができる階層は5階層までです。" + vbCrLf + vbCrLf + _
                        "" + "[" + ComboBox9.Text + "] を{" + TextBox1.Text + "]に配合すると、[" + TextBox1.Text + "]の配合に自家製原材料を含む階層が5階層より大きくなってしまいます。", , "お知らせ(修正できません)")
@@ -224,14 +224,14 @@ Partial Public Class Form13
             End If
         End If
 
-        Dim Strage10() As String = Split(ComboBox10.Text, ",")
-        If Strage10(0).Contains("J") Then
-            If Strage10(0) = TextBox21.Text Then
+        Dim ChkBuff10() As String = Split(ComboBox10.Text, ",")
+        If ChkBuff10(0).Contains("J") Then
+            If ChkBuff10(0) = TextBox21.Text Then
                 MsgBox("自信と同じ自家製原材料を配合に含むことはできません。" + vbCrLf + vbCrLf + _
                        "" + "[" + ComboBox10.Text + "] は、自信と同じ自家製原材料です", , "お知らせ")
                 Exit Sub
             End If
-            JikaGenCheck(Strage10(0), TextBox21.Text)
+            JikaGenCheck(ChkBuff10(0), TextBox21.Text)
             If JGC_atta = "yes" Then
                 MsgBox("自家製原材料の配合に自家製原材料を含むことができる階層は5階層までです。" + vbCrLf + vbCrLf + _
                        "" + "[" + ComboBox10.Text + "] を{" + TextBox1.Text + "]に配合すると、[" + TextBox1.Text + "]の配合に自家製原材料を含む階層が5階層より大きくなってしまいます。", , "お知らせ(修正できません)")
@@ -244,14 +244,14 @@ Partial Public Class Form13
             End If
         End If
 
-        Dim Strage11() As String = Split(ComboBox11.Text, ",")
-        If Strage11(0).Contains("J") Then
-            If Strage11(0) = TextBox21.Text Then
+        Dim ChkBuff11() As String = Split(ComboBox11.Text, ",")
+        If ChkBuff11(0).Contains("J") Then
+            If ChkBuff11(0) = TextBox21.Text Then
                 MsgBox("自信と同じ自家製原材料を配合に含むことはできません。" + vbCrLf + vbCrLf + _
                        "" + "[" + ComboBox11.Text + "] は、自信と同じ自家製原材料です", , "お知らせ")
                 Exit Sub
             End If
-            JikaGenCheck(Strage11(0), TextBox21.Text)
+            JikaGenCheck(ChkBuff11(0), TextBox21.Text)
             If JGC_atta = "yes" Then
                 MsgBox("自家製原材料の配合に自家製原材料を含むことができる階層は5階層までです。" + vbCrLf + vbCrLf + _
                        "" + "[" + ComboBox11.Text + "] を{" + TextBox1.Text + "]に配合すると、[" + TextBox1.Text + "]の配合に自家製原材料を含む階層が5階層より大きくなってしまいます。", , "お知らせ(修正できません)")
@@ -264,14 +264,14 @@ Partial Public Class Form13
             End If
         End If
 
-        Dim Strage12() As String = Split(ComboBox12.Text, ",")
-        If Strage12(0).Contains("J") Then
-            If Strage12(0) = TextBox21.Text Then
+        Dim ChkBuff12() As String = Split(ComboBox12.Text, ",")
+        If ChkBuff12(0).Contains("J") Then
+            If ChkBuff12(0) = TextBox21.Text Then
                 MsgBox("自信と同じ自家製原材料を配合に含むことはできません。" + vbCrLf + vbCrLf + _
                        "" + "[" + ComboBox12.Text + "] は、自信と同じ自家製原材料です", , "お知らせ1")
                 Exit Sub
             End If
-            JikaGenCheck(Strage12(0), TextBox21.Text)
+            JikaGenCheck(ChkBuff12(0), TextBox21.Text)
             If JGC_atta = "yes" Then
                 MsgBox("自家製原材料の配合に自家製原材料を含むことができる階層は5階層までです。" + vbCrLf + vbCrLf + _
                        "" + "[" + ComboBox12.Text + "] を{" + TextBox1.Text + "]に配合すると、[" + TextBox1.Text + "]の配合に自家製原材料を含む階層が5階層より大きくなってしまいます。", , "お知らせ(修正できません)")
@@ -284,14 +284,14 @@ Partial Public Class Form13
             End If
         End If
 
-        Dim Strage13() As String = Split(ComboBox13.Text, ",")
-        If Strage13(0).Contains("J") Then
-            If Strage13(0) = TextBox21.Text Then
+        Dim ChkBuff13() As String = Split(ComboBox13.Text, ",")
+        If ChkBuff13(0).Contains("J") Then
+            If ChkBuff13(0) = TextBox21.Text Then
                 MsgBox("自信と同じ自家製原材料を配合に含むことはできません。" + vbCrLf + vbCrLf + _
                        "" + "[" + ComboBox13.Text + "] は、自信と同じ自家製原材料です", , "お知らせ")
                 Exit Sub
             End If
-            JikaGenCheck(Strage13(0), TextBox21.Text)
+            JikaGenCheck(ChkBuff13(0), TextBox21.Text)
             If JGC_atta = "yes" Then
                 MsgBox("自家製原材料の配合に自家製原材料を含むことができる階層は5階層までです。" + vbCrLf + vbCrLf + _
                        "" + "[" + ComboBox13.Text + "] を{" + TextBox1.Text + "]に配合すると、[" + TextBox1.Text + "]の配合に自家製原材料を含む階層が5階層より大きくなってしまいます。", , "お知らせ(修正できません)")
@@ -304,14 +304,14 @@ Partial Public Class Form13
             End If
         End If
 
-        Dim Strage14() As String = Split(ComboBox14.Text, ",")
-        If Strage14(0).Contains("J") Then
-            If Strage14(0) = TextBox21.Text Then
+        Dim ChkBuff14() As String = Split(ComboBox14.Text, ",")
+        If ChkBuff14(0).Contains("J") Then
+            If ChkBuff14(0) = TextBox21.Text Then
                 MsgBox("自信と同じ自家製原材料を配合に含むことはできません。" + vbCrLf + vbCrLf + _
                        "" + "[" + ComboBox14.Text + "] は、自信と同じ自家製原材料です", , "お知らせ")
                 Exit Sub
             End If
-            JikaGenCheck(Strage14(0), TextBox21.Text)
+            JikaGenCheck(ChkBuff14(0), TextBox21.Text)
             If JGC_atta = "yes" Then
                 MsgBox("自家製原材料の配合に自家製原材料を含むことができる階層は5階層までです。" + vbCrLf + vbCrLf + _
                        "" + "[" + ComboBox14.Text + "] を{" + TextBox1.Text + "]に配合すると、[" + TextBox1.Text + "]の配合に自家製原材料を含む階層が5階層より大きくなってしまいます。", , "お知らせ(修正できません)")
@@ -324,14 +324,14 @@ Partial Public Class Form13
             End If
         End If
 
-        Dim Strage15() As String = Split(ComboBox15.Text, ",")
-        If Strage15(0).Contains("J") Then
-            If Strage15(0) = TextBox21.Text Then
+        Dim ChkBuff15() As String = Split(ComboBox15.Text, ",")
+        If ChkBuff15(0).Contains("J") Then
+            If ChkBuff15(0) = TextBox21.Text Then
                 MsgBox("自信と同じ自家製原材料を配合に含むことはできません。" + vbCrLf + vbCrLf + _
                        "" + "[" + ComboBox15.Text + "] は、自信と同じ自家製原材料です", , "お知らせ")
                 Exit Sub
             End If
-            JikaGenCheck(Strage15(0), TextBox21.Text)
+            JikaGenCheck(ChkBuff15(0), TextBox21.Text)
             If JGC_atta = "yes" Then
                 MsgBox("自家製原材料の配合に自家製原材料を含むことができる階層は5階層までです。" + vbCrLf + vbCrLf + _
                        "" + "[" + ComboBox15.Text + "] を{" + TextBox1.Text + "]に配合すると、[" + TextBox1.Text + "]の配合に自家製原材料を含む階層が5階層より大きくなってしまいます。", , "お知らせ(修正できません)")

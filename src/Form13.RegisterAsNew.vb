@@ -11,142 +11,142 @@ Partial Public Class Form13
         ' once, so no later check ever sees a leftover "yes".
         JGC_atta = ""
         JGC_nomore = ""
-        Dim Muzai() As String
+        Dim ChkBuff1() As String
         ' The combo text has the form "ID,name". An empty box still splits into a single empty
         ' element, so element 0 can always be read. Only IDs containing "J" are homemade
         ' ingredients, and only those are checked for nesting depth.
-        Muzai = Split(ComboBox1.Text, ",")
-        If Muzai(0).Contains("J") Then
+        ChkBuff1 = Split(ComboBox1.Text, ",")
+        If ChkBuff1(0).Contains("J") Then
             ' A result of "yes" in JGC_atta means adding this ingredient would push
             ' homemade-in-homemade nesting past five levels. The first such box stops the whole
             ' registration.
-            JikaGenCheck(Muzai(0), "NoData")
+            JikaGenCheck(ChkBuff1(0), "NoData")
             If JGC_atta = "yes" Then
                 MsgBox("自家製原材料の配合に自家製原材料を含ませることができる階層は5階層までです。" & vbNewLine & vbNewLine & "[" & ComboBox1.Text & "]を配合すると、この自家製原材料の配合に自家製原材料が含まれる階層が6階層以上となってしまいます。", MsgBoxStyle.OkOnly, "お知らせ(登録できません)")
                 Exit Sub
             End If
         End If
-        Dim Muzai2() As String
-        Muzai2 = Split(ComboBox2.Text, ",")
-        If Muzai2(0).Contains("J") Then
-            JikaGenCheck(Muzai2(0), "NoData")
+        Dim ChkBuff2() As String
+        ChkBuff2 = Split(ComboBox2.Text, ",")
+        If ChkBuff2(0).Contains("J") Then
+            JikaGenCheck(ChkBuff2(0), "NoData")
             If JGC_atta = "yes" Then
                 MsgBox("自家製原材料の配合に自家製原材料を含ませることができる階層は5階層までです。" & vbNewLine & vbNewLine & "[" & ComboBox2.Text & "] を配合すると、この自家製原材料の配合に自家製原材料が含まれる階層が6階層以上となってしまいます。", MsgBoxStyle.OkOnly, "お知らせ(登録できません)")
                 Exit Sub
             End If
         End If
-        Dim Muzai3() As String
-        Muzai3 = Split(ComboBox3.Text, ",")
-        If Muzai3(0).Contains("J") Then
-            JikaGenCheck(Muzai3(0), "NoData")
+        Dim ChkBuff3() As String
+        ChkBuff3 = Split(ComboBox3.Text, ",")
+        If ChkBuff3(0).Contains("J") Then
+            JikaGenCheck(ChkBuff3(0), "NoData")
             If JGC_atta = "yes" Then
                 MsgBox("自家製原材料の配合に自家製原材料を含ませることができる階層は5階層までです。" & vbNewLine & vbNewLine & "[" & ComboBox3.Text & "] を配合すると、この自家製原材料の配合に自家製原材料が含まれる階層が6階層以上となってしまいます。", MsgBoxStyle.OkOnly, "お知らせ(登録できません)")
                 Exit Sub
             End If
         End If
-        Dim Muzai4() As String
-        Muzai4 = Split(ComboBox4.Text, ",")
-        If Muzai4(0).Contains("J") Then
-            JikaGenCheck(Muzai4(0), "NoData")
+        Dim ChkBuff4() As String
+        ChkBuff4 = Split(ComboBox4.Text, ",")
+        If ChkBuff4(0).Contains("J") Then
+            JikaGenCheck(ChkBuff4(0), "NoData")
             If JGC_atta = "yes" Then
                 MsgBox("自家製原材料の配合に自家製原材料を含ませることができる階層は5階層までです。" & vbNewLine & vbNewLine & "[" & ComboBox4.Text & "]を配合すると、この自家製原材料の配合に自家製原材料が含まれる階層が6階層以上となってしまいます。", MsgBoxStyle.OkOnly, "お知らせ(登録できません)")
                 Exit Sub
             End If
         End If
-        Dim Muzai5() As String
-        Muzai5 = Split(ComboBox5.Text, ",")
-        If Muzai5(0).Contains("J") Then
-            JikaGenCheck(Muzai5(0), "NoData")
+        Dim ChkBuff5() As String
+        ChkBuff5 = Split(ComboBox5.Text, ",")
+        If ChkBuff5(0).Contains("J") Then
+            JikaGenCheck(ChkBuff5(0), "NoData")
             If JGC_atta = "yes" Then
                 MsgBox("自家製原材料の配合に自家製原材料を含ませることができる階層は5階層までです。" & vbNewLine & vbNewLine & "[" & ComboBox5.Text & "]を配合すると、この自家製原材料の配合に自家製原材料が含まれる階層が6階層以上となってしまいます。", MsgBoxStyle.OkOnly, "お知らせ(登録できません)")
                 Exit Sub
             End If
         End If
-        Dim Muzai6() As String
-        Muzai6 = Split(ComboBox6.Text, ",")
-        If Muzai6(0).Contains("J") Then
-            JikaGenCheck(Muzai6(0), "NoData")
+        Dim ChkBuff6() As String
+        ChkBuff6 = Split(ComboBox6.Text, ",")
+        If ChkBuff6(0).Contains("J") Then
+            JikaGenCheck(ChkBuff6(0), "NoData")
             If JGC_atta = "yes" Then
                 MsgBox("自家製原材料の配合に自家製原材料を含ませることができる階層は5階層までです。" & vbNewLine & vbNewLine & "[" & ComboBox6.Text & "]を配合すると、この自家製原材料の配合に自家製原材料が含まれる階層が6階層以上となってしまいます。", MsgBoxStyle.OkOnly, "お知らせ(登録できません)")
                 Exit Sub
             End If
         End If
-        Dim Muzai7() As String
-        Muzai7 = Split(ComboBox7.Text, ",")
-        If Muzai7(0).Contains("J") Then
-            JikaGenCheck(Muzai7(0), "NoData")
+        Dim ChkBuff7() As String
+        ChkBuff7 = Split(ComboBox7.Text, ",")
+        If ChkBuff7(0).Contains("J") Then
+            JikaGenCheck(ChkBuff7(0), "NoData")
             If JGC_atta = "yes" Then
                 MsgBox("自家製原材料の配合に自家製原材料を含ませることができる階層は5階層までです。" & vbNewLine & vbNewLine & "[" & ComboBox7.Text & "] を配合すると、この自家製原材料の配合に自家製原材料が含まれる階層が6階層以上となってしまいます。", MsgBoxStyle.OkOnly, "お知らせ(登録できません)")
                 Exit Sub
             End If
         End If
-        Dim Muzai8() As String
-        Muzai8 = Split(ComboBox8.Text, ",")
-        If Muzai8(0).Contains("J") Then
-            JikaGenCheck(Muzai8(0), "NoData")
+        Dim ChkBuff8() As String
+        ChkBuff8 = Split(ComboBox8.Text, ",")
+        If ChkBuff8(0).Contains("J") Then
+            JikaGenCheck(ChkBuff8(0), "NoData")
             If JGC_atta = "yes" Then
                 MsgBox("自家製原材料の配合に自家製原材料を含ませることができる階層は5階層までです。" & vbNewLine & vbNewLine & "[" & ComboBox8.Text & "] を配合すると、この自家製原材料の配合に自家製原材料が含まれる階層が6階層以上となってしまいます。", MsgBoxStyle.OkOnly, "お知らせ(登録できません)")
                 Exit Sub
             End If
         End If
-        Dim Muzai9() As String
-        Muzai9 = Split(ComboBox9.Text, ",")
-        If Muzai9(0).Contains("J") Then
-            JikaGenCheck(Muzai9(0), "NoData")
+        Dim ChkBuff9() As String
+        ChkBuff9 = Split(ComboBox9.Text, ",")
+        If ChkBuff9(0).Contains("J") Then
+            JikaGenCheck(ChkBuff9(0), "NoData")
             If JGC_atta = "yes" Then
                 MsgBox("自家製原材料の配合に自家製原材料を含ませることができる階層は5階層までです。" & vbNewLine & vbNewLine & "[" & ComboBox9.Text & "]を配合すると、この自家製原材料の配合に自家製原材料が含まれる階層が6階層以上となってしまいます。", MsgBoxStyle.OkOnly, "お知らせ(登録できません)")
                 Exit Sub
             End If
         End If
-        Dim Muzai10() As String
-        Muzai10 = Split(ComboBox10.Text, ",")
-        If Muzai10(0).Contains("J") Then
-            JikaGenCheck(Muzai10(0), "NoData")
+        Dim ChkBuff10() As String
+        ChkBuff10 = Split(ComboBox10.Text, ",")
+        If ChkBuff10(0).Contains("J") Then
+            JikaGenCheck(ChkBuff10(0), "NoData")
             If JGC_atta = "yes" Then
                 MsgBox("自家製原材料の配合に自家製原材料を含ませることができる階層は5階層までです。" & vbNewLine & vbNewLine & "[" & ComboBox10.Text & "]を配合すると、この自家製原材料の配合に自家製原材料が含まれる階層が6階層以上となってしまいます。", MsgBoxStyle.OkOnly, "お知らせ(登録できません)")
                 Exit Sub
             End If
         End If
-        Dim Muzai11() As String
-        Muzai11 = Split(ComboBox11.Text, ",")
-        If Muzai11(0).Contains("J") Then
-            JikaGenCheck(Muzai11(0), "NoData")
+        Dim ChkBuff11() As String
+        ChkBuff11 = Split(ComboBox11.Text, ",")
+        If ChkBuff11(0).Contains("J") Then
+            JikaGenCheck(ChkBuff11(0), "NoData")
             If JGC_atta = "yes" Then
                 MsgBox("自家製原材料の配合に自家製原材料を含ませることができる階層は5階層までです。" & vbNewLine & vbNewLine & "[" & ComboBox11.Text & "] を配合すると、この自家製原材料の配合に自家製原材料が含まれる階層が6階層以上となってしまいます。", MsgBoxStyle.OkOnly, "お知らせ(登録できません)")
                 Exit Sub
             End If
         End If
-        Dim Muzai12() As String
-        Muzai12 = Split(ComboBox12.Text, ",")
-        If Muzai12(0).Contains("J") Then
-            JikaGenCheck(Muzai12(0), "NoData")
+        Dim ChkBuff12() As String
+        ChkBuff12 = Split(ComboBox12.Text, ",")
+        If ChkBuff12(0).Contains("J") Then
+            JikaGenCheck(ChkBuff12(0), "NoData")
             If JGC_atta = "yes" Then
                 MsgBox("自家製原材料の配合に自家製原材料を含ませることができる階層は5階層までです。" & vbNewLine & vbNewLine & "[" & ComboBox12.Text & "] を配合すると、この自家製原材料の配合に自家製原材料が含まれる階層が6階層以上となってしまいます。", MsgBoxStyle.OkOnly, "お知らせ(登録できません)")
                 Exit Sub
             End If
         End If
-        Dim Muzai13() As String
-        Muzai13 = Split(ComboBox13.Text, ",")
-        If Muzai13(0).Contains("J") Then
-            JikaGenCheck(Muzai13(0), "NoData")
+        Dim ChkBuff13() As String
+        ChkBuff13 = Split(ComboBox13.Text, ",")
+        If ChkBuff13(0).Contains("J") Then
+            JikaGenCheck(ChkBuff13(0), "NoData")
             If JGC_atta = "yes" Then
                 MsgBox("自家製原材料の配合に自家製原材料を含ませることができる階層は5階層までです。" & vbNewLine & vbNewLine & "[" & ComboBox13.Text & "] を配合すると、この自家製原材料の配合に自家製原材料を含が含まれる階層が6階層以上となってしまいます。", MsgBoxStyle.OkOnly, "お知らせ(登録できません)")
                 Exit Sub
             End If
         End If
-        Dim Muzai14() As String
-        Muzai14 = Split(ComboBox14.Text, ",")
-        If Muzai14(0).Contains("J") Then
-            JikaGenCheck(Muzai14(0), "NoData")
+        Dim ChkBuff14() As String
+        ChkBuff14 = Split(ComboBox14.Text, ",")
+        If ChkBuff14(0).Contains("J") Then
+            JikaGenCheck(ChkBuff14(0), "NoData")
             If JGC_atta = "yes" Then
                 MsgBox("自家製原材料の配合に自家製原材料を含ませることができる階層は5階層までです。" & vbNewLine & vbNewLine & "[" & ComboBox14.Text & "] を配合すると、この自家製原材料の配合に自家製原材料が含まれる階層が6階層以上となってしまいます。", MsgBoxStyle.OkOnly, "お知らせ(登録できません)")
                 Exit Sub
             End If
         End If
-        Dim Muzai15() As String
-        Muzai15 = Split(ComboBox15.Text, ",")
-        If Muzai15(0).Contains("J") Then
-            JikaGenCheck(Muzai15(0), "NoData")
+        Dim ChkBuff15() As String
+        ChkBuff15 = Split(ComboBox15.Text, ",")
+        If ChkBuff15(0).Contains("J") Then
+            JikaGenCheck(ChkBuff15(0), "NoData")
             If JGC_atta = "yes" Then
                 MsgBox("自家製原材料の配合に自家製原材料を含ませることができる階層は5階層までです。" & vbNewLine & vbNewLine & "[" & ComboBox15.Text & "] を配合すると、この自家製原材料の配合に自家製原材料が含まれる階層が6階層以上となってしまいます。", MsgBoxStyle.OkOnly, "お知らせ(登録できません)")
                 Exit Sub

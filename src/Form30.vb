@@ -21,9 +21,9 @@ Partial Public Class Form30
         Dim forcedUpdate As String = ""
         Dim xml As New XmlDocument()
         xml.LoadXml(xmlCode)
-        Dim puilese_Nodes As XmlElement = xml.DocumentElement
-        Dim update_version_Nodes As XmlNodeList = puilese_Nodes.GetElementsByTagName("update_version")
-        Dim update_edition_Nodes As XmlNodeList = puilese_Nodes.GetElementsByTagName("update_edition")
+        Dim rootElement As XmlElement = xml.DocumentElement
+        Dim update_version_Nodes As XmlNodeList = rootElement.GetElementsByTagName("update_version")
+        Dim update_edition_Nodes As XmlNodeList = rootElement.GetElementsByTagName("update_edition")
 
         If update_version_Nodes.Count > 0 Then
             version_Online = update_version_Nodes.Item(0).InnerText 'Xmlのバージョンを版する
@@ -61,9 +61,9 @@ Partial Public Class Form30
         Dim edition As String = ""
         Dim xml As New XmlDocument()
         xml.LoadXml(xmlCode)
-        Dim puilese_Nodes As XmlElement = xml.DocumentElement
-        Dim update_version_Nodes As XmlNodeList = puilese_Nodes.GetElementsByTagName("update_version")
-        Dim update_edition_Nodes As XmlNodeList = puilese_Nodes.GetElementsByTagName("update_edition")
+        Dim rootElement As XmlElement = xml.DocumentElement
+        Dim update_version_Nodes As XmlNodeList = rootElement.GetElementsByTagName("update_version")
+        Dim update_edition_Nodes As XmlNodeList = rootElement.GetElementsByTagName("update_edition")
 
         If update_version_Nodes.Count > 0 Then
             version_Online = update_version_Nodes.Item(0).InnerText 'Xmlのバージョンを版する

@@ -944,7 +944,7 @@ Partial Public Class Form7
                     ' accepts a new product.
                     If EOF(1) Then
                         ID2 = 1
-                        GoTo st1 'ID2を削りこんだ場合に、samplitemcsvが空になる時があるため、空の場合に無理やりID2を1にして登録出来るようにする
+                        GoTo st1 'ID2を削りこんだ場合に、ItemsData.csvが空になる時があるため、空の場合に無理やりID2を1にして登録出来るようにする
                     End If
                     Do Until EOF(1) = True
                         StrBuff2 = LineInput(1)

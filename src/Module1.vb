@@ -39,7 +39,7 @@ Public Module Module1
     Public licenceFile As String = AppDataDir & "\licence.dat"
     Public KyodakuDoneFile As String = AppDataDir & "\kyodaku.dat"
     Public ExpFile As String = "GKJ" & NewProVersion
-    Public DataNmae As String = "GKJ5.0.dat"
+    Public DataName As String = "GKJ5.0.dat"
 
     '--- Settings read by ConfigData_Read -----------------------------------------------------
     Public Config1 As String = ""       '税抜き or 税込み
