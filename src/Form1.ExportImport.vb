@@ -115,12 +115,12 @@ Partial Public Class Form1
                     Threading.Thread.Sleep(500)
                     Dim ver30yesno As Boolean = False
                     Dim ver41yesno As Boolean = False
-                    Using alch As ZipArchive = ZipFile.OpenRead(dialog.FileName)
-                        Dim entry1 As ZipArchiveEntry = alch.GetEntry(DirName & "/" & DataName)
-                        Dim entry2 As ZipArchiveEntry = alch.GetEntry(DirName & "/GKJ3.05.dat")
-                        Dim entry30 As ZipArchiveEntry = alch.GetEntry(DirName & "/GKJ3.0.dat")
-                        Dim entry41A As ZipArchiveEntry = alch.GetEntry("IngData.csv")
-                        Dim entry41B As ZipArchiveEntry = alch.GetEntry("ItemsData.csv")
+                    Using importZip As ZipArchive = ZipFile.OpenRead(dialog.FileName)
+                        Dim entry1 As ZipArchiveEntry = importZip.GetEntry(DirName & "/" & DataName)
+                        Dim entry2 As ZipArchiveEntry = importZip.GetEntry(DirName & "/GKJ3.05.dat")
+                        Dim entry30 As ZipArchiveEntry = importZip.GetEntry(DirName & "/GKJ3.0.dat")
+                        Dim entry41A As ZipArchiveEntry = importZip.GetEntry("IngData.csv")
+                        Dim entry41B As ZipArchiveEntry = importZip.GetEntry("ItemsData.csv")
                         ' Folder-based archive: its entries carry the DirName prefix, so it is
                         ' later extracted into MyDocumentDir rather than into Dir.
                         If entry1 IsNot Nothing Or entry2 IsNot Nothing Or entry30 IsNot Nothing Then

@@ -23,8 +23,8 @@ Partial Public Class Form1
             ToolStripProgressBar1.PerformStep()
 
             Dim RowsHtml As String = ""
-            Dim Mmm As String = ""
-            Dim StrWork As String = ""
+            Dim FileEmpty As String = ""
+            Dim FileMissing As String = ""
 
             Dim Mei2 As String
 
@@ -38,7 +38,7 @@ Partial Public Class Form1
                     ' EOF right after opening means the file is empty. The combo boxes are still
                     ' cleared below before the early exit.
                     If EOF(12) Then
-                        Mmm = "yes"
+                        FileEmpty = "yes"
                     End If
 
                     Me.ComboBox1.Items.Clear()
@@ -75,19 +75,19 @@ Partial Public Class Form1
                     Loop
 
                 Else
-                    StrWork = "yes"
+                    FileMissing = "yes"
                 End If
 
-                ' StrWork marks a missing file and Mmm marks an empty one. Both show the same
+                ' FileMissing marks a missing file and FileEmpty marks an empty one. Both show the same
                 ' message.
-                If StrWork = "yes" Then
+                If FileMissing = "yes" Then
                     MsgBox("自家製原材料が登録されていません。", MsgBoxStyle.OkOnly, "お知らせ")
                     ToolStripProgressBar1.Visible = False
                     Exit Sub
 
                 End If
 
-                If Mmm = "yes" Then
+                If FileEmpty = "yes" Then
 
                     MsgBox("自家製原材料が登録されていません。", MsgBoxStyle.OkOnly, "お知らせ")
                     ToolStripProgressBar1.Visible = False

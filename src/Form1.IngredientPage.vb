@@ -36,7 +36,7 @@ Partial Public Class Form1
             HaigoShow = ""
             List3.Clear()
 
-            Dim h13 As String = ""
+            Dim BlnChk As String = ""
 
             ' Field 0 of the list item is the ID. It is compared for exact equality with field 0
             ' of each file line.
@@ -374,14 +374,14 @@ Partial Public Class Form1
 
                                 ' Marks that at least one record matched. With no match, the
                                 ' message below is shown instead of a page.
-                                h13 = "yes"
+                                BlnChk = "yes"
 
 
                             End If
 
                         End While
 
-                        If h13 = "" Then
+                        If BlnChk = "" Then
                             MsgBox("原材料IDが一致するものがありません。", vbOKOnly, "お知らせ")
                             ToolStripStatusLabel1.Text = ""
                             ToolStripProgressBar1.Visible = False
@@ -1995,10 +1995,10 @@ Partial Public Class Form1
                                 ToolStripStatusLabel1.Text = s9(1) + "のページが表示されました"
                                 ToolStripProgressBar1.Visible = False
 
-                                h13 = "yes"
+                                BlnChk = "yes"
                             End If
                         Next
-                        If h13 = "" Then
+                        If BlnChk = "" Then
                             MsgBox("自家製原材料IDが一致するものがありません。", vbOKOnly, "お知らせ")
                             ToolStripStatusLabel1.Text = ""
                             ToolStripProgressBar1.Visible = False

@@ -93,9 +93,9 @@ Partial Public Class Form1
                     ' only while neither field 2 nor the line itself contains "<<<"; otherwise
                     ' index 1 holds just part of the line.
                     For Each KomaStr As String In ComboBox7.Items
-                        Dim uragiri() As String
-                        uragiri = Split(KomaStr, "<<<")
-                        ComboBox5.Items.Add(uragiri(1))
+                        Dim KeyedParts() As String
+                        KeyedParts = Split(KomaStr, "<<<")
+                        ComboBox5.Items.Add(KeyedParts(1))
                     Next
                     ' n equals the number of products to export and becomes the progress bar's
                     ' maximum.

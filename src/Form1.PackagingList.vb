@@ -65,9 +65,9 @@ Partial Public Class Form1
             ToolStripProgressBar1.PerformStep()
             ToolStripProgressBar1.PerformStep()
             ToolStripProgressBar1.PerformStep()
-            Dim TeXT0 As String = ""
-            Dim TeXT00 As String = ""
-            Dim TeXT000 As String = ""
+            Dim RowsHtml As String = ""
+            Dim FileEmpty As String = ""
+            Dim FileMissing As String = ""
             Dim HojoLoopCount As Integer = 0
 
             Try
@@ -76,7 +76,7 @@ Partial Public Class Form1
                     ' A file that exists but has no lines counts as having nothing registered, the
                     ' same as a missing file.
                     If EOF(1) Then
-                        TeXT00 = "yes"
+                        FileEmpty = "yes"
                     End If
                     ComboBox1.Items.Clear()
                     ComboBox6.Items.Clear()
@@ -100,15 +100,15 @@ Partial Public Class Form1
                     Loop
 
                 Else
-                    TeXT000 = "yes"
+                    FileMissing = "yes"
                 End If
 
-                If TeXT000 = "yes" Then
+                If FileMissing = "yes" Then
                     MsgBox("包材等が登録されていません。", MsgBoxStyle.OkOnly, "お知らせ")
                     ToolStripProgressBar1.Visible = False
                     Exit Sub
                 End If
-                If TeXT00 = "yes" Then
+                If FileEmpty = "yes" Then
                     MsgBox("包材等が登録されていません。", MsgBoxStyle.OkOnly, "お知らせ")
                     ToolStripProgressBar1.Visible = False
                     Exit Sub
@@ -186,7 +186,7 @@ Partial Public Class Form1
                     ' Cell order follows the header: HojoNo, then index 1 (ID), index 2 (name) and
                     ' index 0 (reading). The price cell shows index 3 / index 4 = index 5 on the
                     ' first line and index 11 / index 4 = index 5 on the second.
-                    TeXT0 = TeXT0 & "<TR bgcolor=" & BgColor & ">" & "<TD>" & HojoNo & "</TD>" & "<TD>" & cols(1) & "</TD>" & "<TD>" & cols(2) & "</TD>" & "<TD>" & cols(0) & "</TD>" & "<TD>" & kakeru & "</TD>" & "<TD>" & cols(3) & "/" & cols(4) & "=" & cols(5) & ZeiHuku & "<br>" & cols(11) & "/" & cols(4) & "=" & cols(5) & ZeiKomi & "</TD>" & "</TR>"
+                    RowsHtml = RowsHtml & "<TR bgcolor=" & BgColor & ">" & "<TD>" & HojoNo & "</TD>" & "<TD>" & cols(1) & "</TD>" & "<TD>" & cols(2) & "</TD>" & "<TD>" & cols(0) & "</TD>" & "<TD>" & kakeru & "</TD>" & "<TD>" & cols(3) & "/" & cols(4) & "=" & cols(5) & ZeiHuku & "<br>" & cols(11) & "/" & cols(4) & "=" & cols(5) & ZeiKomi & "</TD>" & "</TR>"
                 Next
 
                 FileOpen(2, File5, OpenMode.Output, OpenAccess.Default, OpenShare.Default)
@@ -205,7 +205,7 @@ Partial Public Class Form1
                 PrintLine(2, "<CENTER style='margin-bottom:5px;'><FONT size=+3>包材等一覧</FONT></CENTER>")
                 PrintLine(2, "<TABLE width=100% cellpadding=3 cellspacing=0><TBODY>")
                 PrintLine(2, "<TR bgcolor=#0080ff style='font-weight:bold;'>" & "<TD><FONT color=#ffffff>通し番号</FONT></TD>" & "<TD><FONT color=#ffffff>ID</FONT></TD>" & "<TD><FONT color=#ffffff>包材等名</FONT></TD>" & "<TD nowrap><FONT color=#ffffff>ホウザイトウメイ</FONT></TD>" & "<TD nowrap><FONT color=#ffffff>税率(%)</FONT></TD>" & "<TD><FONT color=#ffffff>価格(円/個or枚=g)</FONT></TD>" & "</TR>")
-                Print(2, TeXT0)
+                Print(2, RowsHtml)
                 PrintLine(2, "</TBODY></TABLE>")
                 PrintLine(2, "<HR>")
                 PrintLine(2, "</BODY></HTML>")

@@ -185,21 +185,21 @@ Partial Public Class Form1
                 End While
                 ' ComboBox7 gets the classified items followed by the unclassified ones.
                 ComboBox7.Items.Clear()
-                Dim fruit As String = ""
-                For Each fruit In ComboBox1.Items
-                    ComboBox7.Items.Add(fruit)
+                Dim KeyedLine As String = ""
+                For Each KeyedLine In ComboBox1.Items
+                    ComboBox7.Items.Add(KeyedLine)
                 Next
-                For Each fruit In ComboBox6.Items
-                    ComboBox7.Items.Add(fruit)
+                For Each KeyedLine In ComboBox6.Items
+                    ComboBox7.Items.Add(KeyedLine)
                 Next
 
                 ComboBox5.Items.Clear()
 
                 Dim strArr2() As String
-                For Each fruit In ComboBox7.Items
+                For Each KeyedLine In ComboBox7.Items
 
                     ''分類単位に、そしてそのなかで名前順にソート済みアイテムがcomboboxの7にある
-                    strArr2 = Split(fruit, "<<<")
+                    strArr2 = Split(KeyedLine, "<<<")
                     ' Index 1 is the original file line. This holds only if field 2 itself
                     ' contains no <<<.
                     ComboBox5.Items.Add(strArr2(1))

@@ -125,7 +125,7 @@ Partial Public Class Form1
                         Dim GenryoD As Decimal = 0
                         Dim GenryoE As Decimal = 0
                         Dim GenryoF As Decimal = 0
-                        Dim Miryoku As Integer = 0
+                        Dim GenryoMissing As Integer = 0
 
                         Dim ManganA As Decimal = 0
                         Dim ManganB As Decimal = 0
@@ -133,7 +133,7 @@ Partial Public Class Form1
                         Dim ManganD As Decimal = 0
                         Dim ManganE As Decimal = 0
                         Dim ManganF As Decimal = 0
-                        Dim Hozonkikan As Integer = 0
+                        Dim ManganMissing As Integer = 0
 
                         Dim TansanA As Decimal = 0
                         Dim TansanB As Decimal = 0
@@ -141,7 +141,7 @@ Partial Public Class Form1
                         Dim TansanD As Decimal = 0
                         Dim TansanE As Decimal = 0
                         Dim TansanF As Decimal = 0
-                        Dim Primanga As Integer = 0
+                        Dim TansanMissing As Integer = 0
 
                         Dim SaccharideA As Decimal = 0
                         Dim SaccharideB As Decimal = 0
@@ -149,7 +149,7 @@ Partial Public Class Form1
                         Dim SaccharideD As Decimal = 0
                         Dim SaccharideE As Decimal = 0
                         Dim SaccharideF As Decimal = 0
-                        Dim jamizukuri As Integer = 0
+                        Dim SaccharideMissing As Integer = 0
 
                         Dim Shishitsu As Decimal = 0
                         Dim Shishitsutotal As Decimal = 0
@@ -157,7 +157,7 @@ Partial Public Class Form1
                         Dim tansutotal As Decimal = 0
                         Dim muki As Decimal = 0
                         Dim mukitotal As Decimal = 0
-                        Dim daizuki As Integer = 0
+                        Dim ShishitsuMissing As Integer = 0
                         Dim Fieldsingredient() As String
                         For Each ingredientstr As String In ListBox11.Items
                             Fieldsingredient = Split(ingredientstr, ",")
@@ -177,7 +177,7 @@ Partial Public Class Form1
                                     GenryoF = GenryoF + GenryoD
                                 End If
                             Else
-                                Miryoku = 1
+                                GenryoMissing = 1
                             End If
                             If IsNumeric(Fieldsingredient(9)) Then
                                 If IsNumeric(FieldsKijun(1)) Then
@@ -191,7 +191,7 @@ Partial Public Class Form1
                                     ManganF = ManganF + ManganD
                                 End If
                             Else
-                                Hozonkikan = 1
+                                ManganMissing = 1
                             End If
                             If IsNumeric(Fieldsingredient(6)) Then
                                 If IsNumeric(FieldsKijun(1)) Then
@@ -205,7 +205,7 @@ Partial Public Class Form1
                                     TansanF = TansanF + TansanD
                                 End If
                             Else
-                                Primanga = 1
+                                TansanMissing = 1
                             End If
                             If IsNumeric(Fieldsingredient(10)) Then
                                 If IsNumeric(FieldsKijun(1)) Then
@@ -219,7 +219,7 @@ Partial Public Class Form1
                                     SaccharideF = SaccharideF + SaccharideD
                                 End If
                             Else
-                                jamizukuri = 1
+                                SaccharideMissing = 1
                             End If
 
                             If IsNumeric(Fieldsingredient(8)) Then
@@ -234,46 +234,46 @@ Partial Public Class Form1
                                     mukitotal = mukitotal + muki
                                 End If
                             Else
-                                daizuki = 1
+                                ShishitsuMissing = 1
                             End If
                         Next
-                        If Miryoku = 0 Then
+                        If GenryoMissing = 0 Then
                             GenryoF = Math.Round(GenryoF, 2, MidpointRounding.AwayFromZero)
                             Dim GenryoF_str As String = System.Convert.ToDouble(GenryoF) & "kcal"
                         End If
-                        If Hozonkikan = 0 Then
+                        If ManganMissing = 0 Then
                             ManganF = Math.Round(ManganF, 2, MidpointRounding.AwayFromZero)
                             Dim ManganF_str As String = System.Convert.ToDouble(ManganF) & "g"
                         End If
-                        If Primanga = 0 Then
+                        If TansanMissing = 0 Then
                             TansanF = Math.Round(TansanF, 2, MidpointRounding.AwayFromZero)
                             Dim TansanF_str As String = System.Convert.ToDouble(TansanF) & "g"
                         End If
-                        If jamizukuri = 0 Then
+                        If SaccharideMissing = 0 Then
                             SaccharideF = Math.Round(SaccharideF, 2, MidpointRounding.AwayFromZero)
                             Dim SaccharideF_str As String = System.Convert.ToDouble(SaccharideF) & "g"
                         End If
-                        If daizuki = 0 Then
+                        If ShishitsuMissing = 0 Then
                             mukitotal = Math.Round(mukitotal, 2, MidpointRounding.AwayFromZero)
                             Dim mukitotal_str As String = System.Convert.ToDouble(mukitotal) & "g"
                         End If
-                        If Miryoku = 0 Then
+                        If GenryoMissing = 0 Then
                             GenryoE = Math.Round(GenryoE, 2, MidpointRounding.AwayFromZero)
                             Dim GenryoE_str As String = System.Convert.ToDouble(GenryoE) & "kcal"
                         End If
-                        If Hozonkikan = 0 Then
+                        If ManganMissing = 0 Then
                             ManganE = Math.Round(ManganE, 2, MidpointRounding.AwayFromZero)
                             Dim ManganE_str As String = System.Convert.ToDouble(ManganE) & "g"
                         End If
-                        If Primanga = 0 Then
+                        If TansanMissing = 0 Then
                             TansanE = Math.Round(TansanE, 2, MidpointRounding.AwayFromZero)
                             Dim TansanE_str As String = System.Convert.ToDouble(TansanE) & "g"
                         End If
-                        If jamizukuri = 0 Then
+                        If SaccharideMissing = 0 Then
                             SaccharideE = Math.Round(SaccharideE, 2, MidpointRounding.AwayFromZero)
                             Dim SaccharideE_str As String = System.Convert.ToDouble(SaccharideE) & "g"
                         End If
-                        If daizuki = 0 Then
+                        If ShishitsuMissing = 0 Then
                             tansutotal = Math.Round(tansutotal, 2, MidpointRounding.AwayFromZero)
                             Dim tansutotal_str As String = System.Convert.ToDouble(tansutotal) & "g"
                         End If

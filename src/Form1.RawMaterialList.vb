@@ -28,7 +28,7 @@ Partial Public Class Form1
             Dim bString As String = ""
             Dim EOF2 As String = ""
             Dim NoSource As String = ""
-            Dim nombre As Integer = 0
+            Dim RowNo As Integer = 0
 
             Try
                 If My.Computer.FileSystem.FileExists(File) Then
@@ -204,18 +204,18 @@ Partial Public Class Form1
                         TaxYN2 = "<small> (税抜き)</small>"
                     End If
 
-                    nombre = nombre + 1
-                    Dim zu As String
+                    RowNo = RowNo + 1
+                    Dim RowColor As String
                     ' The first row is odd and gets white, the second gets gray, and so on
                     ' alternately.
-                    If nombre Mod 2 = 0 Then
-                        zu = "#cccccc"
+                    If RowNo Mod 2 = 0 Then
+                        RowColor = "#cccccc"
                     Else
-                        zu = "#ffffff"
+                        RowColor = "#ffffff"
                     End If
                     ' Each row has 17 cells, and they must match the 17 header cells below in
                     ' count and order. Result(4) may already hold the placeholder text here.
-                    bString = bString & "<TR bgcolor=" & zu & ">" & _
+                    bString = bString & "<TR bgcolor=" & RowColor & ">" & _
                             "<TD>" & i1 & "</TD>" & _
                             "<TD>" & result(1) & "</TD>" & _
                             "<TD>" & result(2) & "</TD>" & _

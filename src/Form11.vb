@@ -74,24 +74,24 @@ Public Class Form11
             Dim counter As Integer = 0
             For Each bun In GenBunrui
                 If bufarray(2) = bun Then
-                    Dim bunko As String = 0
-                    For Each book As String In Form1.ListBox2.Items
-                        Dim bukoarray() As String = Split(book, ",")
+                    Dim Marked As String = 0
+                    For Each ListEntry As String In Form1.ListBox2.Items
+                        Dim ListEntryParts() As String = Split(ListEntry, ",")
                         ' Main-list entries with the same first field and a ▼ mark get the ▼ added
                         ' to their tree label.
-                        If book.Contains("▼") And bukoarray(0) = bufarray(0) Then
-                            bunko = 1
+                        If ListEntry.Contains("▼") And ListEntryParts(0) = bufarray(0) Then
+                            Marked = 1
                         End If
                     Next
                     ' Entries whose first field contains J are labelled with JikaAddWord.
                     If bufarray(0).Contains("J") Then
-                        If bunko <> 0 Then
+                        If Marked <> 0 Then
                             TreeView1.Nodes(counter).Nodes.Add(bufarray(0) & "," & bufarray(1) & JikaAddWord & "▼")
                         Else
                             TreeView1.Nodes(counter).Nodes.Add(bufarray(0) & "," & bufarray(1) & JikaAddWord)
                         End If
                     Else
-                        If bunko <> 0 Then
+                        If Marked <> 0 Then
                             TreeView1.Nodes(counter).Nodes.Add(bufarray(0) & "," & bufarray(1) & "▼")
                         Else
                             TreeView1.Nodes(counter).Nodes.Add(bufarray(0) & "," & bufarray(1))

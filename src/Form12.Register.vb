@@ -1147,23 +1147,23 @@ BackStart:
             Exit Sub
         End Try
 
-        Dim Kizami1 As String
+        Dim NewID As String
 
         Try
 
-            Kizami1 = "J"
+            NewID = "J"
 
             ' The ID is "J" followed by the number; for example, ID2 = 13 gives "J13". This
             ' matches the "J" test used to spot house-made IDs.
-            Kizami1 += ID2 '初期値、ID番号;見数字
+            NewID += ID2 '初期値、ID番号;見数字
 
             FileOpen(2, File6, OpenMode.Append)
 
-            Dim Kizami3 As String
+            Dim RecordLine As String
             ' The readers above rely on this field order: the ID must stay at index 0 and Haigo at
             ' index 5. The record has 44 fields, indices 0 to 43. Each nutrition value is followed
             ' by 1000, TextBox20 sits at index 33, and the last field holds the fixed text "削除厳禁".
-            Kizami3 = Kizami1 & "," & TextBox1.Text & "," & TextBox2.Text & "," & TextBox3.Text & "," & TextBox4.Text _
+            RecordLine = NewID & "," & TextBox1.Text & "," & TextBox2.Text & "," & TextBox3.Text & "," & TextBox4.Text _
                 & "," & Haigo & "," & TextBox51.Text _
                 & "," & TextBox22.Text & "," & TextBox23.Text & "," & TextBox24.Text & "," & Module1.StShowGenka1 _
                 & "," & 1000 _
@@ -1193,7 +1193,7 @@ BackStart:
 
             ' Append adds the record as the last line, so the ID scan reads it last on the next
             ' registration.
-            PrintLine(2, Kizami3)
+            PrintLine(2, RecordLine)
 
             ' The boxes show normal line breaks again once the record is written.
             TextBox3.Text = Replace(TextBox3.Text, "<br>", vbCrLf)
@@ -1209,10 +1209,10 @@ BackStart:
                 ' The record line is already written at this point, so a failed copy shows its
                 ' message but the record stays and the list is still refreshed below.
                 Try
-                    If My.Computer.FileSystem.FileExists(Dir & "\IngImage\" & Kizami1 & TextBox24.Text) Then '同じファイルが存在するなら一度消してから
-                        My.Computer.FileSystem.DeleteFile(Dir & "\IngImage\" & Kizami1 & TextBox24.Text, UIOption.OnlyErrorDialogs, RecycleOption.SendToRecycleBin, UICancelOption.DoNothing)
+                    If My.Computer.FileSystem.FileExists(Dir & "\IngImage\" & NewID & TextBox24.Text) Then '同じファイルが存在するなら一度消してから
+                        My.Computer.FileSystem.DeleteFile(Dir & "\IngImage\" & NewID & TextBox24.Text, UIOption.OnlyErrorDialogs, RecycleOption.SendToRecycleBin, UICancelOption.DoNothing)
                     End If
-                    My.Computer.FileSystem.CopyFile(TextBox21.Text, Dir & "\IngImage\" & Kizami1 & TextBox24.Text)
+                    My.Computer.FileSystem.CopyFile(TextBox21.Text, Dir & "\IngImage\" & NewID & TextBox24.Text)
                 Catch ex As Exception
                     MsgBox(ex.Message)
                 End Try
@@ -1230,13 +1230,13 @@ BackStart:
         End Try
 
         Try
-            Dim Kizami4 As String
+            Dim ListText As String
             ' This rebuilds the list text "ID,name" with JikaAddWord added, the same form that is
             ' split at the top. The list is reloaded first so that the new entry exists when it is
             ' selected.
-            Kizami4 = Kizami1 & "," & TextBox1.Text & Module1.JikaAddWord
+            ListText = NewID & "," & TextBox1.Text & Module1.JikaAddWord
             Genzairyo_Load()
-            Form1.ListBox2.SelectedItem = Kizami4
+            Form1.ListBox2.SelectedItem = ListText
 
             '登録ファイルも更新
             If Form3.Visible = True Then

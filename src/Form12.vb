@@ -77,8 +77,8 @@ Partial Public Class Form12
 
     Private Sub Form12_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'メニューの初期化
-        Dim Items As String
-        Dim foo() As String
+        Dim BunruiName As String
+        Dim LineFields() As String
 
         Try
             'コンボボックスの初期化　J
@@ -100,9 +100,9 @@ Partial Public Class Form12
             ComboBox15.Items.Add("")
             '2022.03.21 upd end
 
-            For Each Items In GenBunrui
+            For Each BunruiName In GenBunrui
                 ' ComboBox29 lists the categories themselves, in GenBunrui order.
-                ComboBox29.Items.Add(Items)
+                ComboBox29.Items.Add(BunruiName)
             Next
 
             '---メ-ニュー入力シートが存在する場合の処理
@@ -119,19 +119,19 @@ Partial Public Class Form12
                         'ファイルの読み込み
                         StrBuff = LineInput(1)
 
-                        foo = Split(StrBuff, ",")
+                        LineFields = Split(StrBuff, ",")
 
                         ' A row needs at least 18 comma-separated fields or the indexing throws.
                         ' The catch below then shows the message and leaves Load, so the second
                         ' file, the drop-downs and the trees are never filled. Rows with a value
                         ' in column 6 go to ListBox1, the rest to ListBox2.
-                        If foo(6) <> "" Then
+                        If LineFields(6) <> "" Then
                             ' Stored as "key,col0,col1,col17". The loop below reads this back by
                             ' position, so field 3 must stay the category that is matched against
                             ' GenBunrui.
-                            ListBox1.Items.Add(foo(6) & "," & foo(0) & "," & foo(1) & "," & foo(17))
+                            ListBox1.Items.Add(LineFields(6) & "," & LineFields(0) & "," & LineFields(1) & "," & LineFields(17))
                         Else
-                            ListBox2.Items.Add(foo(6) & "," & foo(0) & "," & foo(1) & "," & foo(17))
+                            ListBox2.Items.Add(LineFields(6) & "," & LineFields(0) & "," & LineFields(1) & "," & LineFields(17))
                         End If
                     Loop
                 Catch ex As Exception
@@ -158,15 +158,15 @@ Partial Public Class Form12
                         'ファイルの読み込み
                         StrBuff = LineInput(12)
 
-                        foo = Split(StrBuff, ",")
+                        LineFields = Split(StrBuff, ",")
 
                         ' The second file uses columns 2, 0, 1 and 13 in the same four-field
                         ' layout, so each of its rows needs at least 14 fields. Its rows are
                         ' appended after the first file's rows in each list.
-                        If foo(2) <> "" Then
-                            ListBox1.Items.Add(foo(2) & "," & foo(0) & "," & foo(1) & "," & foo(13))
+                        If LineFields(2) <> "" Then
+                            ListBox1.Items.Add(LineFields(2) & "," & LineFields(0) & "," & LineFields(1) & "," & LineFields(13))
                         Else
-                            ListBox2.Items.Add(foo(2) & "," & foo(0) & "," & foo(1) & "," & foo(13))
+                            ListBox2.Items.Add(LineFields(2) & "," & LineFields(0) & "," & LineFields(1) & "," & LineFields(13))
                         End If
                     Loop
                 Catch ex As Exception
@@ -194,84 +194,84 @@ Partial Public Class Form12
 
             ' Top-level nodes must be added in GenBunrui order before the loop below, which finds
             ' a category's node by its index.
-            For Each Items In GenBunrui
-                TreeView1.Nodes.Add(Items)
+            For Each BunruiName In GenBunrui
+                TreeView1.Nodes.Add(BunruiName)
             Next
-            For Each Items In GenBunrui
-                TreeView2.Nodes.Add(Items)
+            For Each BunruiName In GenBunrui
+                TreeView2.Nodes.Add(BunruiName)
             Next
-            For Each Items In GenBunrui
-                TreeView3.Nodes.Add(Items)
+            For Each BunruiName In GenBunrui
+                TreeView3.Nodes.Add(BunruiName)
             Next
-            For Each Items In GenBunrui
-                TreeView4.Nodes.Add(Items)
+            For Each BunruiName In GenBunrui
+                TreeView4.Nodes.Add(BunruiName)
             Next
-            For Each Items In GenBunrui
-                TreeView5.Nodes.Add(Items)
+            For Each BunruiName In GenBunrui
+                TreeView5.Nodes.Add(BunruiName)
             Next
-            For Each Items In GenBunrui
-                TreeView6.Nodes.Add(Items)
+            For Each BunruiName In GenBunrui
+                TreeView6.Nodes.Add(BunruiName)
             Next
-            For Each Items In GenBunrui
-                TreeView7.Nodes.Add(Items)
+            For Each BunruiName In GenBunrui
+                TreeView7.Nodes.Add(BunruiName)
             Next
-            For Each Items In GenBunrui
-                TreeView8.Nodes.Add(Items)
+            For Each BunruiName In GenBunrui
+                TreeView8.Nodes.Add(BunruiName)
             Next
-            For Each Items In GenBunrui
-                TreeView9.Nodes.Add(Items)
+            For Each BunruiName In GenBunrui
+                TreeView9.Nodes.Add(BunruiName)
             Next
-            For Each Items In GenBunrui
-                TreeView10.Nodes.Add(Items)
+            For Each BunruiName In GenBunrui
+                TreeView10.Nodes.Add(BunruiName)
             Next
-            For Each Items In GenBunrui
-                TreeView11.Nodes.Add(Items)
+            For Each BunruiName In GenBunrui
+                TreeView11.Nodes.Add(BunruiName)
             Next
-            For Each Items In GenBunrui
-                TreeView12.Nodes.Add(Items)
+            For Each BunruiName In GenBunrui
+                TreeView12.Nodes.Add(BunruiName)
             Next
-            For Each Items In GenBunrui
-                TreeView13.Nodes.Add(Items)
+            For Each BunruiName In GenBunrui
+                TreeView13.Nodes.Add(BunruiName)
             Next
-            For Each Items In GenBunrui
-                TreeView14.Nodes.Add(Items)
+            For Each BunruiName In GenBunrui
+                TreeView14.Nodes.Add(BunruiName)
             Next
-            For Each Items In GenBunrui
-                TreeView15.Nodes.Add(Items)
+            For Each BunruiName In GenBunrui
+                TreeView15.Nodes.Add(BunruiName)
             Next
 
             'コンボボックスの初期化　S
             For Each LineStr As String In ListBox3.Items
                 Dim w As Integer
-                Dim Msg As String
+                Dim MatchBunrui As String
 
 
-                Dim foo2() As String
-                foo2 = Split(LineStr, ",")
+                Dim EntryParts() As String
+                EntryParts = Split(LineStr, ",")
                 ' Contains is case-sensitive, so only an uppercase J marks these entries. The
                 ' suffix changes only the local split array; ListBox3 keeps the text without it.
-                If foo2(1).Contains("J") = True Then
-                    foo2(2) += JikaAddWord
+                If EntryParts(1).Contains("J") = True Then
+                    EntryParts(2) += JikaAddWord
                 End If
 
                 ' The shown text is "col0,col1", with the key field and category dropped. Example:
                 ' "A1,J01,Cost,Misc" shows as "J01,Cost" followed by JikaAddWord.
-                ComboBox1.Items.Add(foo2(1) & "," & foo2(2))
-                ComboBox2.Items.Add(foo2(1) & "," & foo2(2))
-                ComboBox3.Items.Add(foo2(1) & "," & foo2(2))
-                ComboBox4.Items.Add(foo2(1) & "," & foo2(2))
-                ComboBox5.Items.Add(foo2(1) & "," & foo2(2))
-                ComboBox6.Items.Add(foo2(1) & "," & foo2(2))
-                ComboBox7.Items.Add(foo2(1) & "," & foo2(2))
-                ComboBox8.Items.Add(foo2(1) & "," & foo2(2))
-                ComboBox9.Items.Add(foo2(1) & "," & foo2(2))
+                ComboBox1.Items.Add(EntryParts(1) & "," & EntryParts(2))
+                ComboBox2.Items.Add(EntryParts(1) & "," & EntryParts(2))
+                ComboBox3.Items.Add(EntryParts(1) & "," & EntryParts(2))
+                ComboBox4.Items.Add(EntryParts(1) & "," & EntryParts(2))
+                ComboBox5.Items.Add(EntryParts(1) & "," & EntryParts(2))
+                ComboBox6.Items.Add(EntryParts(1) & "," & EntryParts(2))
+                ComboBox7.Items.Add(EntryParts(1) & "," & EntryParts(2))
+                ComboBox8.Items.Add(EntryParts(1) & "," & EntryParts(2))
+                ComboBox9.Items.Add(EntryParts(1) & "," & EntryParts(2))
                 '2022.03.21 upd start
-                ComboBox10.Items.Add(foo2(1) & "," & foo2(2))
-                ComboBox11.Items.Add(foo2(1) & "," & foo2(2))
-                ComboBox12.Items.Add(foo2(1) & "," & foo2(2))
-                ComboBox13.Items.Add(foo2(1) & "," & foo2(2))
-                ComboBox14.Items.Add(foo2(1) & "," & foo2(2))
-                ComboBox15.Items.Add(foo2(1) & "," & foo2(2))
+                ComboBox10.Items.Add(EntryParts(1) & "," & EntryParts(2))
+                ComboBox11.Items.Add(EntryParts(1) & "," & EntryParts(2))
+                ComboBox12.Items.Add(EntryParts(1) & "," & EntryParts(2))
+                ComboBox13.Items.Add(EntryParts(1) & "," & EntryParts(2))
+                ComboBox14.Items.Add(EntryParts(1) & "," & EntryParts(2))
+                ComboBox15.Items.Add(EntryParts(1) & "," & EntryParts(2))
                 '2022.03.21 upd end
 
                 w = 0
@@ -280,110 +280,110 @@ Partial Public Class Form12
                 ' whose category matches no GenBunrui value still appears in the drop-downs but in
                 ' no tree. If GenBunrui holds the same value twice, the entry is added under both
                 ' nodes.
-                For Each Msg In GenBunrui
-                    If foo2(3) = Msg Then
-                        TreeView1.Nodes(w).Nodes.Add(foo2(1) & "," & foo2(2))
+                For Each MatchBunrui In GenBunrui
+                    If EntryParts(3) = MatchBunrui Then
+                        TreeView1.Nodes(w).Nodes.Add(EntryParts(1) & "," & EntryParts(2))
                     End If
                     w = w + 1
                 Next
 
                 w = 0
-                For Each Msg In GenBunrui
-                    If foo2(3) = Msg Then
-                        TreeView2.Nodes(w).Nodes.Add(foo2(1) & "," & foo2(2))
+                For Each MatchBunrui In GenBunrui
+                    If EntryParts(3) = MatchBunrui Then
+                        TreeView2.Nodes(w).Nodes.Add(EntryParts(1) & "," & EntryParts(2))
                     End If
                     w = w + 1
                 Next
                 w = 0
-                For Each Msg In GenBunrui
-                    If foo2(3) = Msg Then
-                        TreeView3.Nodes(w).Nodes.Add(foo2(1) & "," & foo2(2))
+                For Each MatchBunrui In GenBunrui
+                    If EntryParts(3) = MatchBunrui Then
+                        TreeView3.Nodes(w).Nodes.Add(EntryParts(1) & "," & EntryParts(2))
                     End If
                     w = w + 1
                 Next
                 w = 0
-                For Each Msg In GenBunrui
-                    If foo2(3) = Msg Then
-                        TreeView4.Nodes(w).Nodes.Add(foo2(1) & "," & foo2(2))
+                For Each MatchBunrui In GenBunrui
+                    If EntryParts(3) = MatchBunrui Then
+                        TreeView4.Nodes(w).Nodes.Add(EntryParts(1) & "," & EntryParts(2))
                     End If
                     w = w + 1
                 Next
                 w = 0
-                For Each Msg In GenBunrui
-                    If foo2(3) = Msg Then
-                        TreeView5.Nodes(w).Nodes.Add(foo2(1) & "," & foo2(2))
+                For Each MatchBunrui In GenBunrui
+                    If EntryParts(3) = MatchBunrui Then
+                        TreeView5.Nodes(w).Nodes.Add(EntryParts(1) & "," & EntryParts(2))
                     End If
                     w = w + 1
                 Next
                 w = 0
-                For Each Msg In GenBunrui
-                    If foo2(3) = Msg Then
-                        TreeView6.Nodes(w).Nodes.Add(foo2(1) & "," & foo2(2))
+                For Each MatchBunrui In GenBunrui
+                    If EntryParts(3) = MatchBunrui Then
+                        TreeView6.Nodes(w).Nodes.Add(EntryParts(1) & "," & EntryParts(2))
                     End If
                     w = w + 1
                 Next
                 w = 0
-                For Each Msg In GenBunrui
-                    If foo2(3) = Msg Then
-                        TreeView7.Nodes(w).Nodes.Add(foo2(1) & "," & foo2(2))
+                For Each MatchBunrui In GenBunrui
+                    If EntryParts(3) = MatchBunrui Then
+                        TreeView7.Nodes(w).Nodes.Add(EntryParts(1) & "," & EntryParts(2))
                     End If
                     w = w + 1
                 Next
                 w = 0
-                For Each Msg In GenBunrui
-                    If foo2(3) = Msg Then
-                        TreeView8.Nodes(w).Nodes.Add(foo2(1) & "," & foo2(2))
+                For Each MatchBunrui In GenBunrui
+                    If EntryParts(3) = MatchBunrui Then
+                        TreeView8.Nodes(w).Nodes.Add(EntryParts(1) & "," & EntryParts(2))
                     End If
                     w = w + 1
                 Next
                 w = 0
-                For Each Msg In GenBunrui
-                    If foo2(3) = Msg Then
-                        TreeView9.Nodes(w).Nodes.Add(foo2(1) & "," & foo2(2))
+                For Each MatchBunrui In GenBunrui
+                    If EntryParts(3) = MatchBunrui Then
+                        TreeView9.Nodes(w).Nodes.Add(EntryParts(1) & "," & EntryParts(2))
                     End If
                     w = w + 1
                 Next
                 '2022.03.21 upd start
 
                 w = 0
-                For Each Msg In GenBunrui
-                    If foo2(3) = Msg Then
-                        TreeView10.Nodes(w).Nodes.Add(foo2(1) & "," & foo2(2))
+                For Each MatchBunrui In GenBunrui
+                    If EntryParts(3) = MatchBunrui Then
+                        TreeView10.Nodes(w).Nodes.Add(EntryParts(1) & "," & EntryParts(2))
                     End If
                     w = w + 1
                 Next
                 w = 0
-                For Each Msg In GenBunrui
-                    If foo2(3) = Msg Then
-                        TreeView11.Nodes(w).Nodes.Add(foo2(1) & "," & foo2(2))
+                For Each MatchBunrui In GenBunrui
+                    If EntryParts(3) = MatchBunrui Then
+                        TreeView11.Nodes(w).Nodes.Add(EntryParts(1) & "," & EntryParts(2))
                     End If
                     w = w + 1
                 Next
                 w = 0
-                For Each Msg In GenBunrui
-                    If foo2(3) = Msg Then
-                        TreeView12.Nodes(w).Nodes.Add(foo2(1) & "," & foo2(2))
+                For Each MatchBunrui In GenBunrui
+                    If EntryParts(3) = MatchBunrui Then
+                        TreeView12.Nodes(w).Nodes.Add(EntryParts(1) & "," & EntryParts(2))
                     End If
                     w = w + 1
                 Next
                 w = 0
-                For Each Msg In GenBunrui
-                    If foo2(3) = Msg Then
-                        TreeView13.Nodes(w).Nodes.Add(foo2(1) & "," & foo2(2))
+                For Each MatchBunrui In GenBunrui
+                    If EntryParts(3) = MatchBunrui Then
+                        TreeView13.Nodes(w).Nodes.Add(EntryParts(1) & "," & EntryParts(2))
                     End If
                     w = w + 1
                 Next
                 w = 0
-                For Each Msg In GenBunrui
-                    If foo2(3) = Msg Then
-                        TreeView14.Nodes(w).Nodes.Add(foo2(1) & "," & foo2(2))
+                For Each MatchBunrui In GenBunrui
+                    If EntryParts(3) = MatchBunrui Then
+                        TreeView14.Nodes(w).Nodes.Add(EntryParts(1) & "," & EntryParts(2))
                     End If
                     w = w + 1
                 Next
                 w = 0
-                For Each Msg In GenBunrui
-                    If foo2(3) = Msg Then
-                        TreeView15.Nodes(w).Nodes.Add(foo2(1) & "," & foo2(2))
+                For Each MatchBunrui In GenBunrui
+                    If EntryParts(3) = MatchBunrui Then
+                        TreeView15.Nodes(w).Nodes.Add(EntryParts(1) & "," & EntryParts(2))
                     End If
                     w = w + 1
                 Next

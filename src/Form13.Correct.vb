@@ -793,9 +793,9 @@ Partial Public Class Form13
                 My.Computer.FileSystem.CreateDirectory(Dir)
             End If
 
-            ' GGG collects the whole new File6 text, and Attayo becomes "a" once the record's ID
+            ' NewFileText collects the whole new File6 text, and Attayo becomes "a" once the record's ID
             ' is found.
-            GGG = ""
+            NewFileText = ""
             Attayo = ""
 
             ' All saving happens only when File6 exists; otherwise the handler ends after creating
@@ -1008,7 +1008,7 @@ Partial Public Class Form13
                 Try
                     Dim str As String = ""
                     ' The whole file is read as Shift_JIS into one string. File6 is rewritten only
-                    ' after every line has been turned into GGG.
+                    ' after every line has been turned into NewFileText.
                     Dim sr As New System.IO.StreamReader(File6, System.Text.Encoding.GetEncoding("shift_jis"))
                     str = sr.ReadToEnd()
                     sr.Close()
@@ -1020,7 +1020,7 @@ Partial Public Class Form13
 
                         ' The text is split on vbCrLf, so the empty element after the final line
                         ' break ends the loop. An empty line earlier in the file also ends it, and
-                        ' the records after it are not carried into GGG.
+                        ' the records after it are not carried into NewFileText.
                         If str1 = "" Then
                             Exit For
                         End If
@@ -1040,24 +1040,24 @@ Partial Public Class Form13
                                 JikaGenKeisan(Haigo, CDec(TextBox20.Text))
                             End If
 
-                            Dim ts3 As String
-                            Dim ts4 As String
-                            Dim ts5 As String
+                            Dim ImgW As String
+                            Dim ImgH As String
+                            Dim ImgExt As String
 
                             ' A non-empty TextBox25 means a new image was chosen, and fields 7–9
                             ' then come from TextBox22–24; otherwise they keep the stored record's
                             ' values.
                             If Not TextBox25.Text = "" Then
 
-                                ts3 = TextBox22.Text
-                                ts4 = TextBox23.Text
-                                ts5 = TextBox24.Text
+                                ImgW = TextBox22.Text
+                                ImgH = TextBox23.Text
+                                ImgExt = TextBox24.Text
 
                             Else
 
-                                ts3 = Seihin(7)
-                                ts4 = Seihin(8)
-                                ts5 = Seihin(9)
+                                ImgW = Seihin(7)
+                                ImgH = Seihin(8)
+                                ImgExt = Seihin(9)
 
                             End If
 
@@ -1067,16 +1067,16 @@ Partial Public Class Form13
                             If PictureBox1.Image Is Nothing Then
                                 If My.Computer.FileSystem.FileExists(Dir + "\IngImage\" + Seihin(0) + Seihin(9)) Then
                                     My.Computer.FileSystem.DeleteFile(Dir + "\IngImage\" + Seihin(0) + Seihin(9), Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.SendToRecycleBin, Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing)
-                                    ts3 = ""
-                                    ts4 = ""
-                                    ts5 = ""
+                                    ImgW = ""
+                                    ImgH = ""
+                                    ImgExt = ""
                                 End If
                             End If
 
                             ' A new image path in TextBox25 replaces the stored picture. The
                             ' existing target file goes to the Recycle Bin first because CopyFile
                             ' without the overwrite flag throws when the destination exists. These
-                            ' picture changes happen while GGG is still being built, before File6
+                            ' picture changes happen while NewFileText is still being built, before File6
                             ' is rewritten, so a later failure leaves the picture changed while
                             ' the record is not.
                             If Not TextBox25.Text = "" Then
@@ -1094,7 +1094,7 @@ Partial Public Class Form13
                             ' with a constant "1000". Then come 33 yield, 34 StShowDai2Genka1,
                             ' 35–42 empty, and 43 the fixed trailing marker. Adding or moving a
                             ' column means changing both branches.
-                            GGG += Seihin(0) + "," + TextBox1.Text + "," + TextBox2.Text + "," + TextBox3.Text + "," + TextBox4.Text + "," + Haigo + "," + TextBox56.Text + "," + ts3 + "," + ts4 + "," + ts5 + "," + StShowGenka1 + "," + "1000" + "," + PERORG + "," + ComboBox29.Text + "," + TextBox55.Text + "," + StShowCalory1 + "," + "1000" + "," + StShowFat1 + "," + "1000" + "," + StShowSeni1 + "," + "1000" + "," + StShowShio1 + "," + "1000" + "," + StShowTanpaku1 + "," + "1000" + "," + StShowTansui1 + "," + "1000" + "," + StShowYobi11 + "," + "1000" + "," + StShowYobi21 + "," + "1000" + "," + StShowYobi31 + "," + "1000" + "," + TextBox20.Text + "," + StShowDai2Genka1 + "," + "," + "," + "," + "," + "," + "," + "," + ",削除厳禁" + vbCrLf
+                            NewFileText += Seihin(0) + "," + TextBox1.Text + "," + TextBox2.Text + "," + TextBox3.Text + "," + TextBox4.Text + "," + Haigo + "," + TextBox56.Text + "," + ImgW + "," + ImgH + "," + ImgExt + "," + StShowGenka1 + "," + "1000" + "," + PERORG + "," + ComboBox29.Text + "," + TextBox55.Text + "," + StShowCalory1 + "," + "1000" + "," + StShowFat1 + "," + "1000" + "," + StShowSeni1 + "," + "1000" + "," + StShowShio1 + "," + "1000" + "," + StShowTanpaku1 + "," + "1000" + "," + StShowTansui1 + "," + "1000" + "," + StShowYobi11 + "," + "1000" + "," + StShowYobi21 + "," + "1000" + "," + StShowYobi31 + "," + "1000" + "," + TextBox20.Text + "," + StShowDai2Genka1 + "," + "," + "," + "," + "," + "," + "," + "," + ",削除厳禁" + vbCrLf
 
                             seihinID = Seihin(0)
                             zairyoSS = Seihin(1)
@@ -1110,7 +1110,7 @@ Partial Public Class Form13
                             ' marker again, so any field past 42 is dropped. A line with fewer
                             ' than 43 fields throws; the Catch below then reports it and File6 is
                             ' not rewritten.
-                            GGG += Seihin(0) + "," + Seihin(1) + "," + Seihin(2) + "," + Seihin(3) + "," + Seihin(4) + "," + Seihin(5) + "," + Seihin(6) + "," + Seihin(7) + "," + Seihin(8) + "," + Seihin(9) + "," + Seihin(10) + "," + Seihin(11) + "," + Seihin(12) + "," + Seihin(13) + "," + Seihin(14) + "," + Seihin(15) + "," + Seihin(16) + "," + Seihin(17) + "," + Seihin(18) + "," + Seihin(19) + "," + Seihin(20) + "," + Seihin(21) + "," + Seihin(22) + "," + Seihin(23) + "," + Seihin(24) + "," + Seihin(25) + "," + Seihin(26) + "," + Seihin(27) + "," + Seihin(28) + "," + Seihin(29) + "," + Seihin(30) + "," + Seihin(31) + "," + Seihin(32) + "," + Seihin(33) + "," + Seihin(34) + "," + Seihin(35) + "," + Seihin(36) + "," + Seihin(37) + "," + Seihin(38) + "," + Seihin(39) + "," + Seihin(40) + "," + Seihin(41) + "," + Seihin(42) + ",削除厳禁" + vbCrLf
+                            NewFileText += Seihin(0) + "," + Seihin(1) + "," + Seihin(2) + "," + Seihin(3) + "," + Seihin(4) + "," + Seihin(5) + "," + Seihin(6) + "," + Seihin(7) + "," + Seihin(8) + "," + Seihin(9) + "," + Seihin(10) + "," + Seihin(11) + "," + Seihin(12) + "," + Seihin(13) + "," + Seihin(14) + "," + Seihin(15) + "," + Seihin(16) + "," + Seihin(17) + "," + Seihin(18) + "," + Seihin(19) + "," + Seihin(20) + "," + Seihin(21) + "," + Seihin(22) + "," + Seihin(23) + "," + Seihin(24) + "," + Seihin(25) + "," + Seihin(26) + "," + Seihin(27) + "," + Seihin(28) + "," + Seihin(29) + "," + Seihin(30) + "," + Seihin(31) + "," + Seihin(32) + "," + Seihin(33) + "," + Seihin(34) + "," + Seihin(35) + "," + Seihin(36) + "," + Seihin(37) + "," + Seihin(38) + "," + Seihin(39) + "," + Seihin(40) + "," + Seihin(41) + "," + Seihin(42) + ",削除厳禁" + vbCrLf
                         End If
 
                     Next
@@ -1128,10 +1128,10 @@ Partial Public Class Form13
                 End Try
 
                 Try
-                    ' OpenMode.Output truncates File6 and Print writes GGG as it is. GGG already
+                    ' OpenMode.Output truncates File6 and Print writes NewFileText as it is. NewFileText already
                     ' ends each record with vbCrLf, so no extra line break is added.
                     FileOpen(2, File6, OpenMode.Output)
-                    Print(2, GGG)
+                    Print(2, NewFileText)
 
                 Catch ex As Exception
                     MsgBox(ex.Message)

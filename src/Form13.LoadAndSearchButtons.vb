@@ -335,56 +335,56 @@ Partial Public Class Form13
             FileClose(13)
         End Try
 
-        Dim arezo As String = ""
+        Dim BunruiName As String = ""
 
         ' Roots are added before any child so the index lookup below always finds its parent node.
-        For Each arezo In GenBunrui
-            TreeView1.Nodes.Add(arezo)
+        For Each BunruiName In GenBunrui
+            TreeView1.Nodes.Add(BunruiName)
         Next
-        For Each arezo In GenBunrui
-            TreeView2.Nodes.Add(arezo)
+        For Each BunruiName In GenBunrui
+            TreeView2.Nodes.Add(BunruiName)
         Next
-        For Each arezo In GenBunrui
-            TreeView3.Nodes.Add(arezo)
+        For Each BunruiName In GenBunrui
+            TreeView3.Nodes.Add(BunruiName)
         Next
-        For Each arezo In GenBunrui
-            TreeView4.Nodes.Add(arezo)
+        For Each BunruiName In GenBunrui
+            TreeView4.Nodes.Add(BunruiName)
         Next
-        For Each arezo In GenBunrui
-            TreeView5.Nodes.Add(arezo)
+        For Each BunruiName In GenBunrui
+            TreeView5.Nodes.Add(BunruiName)
         Next
-        For Each arezo In GenBunrui
-            TreeView6.Nodes.Add(arezo)
+        For Each BunruiName In GenBunrui
+            TreeView6.Nodes.Add(BunruiName)
         Next
-        For Each arezo In GenBunrui
-            TreeView10.Nodes.Add(arezo)
+        For Each BunruiName In GenBunrui
+            TreeView10.Nodes.Add(BunruiName)
         Next
-        For Each arezo In GenBunrui
-            TreeView11.Nodes.Add(arezo)
+        For Each BunruiName In GenBunrui
+            TreeView11.Nodes.Add(BunruiName)
         Next
-        For Each arezo In GenBunrui
-            TreeView12.Nodes.Add(arezo)
+        For Each BunruiName In GenBunrui
+            TreeView12.Nodes.Add(BunruiName)
         Next
-        For Each arezo In GenBunrui
-            TreeView13.Nodes.Add(arezo)
+        For Each BunruiName In GenBunrui
+            TreeView13.Nodes.Add(BunruiName)
         Next
-        For Each arezo In GenBunrui
-            TreeView14.Nodes.Add(arezo)
+        For Each BunruiName In GenBunrui
+            TreeView14.Nodes.Add(BunruiName)
         Next
-        For Each arezo In GenBunrui
-            TreeView15.Nodes.Add(arezo)
-        Next
-
-        For Each arezo In GenBunrui
-            TreeView16.Nodes.Add(arezo)
+        For Each BunruiName In GenBunrui
+            TreeView15.Nodes.Add(BunruiName)
         Next
 
-        For Each arezo In GenBunrui
-            TreeView17.Nodes.Add(arezo)
+        For Each BunruiName In GenBunrui
+            TreeView16.Nodes.Add(BunruiName)
         Next
 
-        For Each arezo In GenBunrui
-            TreeView18.Nodes.Add(arezo)
+        For Each BunruiName In GenBunrui
+            TreeView17.Nodes.Add(BunruiName)
+        Next
+
+        For Each BunruiName In GenBunrui
+            TreeView18.Nodes.Add(BunruiName)
         Next
 
         Dim Element() As String
@@ -442,9 +442,9 @@ Partial Public Class Form13
             Dim i As Integer = 0
 
             ' Root index i follows the order of GenBunrui, which matches the order the roots were
-            ' added above, so Nodes.Item(i) is the root whose text equals pru.
-            For Each pru In GenBunrui
-                If Element(3) = pru Then
+            ' added above, so Nodes.Item(i) is the root whose text equals BunruiName.
+            For Each BunruiName In GenBunrui
+                If Element(3) = BunruiName Then
                     ' An entry whose category matches no root is added to no tree but still
                     ' appears in every drop-down; a category listed twice in GenBunrui puts the
                     ' entry under both roots.
@@ -455,110 +455,110 @@ Partial Public Class Form13
 
 
             i = 0
-            For Each pru In GenBunrui
-                If Element(3) = pru Then
+            For Each BunruiName In GenBunrui
+                If Element(3) = BunruiName Then
                     TreeView2.Nodes.Item(i).Nodes.Add(Element(1) + "," + Element(2))
                 End If
                 i += 1
             Next
 
             i = 0
-            For Each pru In GenBunrui
-                If Element(3) = pru Then
+            For Each BunruiName In GenBunrui
+                If Element(3) = BunruiName Then
                     TreeView3.Nodes.Item(i).Nodes.Add(Element(1) + "," + Element(2))
                 End If
                 i += 1
             Next
 
             i = 0
-            For Each pru In GenBunrui
-                If Element(3) = pru Then
+            For Each BunruiName In GenBunrui
+                If Element(3) = BunruiName Then
                     TreeView4.Nodes.Item(i).Nodes.Add(Element(1) + "," + Element(2))
                 End If
                 i += 1
             Next
 
             i = 0
-            For Each pru In GenBunrui
-                If Element(3) = pru Then
+            For Each BunruiName In GenBunrui
+                If Element(3) = BunruiName Then
                     TreeView5.Nodes.Item(i).Nodes.Add(Element(1) + "," + Element(2))
                 End If
                 i += 1
             Next
 
             i = 0
-            For Each pru In GenBunrui
-                If Element(3) = pru Then
+            For Each BunruiName In GenBunrui
+                If Element(3) = BunruiName Then
                     TreeView6.Nodes.Item(i).Nodes.Add(Element(1) + "," + Element(2))
                 End If
                 i += 1
             Next
 
             i = 0
-            For Each pru In GenBunrui
-                If Element(3) = pru Then
+            For Each BunruiName In GenBunrui
+                If Element(3) = BunruiName Then
                     TreeView10.Nodes.Item(i).Nodes.Add(Element(1) + "," + Element(2))
                 End If
                 i += 1
             Next
 
             i = 0
-            For Each pru In GenBunrui
-                If Element(3) = pru Then
+            For Each BunruiName In GenBunrui
+                If Element(3) = BunruiName Then
                     TreeView11.Nodes.Item(i).Nodes.Add(Element(1) + "," + Element(2))
                 End If
                 i += 1
             Next
             i = 0
-            For Each pru In GenBunrui
-                If Element(3) = pru Then
+            For Each BunruiName In GenBunrui
+                If Element(3) = BunruiName Then
                     TreeView12.Nodes.Item(i).Nodes.Add(Element(1) + "," + Element(2))
                 End If
                 i += 1
             Next
             i = 0
-            For Each pru In GenBunrui
-                If Element(3) = pru Then
+            For Each BunruiName In GenBunrui
+                If Element(3) = BunruiName Then
                     TreeView13.Nodes.Item(i).Nodes.Add(Element(1) + "," + Element(2))
                 End If
                 i += 1
             Next
 
             i = 0
-            For Each pru In GenBunrui
-                If Element(3) = pru Then
+            For Each BunruiName In GenBunrui
+                If Element(3) = BunruiName Then
                     TreeView14.Nodes.Item(i).Nodes.Add(Element(1) + "," + Element(2))
                 End If
                 i += 1
             Next
 
             i = 0
-            For Each pru In GenBunrui
-                If Element(3) = pru Then
+            For Each BunruiName In GenBunrui
+                If Element(3) = BunruiName Then
                     TreeView15.Nodes.Item(i).Nodes.Add(Element(1) + "," + Element(2))
                 End If
                 i += 1
             Next
 
             i = 0
-            For Each pru In GenBunrui
-                If Element(3) = pru Then
+            For Each BunruiName In GenBunrui
+                If Element(3) = BunruiName Then
                     TreeView16.Nodes.Item(i).Nodes.Add(Element(1) + "," + Element(2))
                 End If
                 i += 1
             Next
 
             i = 0
-            For Each pru In GenBunrui
-                If Element(3) = pru Then
+            For Each BunruiName In GenBunrui
+                If Element(3) = BunruiName Then
                     TreeView17.Nodes.Item(i).Nodes.Add(Element(1) + "," + Element(2))
                 End If
                 i += 1
             Next
 
             i = 0
-            For Each pru In GenBunrui
-                If Element(3) = pru Then
+            For Each BunruiName In GenBunrui
+                If Element(3) = BunruiName Then
                     TreeView18.Nodes.Item(i).Nodes.Add(Element(1) + "," + Element(2))
                 End If
                 i += 1

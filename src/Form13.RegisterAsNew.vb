@@ -240,31 +240,31 @@ Partial Public Class Form13
             ' is removed. Whatever remains must be digits, so minus signs, exponents, spaces and
             ' commas are rejected. Because dots are removed, "1..2" passes here and is caught by
             ' the IsNumeric checks below.
-            Dim strjikki As String = ""
-            strjikki &= TextBox5.Text
-            strjikki &= TextBox6.Text
-            strjikki &= TextBox7.Text
-            strjikki &= TextBox8.Text
-            strjikki &= TextBox9.Text
-            strjikki &= TextBox10.Text
-            strjikki &= TextBox11.Text
-            strjikki &= TextBox12.Text
-            strjikki &= TextBox13.Text
-            strjikki &= TextBox14.Text
-            strjikki &= TextBox15.Text
-            strjikki &= TextBox16.Text
-            strjikki &= TextBox17.Text
-            strjikki &= TextBox18.Text
-            strjikki &= TextBox19.Text
-            strjikki &= TextBox20.Text
-            strjikki = Replace(strjikki, ".", "")
-            strjikki = Replace(strjikki, "．", "")
+            Dim ALLhaigoryo As String = ""
+            ALLhaigoryo &= TextBox5.Text
+            ALLhaigoryo &= TextBox6.Text
+            ALLhaigoryo &= TextBox7.Text
+            ALLhaigoryo &= TextBox8.Text
+            ALLhaigoryo &= TextBox9.Text
+            ALLhaigoryo &= TextBox10.Text
+            ALLhaigoryo &= TextBox11.Text
+            ALLhaigoryo &= TextBox12.Text
+            ALLhaigoryo &= TextBox13.Text
+            ALLhaigoryo &= TextBox14.Text
+            ALLhaigoryo &= TextBox15.Text
+            ALLhaigoryo &= TextBox16.Text
+            ALLhaigoryo &= TextBox17.Text
+            ALLhaigoryo &= TextBox18.Text
+            ALLhaigoryo &= TextBox19.Text
+            ALLhaigoryo &= TextBox20.Text
+            ALLhaigoryo = Replace(ALLhaigoryo, ".", "")
+            ALLhaigoryo = Replace(ALLhaigoryo, "．", "")
 
             ' When every amount box is empty there is nothing to scan. The missing-ingredient and
             ' missing-yield checks further down handle that case.
-            If strjikki <> "" Then
+            If ALLhaigoryo <> "" Then
 
-                Dim onemoji() As Char = strjikki.ToCharArray()
+                Dim onemoji() As Char = ALLhaigoryo.ToCharArray()
                 For j As Integer = 0 To onemoji.Length - 1
                     If Char.IsDigit(onemoji(j)) = False Then
                         MessageBox.Show("配合量などには0以上の数字以外は入力できません。", "お知らせ", MessageBoxButtons.OK)
@@ -481,55 +481,55 @@ Partial Public Class Form13
                 Exit Sub
             End If
 
-            Dim xxx As Double
+            Dim ParsedAmount As Double
 
 
             ' Each CDbl throws for text that cannot become a Double. The outer Catch then stops
             ' registration before any file is opened.
             If TextBox5.Text <> "" Then
-                xxx = CDbl(TextBox5.Text)
+                ParsedAmount = CDbl(TextBox5.Text)
             End If
             If TextBox6.Text <> "" Then
-                xxx = CDbl(TextBox6.Text)
+                ParsedAmount = CDbl(TextBox6.Text)
             End If
             If TextBox7.Text <> "" Then
-                xxx = CDbl(TextBox7.Text)
+                ParsedAmount = CDbl(TextBox7.Text)
             End If
             If TextBox8.Text <> "" Then
-                xxx = CDbl(TextBox8.Text)
+                ParsedAmount = CDbl(TextBox8.Text)
             End If
             If TextBox9.Text <> "" Then
-                xxx = CDbl(TextBox9.Text)
+                ParsedAmount = CDbl(TextBox9.Text)
             End If
             If TextBox10.Text <> "" Then
-                xxx = CDbl(TextBox10.Text)
+                ParsedAmount = CDbl(TextBox10.Text)
             End If
             If TextBox11.Text <> "" Then
-                xxx = CDbl(TextBox11.Text)
+                ParsedAmount = CDbl(TextBox11.Text)
             End If
             If TextBox12.Text <> "" Then
-                xxx = CDbl(TextBox12.Text)
+                ParsedAmount = CDbl(TextBox12.Text)
             End If
             If TextBox13.Text <> "" Then
-                xxx = CDbl(TextBox13.Text)
+                ParsedAmount = CDbl(TextBox13.Text)
             End If
             If TextBox14.Text <> "" Then
-                xxx = CDbl(TextBox14.Text)
+                ParsedAmount = CDbl(TextBox14.Text)
             End If
             If TextBox15.Text <> "" Then
-                xxx = CDbl(TextBox15.Text)
+                ParsedAmount = CDbl(TextBox15.Text)
             End If
             If TextBox16.Text <> "" Then
-                xxx = CDbl(TextBox16.Text)
+                ParsedAmount = CDbl(TextBox16.Text)
             End If
             If TextBox17.Text <> "" Then
-                xxx = CDbl(TextBox17.Text)
+                ParsedAmount = CDbl(TextBox17.Text)
             End If
             If TextBox18.Text <> "" Then
-                xxx = CDbl(TextBox18.Text)
+                ParsedAmount = CDbl(TextBox18.Text)
             End If
             If TextBox19.Text <> "" Then
-                xxx = CDbl(TextBox19.Text)
+                ParsedAmount = CDbl(TextBox19.Text)
             End If
 
             ' Registration needs the ingredient data file. The data directory is created if it is
@@ -556,10 +556,10 @@ Partial Public Class Form13
                     Else
                         Do Until EOF(1)
                             StrBuff2 = LineInput(1)
-                            Dim aaa() As String = Split(StrBuff2, ",")
-                            Dim xx0() As Char = aaa(0).ToCharArray()
-                            Dim xx1 As String = New String(Array.FindAll(Of Char)(xx0, Function(ch) ch Like "[0-9]"))
-                            ID2 = CDbl(xx1) + 1
+                            Dim LineFields() As String = Split(StrBuff2, ",")
+                            Dim IdChars() As Char = LineFields(0).ToCharArray()
+                            Dim IdDigits As String = New String(Array.FindAll(Of Char)(IdChars, Function(ch) ch Like "[0-9]"))
+                            ID2 = CDbl(IdDigits) + 1
                         Loop
                     End If
                 Catch EX As Exception
@@ -587,12 +587,12 @@ Loop1:
                             For i As Integer = 0 To bl.Length - 1
                                 Dim bl2() As String = Split(bl(i), "#")
                                 If bl2(0).Contains("J") Then
-                                    Dim xx0() As Char = bl2(0).ToCharArray()
+                                    Dim IdChars() As Char = bl2(0).ToCharArray()
                                     ' The ID digits are matched as a number, not as text. "J0012"
                                     ' gives 12, so a reference written with leading zeros still
                                     ' clashes with ID2 = 12.
-                                    Dim dd As Integer = New String(Array.FindAll(Of Char)(xx0, Function(ch) ch Like "[0-9]"))
-                                    If ID2 = dd Then
+                                    Dim UsedIdNumber As Integer = New String(Array.FindAll(Of Char)(IdChars, Function(ch) ch Like "[0-9]"))
+                                    If ID2 = UsedIdNumber Then
                                         ID2 = ID2 + 1
                                         ' GoTo leaves the Try block, so the Finally still runs and
                                         ' file 52 is closed before Loop1 opens it again. Without
@@ -624,9 +624,9 @@ Loop1:
                             For i As Integer = 0 To bl.Length - 1
                                 Dim bl2() As String = Split(bl(i), "#")
                                 If bl2(0).Contains("J") Then
-                                    Dim xx0() As Char = bl2(0).ToCharArray()
-                                    Dim dd As Integer = New String(Array.FindAll(Of Char)(xx0, Function(ch) ch Like "[0-9]"))
-                                    If ID2 = dd Then
+                                    Dim IdChars() As Char = bl2(0).ToCharArray()
+                                    Dim UsedIdNumber As Integer = New String(Array.FindAll(Of Char)(IdChars, Function(ch) ch Like "[0-9]"))
+                                    If ID2 = UsedIdNumber Then
                                         ID2 = ID2 + 1
                                         GoTo Loop1
                                     End If
@@ -655,9 +655,9 @@ Loop1:
                             For i As Integer = 0 To bl.Length - 1
                                 Dim bl2() As String = Split(bl(i), "#")
                                 If bl2(0).Contains("J") Then
-                                    Dim xx0() As Char = bl2(0).ToCharArray()
-                                    Dim dd As Integer = New String(Array.FindAll(Of Char)(xx0, Function(ch) ch Like "[0-9]"))
-                                    If ID2 = dd Then
+                                    Dim IdChars() As Char = bl2(0).ToCharArray()
+                                    Dim UsedIdNumber As Integer = New String(Array.FindAll(Of Char)(IdChars, Function(ch) ch Like "[0-9]"))
+                                    If ID2 = UsedIdNumber Then
                                         ID2 = ID2 + 1
                                         GoTo Loop1
                                     End If
@@ -860,20 +860,20 @@ Loop1:
             ' "J13".
             Write_ID2 = "J"
             Write_ID2 &= ID2
-            Dim Rinkaku1 As String = ""
-            Dim Rinkaku2 As String = ""
-            Dim Rinkaku3 As String = ""
+            Dim ImgW As String = ""
+            Dim ImgH As String = ""
+            Dim ImgExt As String = ""
             ' The image fields in TextBox22 to TextBox25 take priority over those in TextBox51 to
             ' TextBox54. The three Rinkaku values come from whichever group is used, or stay empty
             ' when neither source box is filled.
             If TextBox25.Text <> "" Then
-                Rinkaku1 = TextBox22.Text
-                Rinkaku2 = TextBox23.Text
-                Rinkaku3 = TextBox24.Text
+                ImgW = TextBox22.Text
+                ImgH = TextBox23.Text
+                ImgExt = TextBox24.Text
             ElseIf TextBox54.Text <> "" Then
-                Rinkaku1 = TextBox51.Text
-                Rinkaku2 = TextBox52.Text
-                Rinkaku3 = TextBox53.Text
+                ImgW = TextBox51.Text
+                ImgH = TextBox52.Text
+                ImgExt = TextBox53.Text
             End If
 
             ' One Append line is one record. Field 0 is the ID, field 5 the recipe, and fields 7
@@ -881,7 +881,7 @@ Loop1:
             ' StShowDai2Genka1 come nine empty fields and a fixed final field. The ID search
             ' relies on these positions, so the field order and count must match the reading code.
             FileOpen(2, File6, OpenMode.Append)
-            PrintLine(2, Write_ID2 & "," & TextBox1.Text & "," & TextBox2.Text & "," & TextBox3.Text & "," & TextBox4.Text & "," & Haigo & "," & TextBox56.Text & "," & Rinkaku1 & "," & Rinkaku2 & "," & Rinkaku3 & "," & StShowGenka1 & "," & "1000" & "," & PERORG & "," & ComboBox29.Text & "," & TextBox55.Text & "," & StShowCalory1 & "," & "1000" & "," & StShowFat1 & "," & "1000" & "," & StShowSeni1 & "," & "1000" & "," & StShowShio1 & "," & "1000" & "," & StShowTanpaku1 & "," & "1000" & "," & StShowTansui1 & "," & "1000" & "," & StShowYobi11 & "," & "1000" & "," & StShowYobi21 & "," & "1000" & "," & StShowYobi31 & "," & "1000" & "," & TextBox20.Text & "," & StShowDai2Genka1 & "," & "," & "," & "," & "," & "," & "," & "," & "," & "削除厳禁")
+            PrintLine(2, Write_ID2 & "," & TextBox1.Text & "," & TextBox2.Text & "," & TextBox3.Text & "," & TextBox4.Text & "," & Haigo & "," & TextBox56.Text & "," & ImgW & "," & ImgH & "," & ImgExt & "," & StShowGenka1 & "," & "1000" & "," & PERORG & "," & ComboBox29.Text & "," & TextBox55.Text & "," & StShowCalory1 & "," & "1000" & "," & StShowFat1 & "," & "1000" & "," & StShowSeni1 & "," & "1000" & "," & StShowShio1 & "," & "1000" & "," & StShowTanpaku1 & "," & "1000" & "," & StShowTansui1 & "," & "1000" & "," & StShowYobi11 & "," & "1000" & "," & StShowYobi21 & "," & "1000" & "," & StShowYobi31 & "," & "1000" & "," & TextBox20.Text & "," & StShowDai2Genka1 & "," & "," & "," & "," & "," & "," & "," & "," & "," & "削除厳禁")
             ' After writing, "<br>" turns back into line breaks so the form shows the text as
             ' typed. This runs only if the write succeeded.
             TextBox3.Text = Replace(TextBox3.Text, "<br>", vbNewLine)
@@ -921,11 +921,11 @@ Loop1:
             FileClose(2)
         End Try
         Try
-            ' SFG rebuilds the list text in the same "ID,name" form plus the homemade suffix, so
+            ' SelectThing rebuilds the list text in the same "ID,name" form plus the homemade suffix, so
             ' the reloaded list can select the new entry.
-            Dim SFG As String = Write_ID2 & "," & TextBox1.Text & JikaAddWord
+            Dim SelectThing As String = Write_ID2 & "," & TextBox1.Text & JikaAddWord
             Genzairyo_Load()
-            Form1.ListBox2.SelectedItem = SFG
+            Form1.ListBox2.SelectedItem = SelectThing
             ' Only forms that are open are refreshed. Hidden forms pick up the new ingredient when
             ' they are next initialized.
             If Form3.Visible Then

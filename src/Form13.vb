@@ -61,7 +61,7 @@ Partial Public Class Form13
     ''' All six names here are typed As String, because in VB.NET the As clause applies to every
     ''' name in the list.
     ''' </summary>
-    Dim ID, ID2, GGG, Attayo, Haigo, Haigo2 As String
+    Dim ID, ID2, NewFileText, Attayo, Haigo, Haigo2 As String
     Dim PERORG As String
 
     ''' <summary>

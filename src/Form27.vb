@@ -119,7 +119,7 @@ Public Class Form27
 
             ' Every other line is copied unchanged; the line of this ID is rebuilt in Form26's
             ' 21-field layout.
-            Dim GGG As String = ""
+            Dim NewFileText As String = ""
             Dim OldName As String = ""
             Dim Atta As String = ""
             Try
@@ -130,12 +130,12 @@ Public Class Form27
                     If Stext(0) = TextBox11.Text Then
                         Atta = "yes"
                         OldName = Stext(1)
-                        GGG = GGG & TextBox11.Text & "," & TextBox1.Text & "," & TextBox2.Text & "," & TextBox4.Text & "," & TextBox5.Text &
+                        NewFileText = NewFileText & TextBox11.Text & "," & TextBox1.Text & "," & TextBox2.Text & "," & TextBox4.Text & "," & TextBox5.Text &
                               "," & TextBox6.Text & "," & TextBox3.Text & "," & ComboBox1.Text & "," &
                               ImgW & "," & ImgH & "," & ImgExt & "," & Tax2 & "," & TaxAdd &
                               "," & "," & "," & "," & "," & "," & "," & ",削除厳禁" & vbCrLf
                     Else
-                        GGG = GGG & StrBuff & vbCrLf
+                        NewFileText = NewFileText & StrBuff & vbCrLf
                     End If
                 Loop
             Catch ex As Exception
@@ -153,7 +153,7 @@ Public Class Form27
 
             Try
                 FileOpen(2, File12, OpenMode.Output)
-                Print(2, GGG)
+                Print(2, NewFileText)
             Catch ex As Exception
                 MsgBox(ex.Message)
                 Exit Sub

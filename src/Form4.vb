@@ -52,9 +52,9 @@ Public Class Form4
 
             Dim i As Integer
 
-            Dim 品名表示文字 As String = "", 押済 As String
-            For Each 品名表示文字 In ItemBunrui
-                TreeView1.Nodes.Add(品名表示文字)
+            Dim 分類名 As String = "", 押済 As String
+            For Each 分類名 In ItemBunrui
+                TreeView1.Nodes.Add(分類名)
             Next
 
             For Each 内容 As String In ListBox1.Items

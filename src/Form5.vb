@@ -27,7 +27,7 @@ Public Class Form5
 
             ' The whole file is read first and written back only once every line is built; lines of
             ' other records are copied unchanged.
-            Dim GGG As String = ""
+            Dim NewFileText As String = ""
             Dim n As Integer = FreeFile()
             Try
                 FileOpen(n, File, OpenMode.Input)
@@ -35,19 +35,19 @@ Public Class Form5
                     StrBuff = LineInput(n)
                     Dim Gen() As String = Split(StrBuff, ",")
                     If Gen(0) <> TextBox20.Text Then
-                        GGG &= StrBuff & vbCrLf
+                        NewFileText &= StrBuff & vbCrLf
                         Continue Do
                     End If
 
                     ' A newly picked image (TextBox11 filled) gives fields 7 to 9; otherwise the
                     ' stored ones stay.
-                    Dim ts3 As String = TextBox30.Text
-                    Dim ts4 As String = TextBox31.Text
-                    Dim ts5 As String = TextBox32.Text
+                    Dim ImgW As String = TextBox30.Text
+                    Dim ImgH As String = TextBox31.Text
+                    Dim ImgExt As String = TextBox32.Text
                     If TextBox11.Text <> "" Then
-                        ts3 = TextBox8.Text
-                        ts4 = TextBox9.Text
-                        ts5 = TextBox10.Text
+                        ImgW = TextBox8.Text
+                        ImgH = TextBox9.Text
+                        ImgExt = TextBox10.Text
                     End If
 
                     ' With the picture cleared, the stored file goes to the recycle bin and fields 7
@@ -57,9 +57,9 @@ Public Class Form5
                             My.Computer.FileSystem.DeleteFile(Dir & "\IngImage\" & Gen(0) & Gen(9), FileIO.UIOption.OnlyErrorDialogs,
                                                               FileIO.RecycleOption.SendToRecycleBin, FileIO.UICancelOption.DoNothing)
                         End If
-                        ts3 = ""
-                        ts4 = ""
-                        ts5 = ""
+                        ImgW = ""
+                        ImgH = ""
+                        ImgExt = ""
                     ElseIf TextBox11.Text <> "" Then
                         ' CopyFile without overwrite fails if the target exists, so the old file of
                         ' the same name goes to the recycle bin first; one with another extension
@@ -75,8 +75,8 @@ Public Class Form5
 
                     OldName = Gen(1)
                     ' The same 38 fields Form2 writes.
-                    GGG &= Gen(0) & "," & TextBox1.Text & "," & TextBox2.Text & "," & TextBox3.Text & "," & TextBox4.Text & "," & TextBox5.Text & "," &
-                           TextBox6.Text & "," & ts3 & "," & ts4 & "," & ts5 & "," & Setsumei & "," &
+                    NewFileText &= Gen(0) & "," & TextBox1.Text & "," & TextBox2.Text & "," & TextBox3.Text & "," & TextBox4.Text & "," & TextBox5.Text & "," &
+                           TextBox6.Text & "," & ImgW & "," & ImgH & "," & ImgExt & "," & Setsumei & "," &
                            TextBox12.Text & "," & TextBox13.Text & "," & TextBox14.Text & "," & TextBox15.Text & "," & TextBox16.Text & "," & TextBox17.Text & "," &
                            ComboBox1.Text & "," & TextBox21.Text & "," & TextBox22.Text & "," & TextBox18.Text & "," & TextBox19.Text & "," &
                            TextBox27.Text & "," & TextBox28.Text & "," & TextBox25.Text & "," & TextBox26.Text & "," & TextBox23.Text & "," & TextBox24.Text & "," &
@@ -89,7 +89,7 @@ Public Class Form5
             n = FreeFile()
             Try
                 FileOpen(n, File, OpenMode.Output)
-                Print(n, GGG)
+                Print(n, NewFileText)
             Finally
                 FileClose(n)
             End Try

@@ -173,7 +173,7 @@ Partial Public Class Form7
     'ブランクコンボボックスの挿入用
     Dim PERORG As String
     'File2の書き直し用
-    Dim GGG As String
+    Dim NewFileText As String
     '修正するデータの有無
     Dim Atta As String
 End Class

@@ -204,12 +204,12 @@ Partial Public Class Form7
             SpaceCheck = Replace(SpaceCheck, ".", "") '.は除外
             SpaceCheck = Replace(SpaceCheck, "．", "") '.は除外
             If SpaceCheck <> "" Then
-                Dim asd As Char()
-                asd = SpaceCheck.ToCharArray()
-                For i As Integer = 0 To asd.Length - 1
+                Dim NumericChars As Char()
+                NumericChars = SpaceCheck.ToCharArray()
+                For i As Integer = 0 To NumericChars.Length - 1
                     ' Char.IsDigit accepts any Unicode decimal digit, so full-width digits pass
                     ' this test too.
-                    If Char.IsDigit(asd(i)) Then
+                    If Char.IsDigit(NumericChars(i)) Then
 
                     Else
                         System.Windows.Forms.MessageBox.Show("配合量などには0以上の数字以外は入力できません。また、分割重量と販売価格には0より大きい数字以外は入力できません", "お知らせ", System.Windows.Forms.MessageBoxButtons.OK)
@@ -982,150 +982,150 @@ st1:
             ' reset before each build. The same holds for Haigo2 and Haigo3.
             Haigo = ""
             If ComboBox1.Text <> "" Then
-                Dim shop1 As String() = Split(ComboBox1.Text, ",")
-                If shop1(0).Contains("J") Then
+                Dim SplitString1 As String() = Split(ComboBox1.Text, ",")
+                If SplitString1(0).Contains("J") Then
                     ' A material code containing "J" shows its name with JikaAddWord appended in
                     ' the list, and that suffix is cut off before storing. The combo text must
                     ' have the form "code,name" with the name ending in the suffix; otherwise
                     ' Remove throws and the catch below aborts the registration.
-                    shop1(1) = shop1(1).Remove(shop1(1).Length - JikaAddWord.Length, JikaAddWord.Length)
+                    SplitString1(1) = SplitString1(1).Remove(SplitString1(1).Length - JikaAddWord.Length, JikaAddWord.Length)
                 End If
                 ' Each entry has nine "#"-separated parts: code, name, amount, blend kind and five
                 ' empty parts. The first row has no "<>" prefix; every later row starts with one.
-                Haigo &= shop1(0) & "#" & shop1(1) & "#" & TextBox5.Text & "#" & HaigoKind1.Text & "#" & "#" & "#" & "#" & "#"
+                Haigo &= SplitString1(0) & "#" & SplitString1(1) & "#" & TextBox5.Text & "#" & HaigoKind1.Text & "#" & "#" & "#" & "#" & "#"
             End If
             If ComboBox2.Text <> "" Then
-                Dim shop2 As String() = Split(ComboBox2.Text, ",")
-                If shop2(0).Contains("J") Then
-                    shop2(1) = shop2(1).Remove(shop2(1).Length - JikaAddWord.Length, JikaAddWord.Length)
+                Dim SplitString2 As String() = Split(ComboBox2.Text, ",")
+                If SplitString2(0).Contains("J") Then
+                    SplitString2(1) = SplitString2(1).Remove(SplitString2(1).Length - JikaAddWord.Length, JikaAddWord.Length)
                 End If
-                Haigo &= "<>" & shop2(0) & "#" & shop2(1) & "#" & TextBox6.Text & "#" & HaigoKind2.Text & "#" & "#" & "#" & "#" & "#"
+                Haigo &= "<>" & SplitString2(0) & "#" & SplitString2(1) & "#" & TextBox6.Text & "#" & HaigoKind2.Text & "#" & "#" & "#" & "#" & "#"
             End If
             If ComboBox3.Text <> "" Then
-                Dim shop3 As String() = Split(ComboBox3.Text, ",")
-                If shop3(0).Contains("J") Then
-                    shop3(1) = shop3(1).Remove(shop3(1).Length - JikaAddWord.Length, JikaAddWord.Length)
+                Dim SplitString3 As String() = Split(ComboBox3.Text, ",")
+                If SplitString3(0).Contains("J") Then
+                    SplitString3(1) = SplitString3(1).Remove(SplitString3(1).Length - JikaAddWord.Length, JikaAddWord.Length)
                 End If
-                Haigo &= "<>" & shop3(0) & "#" & shop3(1) & "#" & TextBox7.Text & "#" & HaigoKind3.Text & "#" & "#" & "#" & "#" & "#"
+                Haigo &= "<>" & SplitString3(0) & "#" & SplitString3(1) & "#" & TextBox7.Text & "#" & HaigoKind3.Text & "#" & "#" & "#" & "#" & "#"
             End If
             If ComboBox4.Text <> "" Then
-                Dim shop4 As String() = Split(ComboBox4.Text, ",")
-                If shop4(0).Contains("J") Then
-                    shop4(1) = shop4(1).Remove(shop4(1).Length - JikaAddWord.Length, JikaAddWord.Length)
+                Dim SplitString4 As String() = Split(ComboBox4.Text, ",")
+                If SplitString4(0).Contains("J") Then
+                    SplitString4(1) = SplitString4(1).Remove(SplitString4(1).Length - JikaAddWord.Length, JikaAddWord.Length)
                 End If
-                Haigo &= "<>" & shop4(0) & "#" & shop4(1) & "#" & TextBox8.Text & "#" & HaigoKind4.Text & "#" & "#" & "#" & "#" & "#"
+                Haigo &= "<>" & SplitString4(0) & "#" & SplitString4(1) & "#" & TextBox8.Text & "#" & HaigoKind4.Text & "#" & "#" & "#" & "#" & "#"
             End If
             If ComboBox5.Text <> "" Then
-                Dim shop5 As String() = Split(ComboBox5.Text, ",")
-                If shop5(0).Contains("J") Then
-                    shop5(1) = shop5(1).Remove(shop5(1).Length - JikaAddWord.Length, JikaAddWord.Length)
+                Dim SplitString5 As String() = Split(ComboBox5.Text, ",")
+                If SplitString5(0).Contains("J") Then
+                    SplitString5(1) = SplitString5(1).Remove(SplitString5(1).Length - JikaAddWord.Length, JikaAddWord.Length)
                 End If
-                Haigo &= "<>" & shop5(0) & "#" & shop5(1) & "#" & TextBox9.Text & "#" & HaigoKind5.Text & "#" & "#" & "#" & "#" & "#"
+                Haigo &= "<>" & SplitString5(0) & "#" & SplitString5(1) & "#" & TextBox9.Text & "#" & HaigoKind5.Text & "#" & "#" & "#" & "#" & "#"
             End If
             If ComboBox6.Text <> "" Then
-                Dim shop6 As String() = Split(ComboBox6.Text, ",")
-                If shop6(0).Contains("J") Then
-                    shop6(1) = shop6(1).Remove(shop6(1).Length - JikaAddWord.Length, JikaAddWord.Length)
+                Dim SplitString6 As String() = Split(ComboBox6.Text, ",")
+                If SplitString6(0).Contains("J") Then
+                    SplitString6(1) = SplitString6(1).Remove(SplitString6(1).Length - JikaAddWord.Length, JikaAddWord.Length)
                 End If
-                Haigo &= "<>" & shop6(0) & "#" & shop6(1) & "#" & TextBox10.Text & "#" & HaigoKind6.Text & "#" & "#" & "#" & "#" & "#"
+                Haigo &= "<>" & SplitString6(0) & "#" & SplitString6(1) & "#" & TextBox10.Text & "#" & HaigoKind6.Text & "#" & "#" & "#" & "#" & "#"
             End If
             If ComboBox7.Text <> "" Then
-                Dim shop7 As String() = Split(ComboBox7.Text, ",")
-                If shop7(0).Contains("J") Then
-                    shop7(1) = shop7(1).Remove(shop7(1).Length - JikaAddWord.Length, JikaAddWord.Length)
+                Dim SplitString7 As String() = Split(ComboBox7.Text, ",")
+                If SplitString7(0).Contains("J") Then
+                    SplitString7(1) = SplitString7(1).Remove(SplitString7(1).Length - JikaAddWord.Length, JikaAddWord.Length)
                 End If
-                Haigo &= "<>" & shop7(0) & "#" & shop7(1) & "#" & TextBox11.Text & "#" & HaigoKind7.Text & "#" & "#" & "#" & "#" & "#"
+                Haigo &= "<>" & SplitString7(0) & "#" & SplitString7(1) & "#" & TextBox11.Text & "#" & HaigoKind7.Text & "#" & "#" & "#" & "#" & "#"
             End If
             If ComboBox8.Text <> "" Then
-                Dim shop8 As String() = Split(ComboBox8.Text, ",")
-                If shop8(0).Contains("J") Then
-                    shop8(1) = shop8(1).Remove(shop8(1).Length - JikaAddWord.Length, JikaAddWord.Length)
+                Dim SplitString8 As String() = Split(ComboBox8.Text, ",")
+                If SplitString8(0).Contains("J") Then
+                    SplitString8(1) = SplitString8(1).Remove(SplitString8(1).Length - JikaAddWord.Length, JikaAddWord.Length)
                 End If
-                Haigo &= "<>" & shop8(0) & "#" & shop8(1) & "#" & TextBox12.Text & "#" & HaigoKind8.Text & "#" & "#" & "#" & "#" & "#"
+                Haigo &= "<>" & SplitString8(0) & "#" & SplitString8(1) & "#" & TextBox12.Text & "#" & HaigoKind8.Text & "#" & "#" & "#" & "#" & "#"
             End If
             If ComboBox9.Text <> "" Then
-                Dim shop9 As String() = Split(ComboBox9.Text, ",")
-                If shop9(0).Contains("J") Then
-                    shop9(1) = shop9(1).Remove(shop9(1).Length - JikaAddWord.Length, JikaAddWord.Length)
+                Dim SplitString9 As String() = Split(ComboBox9.Text, ",")
+                If SplitString9(0).Contains("J") Then
+                    SplitString9(1) = SplitString9(1).Remove(SplitString9(1).Length - JikaAddWord.Length, JikaAddWord.Length)
                 End If
-                Haigo &= "<>" & shop9(0) & "#" & shop9(1) & "#" & TextBox13.Text & "#" & HaigoKind9.Text & "#" & "#" & "#" & "#" & "#"
+                Haigo &= "<>" & SplitString9(0) & "#" & SplitString9(1) & "#" & TextBox13.Text & "#" & HaigoKind9.Text & "#" & "#" & "#" & "#" & "#"
             End If
             If ComboBox10.Text <> "" Then
-                Dim shop10 As String() = Split(ComboBox10.Text, ",")
-                If shop10(0).Contains("J") Then
-                    shop10(1) = shop10(1).Remove(shop10(1).Length - JikaAddWord.Length, JikaAddWord.Length)
+                Dim SplitString10 As String() = Split(ComboBox10.Text, ",")
+                If SplitString10(0).Contains("J") Then
+                    SplitString10(1) = SplitString10(1).Remove(SplitString10(1).Length - JikaAddWord.Length, JikaAddWord.Length)
                 End If
-                Haigo &= "<>" & shop10(0) & "#" & shop10(1) & "#" & TextBox14.Text & "#" & HaigoKind10.Text & "#" & "#" & "#" & "#" & "#"
+                Haigo &= "<>" & SplitString10(0) & "#" & SplitString10(1) & "#" & TextBox14.Text & "#" & HaigoKind10.Text & "#" & "#" & "#" & "#" & "#"
             End If
             If ComboBox11.Text <> "" Then
-                Dim shop11 As String() = Split(ComboBox11.Text, ",")
-                If shop11(0).Contains("J") Then
-                    shop11(1) = shop11(1).Remove(shop11(1).Length - JikaAddWord.Length, JikaAddWord.Length)
+                Dim SplitString11 As String() = Split(ComboBox11.Text, ",")
+                If SplitString11(0).Contains("J") Then
+                    SplitString11(1) = SplitString11(1).Remove(SplitString11(1).Length - JikaAddWord.Length, JikaAddWord.Length)
                 End If
-                Haigo &= "<>" & shop11(0) & "#" & shop11(1) & "#" & TextBox15.Text & "#" & HaigoKind11.Text & "#" & "#" & "#" & "#" & "#"
+                Haigo &= "<>" & SplitString11(0) & "#" & SplitString11(1) & "#" & TextBox15.Text & "#" & HaigoKind11.Text & "#" & "#" & "#" & "#" & "#"
             End If
             If ComboBox12.Text <> "" Then
-                Dim shop12 As String() = Split(ComboBox12.Text, ",")
-                If shop12(0).Contains("J") Then
-                    shop12(1) = shop12(1).Remove(shop12(1).Length - JikaAddWord.Length, JikaAddWord.Length)
+                Dim SplitString12 As String() = Split(ComboBox12.Text, ",")
+                If SplitString12(0).Contains("J") Then
+                    SplitString12(1) = SplitString12(1).Remove(SplitString12(1).Length - JikaAddWord.Length, JikaAddWord.Length)
                 End If
-                Haigo &= "<>" & shop12(0) & "#" & shop12(1) & "#" & TextBox16.Text & "#" & HaigoKind12.Text & "#" & "#" & "#" & "#" & "#"
+                Haigo &= "<>" & SplitString12(0) & "#" & SplitString12(1) & "#" & TextBox16.Text & "#" & HaigoKind12.Text & "#" & "#" & "#" & "#" & "#"
             End If
             If ComboBox13.Text <> "" Then
-                Dim shop13 As String() = Split(ComboBox13.Text, ",")
-                If shop13(0).Contains("J") Then
-                    shop13(1) = shop13(1).Remove(shop13(1).Length - JikaAddWord.Length, JikaAddWord.Length)
+                Dim SplitString13 As String() = Split(ComboBox13.Text, ",")
+                If SplitString13(0).Contains("J") Then
+                    SplitString13(1) = SplitString13(1).Remove(SplitString13(1).Length - JikaAddWord.Length, JikaAddWord.Length)
                 End If
-                Haigo &= "<>" & shop13(0) & "#" & shop13(1) & "#" & TextBox17.Text & "#" & HaigoKind13.Text & "#" & "#" & "#" & "#" & "#"
+                Haigo &= "<>" & SplitString13(0) & "#" & SplitString13(1) & "#" & TextBox17.Text & "#" & HaigoKind13.Text & "#" & "#" & "#" & "#" & "#"
             End If
             If ComboBox14.Text <> "" Then
-                Dim shop14 As String() = Split(ComboBox14.Text, ",")
-                If shop14(0).Contains("J") Then
-                    shop14(1) = shop14(1).Remove(shop14(1).Length - JikaAddWord.Length, JikaAddWord.Length)
+                Dim SplitString14 As String() = Split(ComboBox14.Text, ",")
+                If SplitString14(0).Contains("J") Then
+                    SplitString14(1) = SplitString14(1).Remove(SplitString14(1).Length - JikaAddWord.Length, JikaAddWord.Length)
                 End If
-                Haigo &= "<>" & shop14(0) & "#" & shop14(1) & "#" & TextBox18.Text & "#" & HaigoKind14.Text & "#" & "#" & "#" & "#" & "#"
+                Haigo &= "<>" & SplitString14(0) & "#" & SplitString14(1) & "#" & TextBox18.Text & "#" & HaigoKind14.Text & "#" & "#" & "#" & "#" & "#"
             End If
             If ComboBox15.Text <> "" Then
-                Dim shop15 As String() = Split(ComboBox15.Text, ",")
-                If shop15(0).Contains("J") Then
-                    shop15(1) = shop15(1).Remove(shop15(1).Length - JikaAddWord.Length, JikaAddWord.Length)
+                Dim SplitString15 As String() = Split(ComboBox15.Text, ",")
+                If SplitString15(0).Contains("J") Then
+                    SplitString15(1) = SplitString15(1).Remove(SplitString15(1).Length - JikaAddWord.Length, JikaAddWord.Length)
                 End If
-                Haigo &= "<>" & shop15(0) & "#" & shop15(1) & "#" & TextBox19.Text & "#" & HaigoKind15.Text & "#" & "#" & "#" & "#" & "#"
+                Haigo &= "<>" & SplitString15(0) & "#" & SplitString15(1) & "#" & TextBox19.Text & "#" & HaigoKind15.Text & "#" & "#" & "#" & "#" & "#"
             End If
             If ComboBox15_1.Text <> "" Then
-                Dim shop16 As String() = Split(ComboBox15_1.Text, ",")
-                If shop16(0).Contains("J") Then
-                    shop16(1) = shop16(1).Remove(shop16(1).Length - JikaAddWord.Length, JikaAddWord.Length)
+                Dim SplitString16 As String() = Split(ComboBox15_1.Text, ",")
+                If SplitString16(0).Contains("J") Then
+                    SplitString16(1) = SplitString16(1).Remove(SplitString16(1).Length - JikaAddWord.Length, JikaAddWord.Length)
                 End If
-                Haigo &= "<>" & shop16(0) & "#" & shop16(1) & "#" & TextBox19_1.Text & "#" & HaigoKind16.Text & "#" & "#" & "#" & "#" & "#"
+                Haigo &= "<>" & SplitString16(0) & "#" & SplitString16(1) & "#" & TextBox19_1.Text & "#" & HaigoKind16.Text & "#" & "#" & "#" & "#" & "#"
             End If
             If ComboBox15_2.Text <> "" Then
-                Dim shop17 As String() = Split(ComboBox15_2.Text, ",")
-                If shop17(0).Contains("J") Then
-                    shop17(1) = shop17(1).Remove(shop17(1).Length - JikaAddWord.Length, JikaAddWord.Length)
+                Dim SplitString17 As String() = Split(ComboBox15_2.Text, ",")
+                If SplitString17(0).Contains("J") Then
+                    SplitString17(1) = SplitString17(1).Remove(SplitString17(1).Length - JikaAddWord.Length, JikaAddWord.Length)
                 End If
-                Haigo &= "<>" & shop17(0) & "#" & shop17(1) & "#" & TextBox19_2.Text & "#" & HaigoKind17.Text & "#" & "#" & "#" & "#" & "#"
+                Haigo &= "<>" & SplitString17(0) & "#" & SplitString17(1) & "#" & TextBox19_2.Text & "#" & HaigoKind17.Text & "#" & "#" & "#" & "#" & "#"
             End If
             If ComboBox15_3.Text <> "" Then
-                Dim shop18 As String() = Split(ComboBox15_3.Text, ",")
-                If shop18(0).Contains("J") Then
-                    shop18(1) = shop18(1).Remove(shop18(1).Length - JikaAddWord.Length, JikaAddWord.Length)
+                Dim SplitString18 As String() = Split(ComboBox15_3.Text, ",")
+                If SplitString18(0).Contains("J") Then
+                    SplitString18(1) = SplitString18(1).Remove(SplitString18(1).Length - JikaAddWord.Length, JikaAddWord.Length)
                 End If
-                Haigo &= "<>" & shop18(0) & "#" & shop18(1) & "#" & TextBox19_3.Text & "#" & HaigoKind18.Text & "#" & "#" & "#" & "#" & "#"
+                Haigo &= "<>" & SplitString18(0) & "#" & SplitString18(1) & "#" & TextBox19_3.Text & "#" & HaigoKind18.Text & "#" & "#" & "#" & "#" & "#"
             End If
             If ComboBox15_4.Text <> "" Then
-                Dim shop19 As String() = Split(ComboBox15_4.Text, ",")
-                If shop19(0).Contains("J") Then
-                    shop19(1) = shop19(1).Remove(shop19(1).Length - JikaAddWord.Length, JikaAddWord.Length)
+                Dim SplitString19 As String() = Split(ComboBox15_4.Text, ",")
+                If SplitString19(0).Contains("J") Then
+                    SplitString19(1) = SplitString19(1).Remove(SplitString19(1).Length - JikaAddWord.Length, JikaAddWord.Length)
                 End If
-                Haigo &= "<>" & shop19(0) & "#" & shop19(1) & "#" & TextBox19_4.Text & "#" & HaigoKind19.Text & "#" & "#" & "#" & "#" & "#"
+                Haigo &= "<>" & SplitString19(0) & "#" & SplitString19(1) & "#" & TextBox19_4.Text & "#" & HaigoKind19.Text & "#" & "#" & "#" & "#" & "#"
             End If
             If ComboBox15_5.Text <> "" Then
-                Dim shop20 As String() = Split(ComboBox15_5.Text, ",")
-                If shop20(0).Contains("J") Then
-                    shop20(1) = shop20(1).Remove(shop20(1).Length - JikaAddWord.Length, JikaAddWord.Length)
+                Dim SplitString20 As String() = Split(ComboBox15_5.Text, ",")
+                If SplitString20(0).Contains("J") Then
+                    SplitString20(1) = SplitString20(1).Remove(SplitString20(1).Length - JikaAddWord.Length, JikaAddWord.Length)
                 End If
-                Haigo &= "<>" & shop20(0) & "#" & shop20(1) & "#" & TextBox19_5.Text & "#" & HaigoKind20.Text & "#" & "#" & "#" & "#" & "#"
+                Haigo &= "<>" & SplitString20(0) & "#" & SplitString20(1) & "#" & TextBox19_5.Text & "#" & HaigoKind20.Text & "#" & "#" & "#" & "#" & "#"
             End If
             ' The record is one line, so line breaks become "<br>". CRLF is replaced before CR and
             ' LF alone. Replacing CR first would turn "a CRLF b" into "a<br><br>b" instead of
@@ -1157,90 +1157,90 @@ st1:
 
             Haigo2 = ""
             If ComboBox16.Text <> "" Then
-                Dim shop21 As String() = Split(ComboBox16.Text, ",")
-                If shop21(0).Contains("J") Then
-                    shop21(1) = shop21(1).Remove(shop21(1).Length - JikaAddWord.Length, JikaAddWord.Length)
+                Dim SplitString21 As String() = Split(ComboBox16.Text, ",")
+                If SplitString21(0).Contains("J") Then
+                    SplitString21(1) = SplitString21(1).Remove(SplitString21(1).Length - JikaAddWord.Length, JikaAddWord.Length)
                 End If
                 ' Filling entries keep the nine-part layout, with the dough amount in the fourth
                 ' place where dough rows hold the blend kind.
-                Haigo2 &= shop21(0) & "#" & shop21(1) & "#" & TextBox27.Text & "#" & TextBox28.Text & "#" & "#" & "#" & "#" & "#"
+                Haigo2 &= SplitString21(0) & "#" & SplitString21(1) & "#" & TextBox27.Text & "#" & TextBox28.Text & "#" & "#" & "#" & "#" & "#"
             End If
             If ComboBox17.Text <> "" Then
-                Dim shop22 As String() = Split(ComboBox17.Text, ",")
-                If shop22(0).Contains("J") Then
-                    shop22(1) = shop22(1).Remove(shop22(1).Length - JikaAddWord.Length, JikaAddWord.Length)
+                Dim SplitString22 As String() = Split(ComboBox17.Text, ",")
+                If SplitString22(0).Contains("J") Then
+                    SplitString22(1) = SplitString22(1).Remove(SplitString22(1).Length - JikaAddWord.Length, JikaAddWord.Length)
                 End If
-                Haigo2 &= "<>" & shop22(0) & "#" & shop22(1) & "#" & TextBox29.Text & "#" & TextBox30.Text & "#" & "#" & "#" & "#" & "#"
+                Haigo2 &= "<>" & SplitString22(0) & "#" & SplitString22(1) & "#" & TextBox29.Text & "#" & TextBox30.Text & "#" & "#" & "#" & "#" & "#"
             End If
             If ComboBox18.Text <> "" Then
-                Dim shop23 As String() = Split(ComboBox18.Text, ",")
-                If shop23(0).Contains("J") Then
-                    shop23(1) = shop23(1).Remove(shop23(1).Length - JikaAddWord.Length, JikaAddWord.Length)
+                Dim SplitString23 As String() = Split(ComboBox18.Text, ",")
+                If SplitString23(0).Contains("J") Then
+                    SplitString23(1) = SplitString23(1).Remove(SplitString23(1).Length - JikaAddWord.Length, JikaAddWord.Length)
                 End If
-                Haigo2 &= "<>" & shop23(0) & "#" & shop23(1) & "#" & TextBox31.Text & "#" & TextBox32.Text & "#" & "#" & "#" & "#" & "#"
+                Haigo2 &= "<>" & SplitString23(0) & "#" & SplitString23(1) & "#" & TextBox31.Text & "#" & TextBox32.Text & "#" & "#" & "#" & "#" & "#"
             End If
             If ComboBox19.Text <> "" Then
-                Dim shop24 As String() = Split(ComboBox19.Text, ",")
-                If shop24(0).Contains("J") Then
-                    shop24(1) = shop24(1).Remove(shop24(1).Length - JikaAddWord.Length, JikaAddWord.Length)
+                Dim SplitString24 As String() = Split(ComboBox19.Text, ",")
+                If SplitString24(0).Contains("J") Then
+                    SplitString24(1) = SplitString24(1).Remove(SplitString24(1).Length - JikaAddWord.Length, JikaAddWord.Length)
                 End If
-                Haigo2 &= "<>" & shop24(0) & "#" & shop24(1) & "#" & TextBox33.Text & "#" & TextBox34.Text & "#" & "#" & "#" & "#" & "#"
+                Haigo2 &= "<>" & SplitString24(0) & "#" & SplitString24(1) & "#" & TextBox33.Text & "#" & TextBox34.Text & "#" & "#" & "#" & "#" & "#"
             End If
             If ComboBox20.Text <> "" Then
-                Dim shop25 As String() = Split(ComboBox20.Text, ",")
-                If shop25(0).Contains("J") Then
-                    shop25(1) = shop25(1).Remove(shop25(1).Length - JikaAddWord.Length, JikaAddWord.Length)
+                Dim SplitString25 As String() = Split(ComboBox20.Text, ",")
+                If SplitString25(0).Contains("J") Then
+                    SplitString25(1) = SplitString25(1).Remove(SplitString25(1).Length - JikaAddWord.Length, JikaAddWord.Length)
                 End If
-                Haigo2 &= "<>" & shop25(0) & "#" & shop25(1) & "#" & TextBox35.Text & "#" & TextBox36.Text & "#" & "#" & "#" & "#" & "#"
+                Haigo2 &= "<>" & SplitString25(0) & "#" & SplitString25(1) & "#" & TextBox35.Text & "#" & TextBox36.Text & "#" & "#" & "#" & "#" & "#"
             End If
             If ComboBox21.Text <> "" Then
-                Dim shop26 As String() = Split(ComboBox21.Text, ",")
-                If shop26(0).Contains("J") Then
-                    shop26(1) = shop26(1).Remove(shop26(1).Length - JikaAddWord.Length, JikaAddWord.Length)
+                Dim SplitString26 As String() = Split(ComboBox21.Text, ",")
+                If SplitString26(0).Contains("J") Then
+                    SplitString26(1) = SplitString26(1).Remove(SplitString26(1).Length - JikaAddWord.Length, JikaAddWord.Length)
                 End If
-                Haigo2 &= "<>" & shop26(0) & "#" & shop26(1) & "#" & TextBox37.Text & "#" & TextBox38.Text & "#" & "#" & "#" & "#" & "#"
+                Haigo2 &= "<>" & SplitString26(0) & "#" & SplitString26(1) & "#" & TextBox37.Text & "#" & TextBox38.Text & "#" & "#" & "#" & "#" & "#"
             End If
             If ComboBox22.Text <> "" Then
-                Dim shop27 As String() = Split(ComboBox22.Text, ",")
-                If shop27(0).Contains("J") Then
-                    shop27(1) = shop27(1).Remove(shop27(1).Length - JikaAddWord.Length, JikaAddWord.Length)
+                Dim SplitString27 As String() = Split(ComboBox22.Text, ",")
+                If SplitString27(0).Contains("J") Then
+                    SplitString27(1) = SplitString27(1).Remove(SplitString27(1).Length - JikaAddWord.Length, JikaAddWord.Length)
                 End If
-                Haigo2 &= "<>" & shop27(0) & "#" & shop27(1) & "#" & TextBox39.Text & "#" & TextBox40.Text & "#" & "#" & "#" & "#" & "#"
+                Haigo2 &= "<>" & SplitString27(0) & "#" & SplitString27(1) & "#" & TextBox39.Text & "#" & TextBox40.Text & "#" & "#" & "#" & "#" & "#"
             End If
             If ComboBox23.Text <> "" Then
-                Dim shop28 As String() = Split(ComboBox23.Text, ",")
-                If shop28(0).Contains("J") Then
-                    shop28(1) = shop28(1).Remove(shop28(1).Length - JikaAddWord.Length, JikaAddWord.Length)
+                Dim SplitString28 As String() = Split(ComboBox23.Text, ",")
+                If SplitString28(0).Contains("J") Then
+                    SplitString28(1) = SplitString28(1).Remove(SplitString28(1).Length - JikaAddWord.Length, JikaAddWord.Length)
                 End If
-                Haigo2 &= "<>" & shop28(0) & "#" & shop28(1) & "#" & TextBox41.Text & "#" & TextBox42.Text & "#" & "#" & "#" & "#" & "#"
+                Haigo2 &= "<>" & SplitString28(0) & "#" & SplitString28(1) & "#" & TextBox41.Text & "#" & TextBox42.Text & "#" & "#" & "#" & "#" & "#"
             End If
             If ComboBox24.Text <> "" Then
-                Dim shop29 As String() = Split(ComboBox24.Text, ",")
-                If shop29(0).Contains("J") Then
-                    shop29(1) = shop29(1).Remove(shop29(1).Length - JikaAddWord.Length, JikaAddWord.Length)
+                Dim SplitString29 As String() = Split(ComboBox24.Text, ",")
+                If SplitString29(0).Contains("J") Then
+                    SplitString29(1) = SplitString29(1).Remove(SplitString29(1).Length - JikaAddWord.Length, JikaAddWord.Length)
                 End If
-                Haigo2 &= "<>" & shop29(0) & "#" & shop29(1) & "#" & TextBox43.Text & "#" & TextBox44.Text & "#" & "#" & "#" & "#" & "#"
+                Haigo2 &= "<>" & SplitString29(0) & "#" & SplitString29(1) & "#" & TextBox43.Text & "#" & TextBox44.Text & "#" & "#" & "#" & "#" & "#"
             End If
             If ComboBox25.Text <> "" Then
-                Dim shop30 As String() = Split(ComboBox25.Text, ",")
-                If shop30(0).Contains("J") Then
-                    shop30(1) = shop30(1).Remove(shop30(1).Length - JikaAddWord.Length, JikaAddWord.Length)
+                Dim SplitString30 As String() = Split(ComboBox25.Text, ",")
+                If SplitString30(0).Contains("J") Then
+                    SplitString30(1) = SplitString30(1).Remove(SplitString30(1).Length - JikaAddWord.Length, JikaAddWord.Length)
                 End If
-                Haigo2 &= "<>" & shop30(0) & "#" & shop30(1) & "#" & TextBox45.Text & "#" & TextBox46.Text & "#" & "#" & "#" & "#" & "#"
+                Haigo2 &= "<>" & SplitString30(0) & "#" & SplitString30(1) & "#" & TextBox45.Text & "#" & TextBox46.Text & "#" & "#" & "#" & "#" & "#"
             End If
             If ComboBox26.Text <> "" Then
-                Dim shop31 As String() = Split(ComboBox26.Text, ",")
-                If shop31(0).Contains("J") Then
-                    shop31(1) = shop31(1).Remove(shop31(1).Length - JikaAddWord.Length, JikaAddWord.Length)
+                Dim SplitString31 As String() = Split(ComboBox26.Text, ",")
+                If SplitString31(0).Contains("J") Then
+                    SplitString31(1) = SplitString31(1).Remove(SplitString31(1).Length - JikaAddWord.Length, JikaAddWord.Length)
                 End If
-                Haigo2 &= "<>" & shop31(0) & "#" & shop31(1) & "#" & TextBox47.Text & "#" & TextBox48.Text & "#" & "#" & "#" & "#" & "#"
+                Haigo2 &= "<>" & SplitString31(0) & "#" & SplitString31(1) & "#" & TextBox47.Text & "#" & TextBox48.Text & "#" & "#" & "#" & "#" & "#"
             End If
             If ComboBox27.Text <> "" Then
-                Dim shop32 As String() = Split(ComboBox27.Text, ",")
-                If shop32(0).Contains("J") Then
-                    shop32(1) = shop32(1).Remove(shop32(1).Length - JikaAddWord.Length, JikaAddWord.Length)
+                Dim SplitString32 As String() = Split(ComboBox27.Text, ",")
+                If SplitString32(0).Contains("J") Then
+                    SplitString32(1) = SplitString32(1).Remove(SplitString32(1).Length - JikaAddWord.Length, JikaAddWord.Length)
                 End If
-                Haigo2 &= "<>" & shop32(0) & "#" & shop32(1) & "#" & TextBox49.Text & "#" & TextBox50.Text & "#" & "#" & "#" & "#" & "#"
+                Haigo2 &= "<>" & SplitString32(0) & "#" & SplitString32(1) & "#" & TextBox49.Text & "#" & TextBox50.Text & "#" & "#" & "#" & "#" & "#"
             End If
             ' The same trimming applies here, and an empty filling list stays empty in the record.
             If Haigo2 <> "" Then
@@ -1250,32 +1250,32 @@ st1:
             End If
             Haigo3 = ""
             If ComboBox31.Text <> "" Then
-                Dim shop34 As String() = Split(ComboBox31.Text, ",")
+                Dim SplitString34 As String() = Split(ComboBox31.Text, ",")
                 ' Packaging names are always cut by HouAddWord, without a code test, so every
                 ' packaging combo text must end with that suffix. The entry holds code, name,
                 ' count and six empty parts, nine in total.
-                shop34(1) = shop34(1).Remove(shop34(1).Length - HouAddWord.Length, HouAddWord.Length)
-                Haigo3 &= shop34(0) & "#" & shop34(1) & "#" & TextBox65.Text & "#" & "#" & "#" & "#" & "#" & "#"
+                SplitString34(1) = SplitString34(1).Remove(SplitString34(1).Length - HouAddWord.Length, HouAddWord.Length)
+                Haigo3 &= SplitString34(0) & "#" & SplitString34(1) & "#" & TextBox65.Text & "#" & "#" & "#" & "#" & "#" & "#"
             End If
             If ComboBox32.Text <> "" Then
-                Dim shop35 As String() = Split(ComboBox32.Text, ",")
-                shop35(1) = shop35(1).Remove(shop35(1).Length - HouAddWord.Length, HouAddWord.Length)
-                Haigo3 &= "<>" & shop35(0) & "#" & shop35(1) & "#" & TextBox66.Text & "#" & "#" & "#" & "#" & "#" & "#"
+                Dim SplitString35 As String() = Split(ComboBox32.Text, ",")
+                SplitString35(1) = SplitString35(1).Remove(SplitString35(1).Length - HouAddWord.Length, HouAddWord.Length)
+                Haigo3 &= "<>" & SplitString35(0) & "#" & SplitString35(1) & "#" & TextBox66.Text & "#" & "#" & "#" & "#" & "#" & "#"
             End If
             If ComboBox33.Text <> "" Then
-                Dim shop36 As String() = Split(ComboBox33.Text, ",")
-                shop36(1) = shop36(1).Remove(shop36(1).Length - HouAddWord.Length, HouAddWord.Length)
-                Haigo3 &= "<>" & shop36(0) & "#" & shop36(1) & "#" & TextBox67.Text & "#" & "#" & "#" & "#" & "#" & "#"
+                Dim SplitString36 As String() = Split(ComboBox33.Text, ",")
+                SplitString36(1) = SplitString36(1).Remove(SplitString36(1).Length - HouAddWord.Length, HouAddWord.Length)
+                Haigo3 &= "<>" & SplitString36(0) & "#" & SplitString36(1) & "#" & TextBox67.Text & "#" & "#" & "#" & "#" & "#" & "#"
             End If
             If ComboBox34.Text <> "" Then
-                Dim shop37 As String() = Split(ComboBox34.Text, ",")
-                shop37(1) = shop37(1).Remove(shop37(1).Length - HouAddWord.Length, HouAddWord.Length)
-                Haigo3 &= "<>" & shop37(0) & "#" & shop37(1) & "#" & TextBox68.Text & "#" & "#" & "#" & "#" & "#" & "#"
+                Dim SplitString37 As String() = Split(ComboBox34.Text, ",")
+                SplitString37(1) = SplitString37(1).Remove(SplitString37(1).Length - HouAddWord.Length, HouAddWord.Length)
+                Haigo3 &= "<>" & SplitString37(0) & "#" & SplitString37(1) & "#" & TextBox68.Text & "#" & "#" & "#" & "#" & "#" & "#"
             End If
             If ComboBox35.Text <> "" Then
-                Dim shop38 As String() = Split(ComboBox35.Text, ",")
-                shop38(1) = shop38(1).Remove(shop38(1).Length - HouAddWord.Length, HouAddWord.Length)
-                Haigo3 &= "<>" & shop38(0) & "#" & shop38(1) & "#" & TextBox69.Text & "#" & "#" & "#" & "#" & "#" & "#"
+                Dim SplitString38 As String() = Split(ComboBox35.Text, ",")
+                SplitString38(1) = SplitString38(1).Remove(SplitString38(1).Length - HouAddWord.Length, HouAddWord.Length)
+                Haigo3 &= "<>" & SplitString38(0) & "#" & SplitString38(1) & "#" & TextBox69.Text & "#" & "#" & "#" & "#" & "#" & "#"
             End If
             If Haigo3 <> "" Then
                 If Haigo3.Substring(0, 2) = "<>" Then
@@ -1441,11 +1441,11 @@ st1:
         Try
             ' The selection takes effect only if ListBox1 holds an item equal to this "ID,name"
             ' text after the reload.
-            Dim kkk As String = ID2 & "," & TextBox1.Text
+            Dim ID2Name As String = ID2 & "," & TextBox1.Text
             Form1.ListBox3.Items.Clear()
             Form1.ListBox5.Items.Clear()
             Item_Load()
-            Form1.ListBox1.SelectedItem = (kkk)
+            Form1.ListBox1.SelectedItem = (ID2Name)
         Catch ex As Exception
             MsgBox(ex.Message)
             Exit Sub

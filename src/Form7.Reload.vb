@@ -264,19 +264,19 @@ Partial Public Class Form7
             ' ListBox3 takes all ListBox1 entries, then all ListBox2 entries. Rows with a
             ' non-empty first field therefore come before the others in every part combo box and
             ' tree. ListBox6 is built the same way from ListBox4 and ListBox5.
-            Dim JikaShit As String = ""
-            For Each JikaShit In ListBox1.Items
-                ListBox3.Items.Add(JikaShit)
+            Dim MaterialEntry As String = ""
+            For Each MaterialEntry In ListBox1.Items
+                ListBox3.Items.Add(MaterialEntry)
             Next
-            For Each JikaShit In ListBox2.Items
-                ListBox3.Items.Add(JikaShit)
+            For Each MaterialEntry In ListBox2.Items
+                ListBox3.Items.Add(MaterialEntry)
             Next
-            Dim HouShit As String = ""
-            For Each HouShit In ListBox4.Items
-                ListBox6.Items.Add(HouShit)
+            Dim PackagingEntry As String = ""
+            For Each PackagingEntry In ListBox4.Items
+                ListBox6.Items.Add(PackagingEntry)
             Next
-            For Each HouShit In ListBox5.Items
-                ListBox6.Items.Add(HouShit)
+            For Each PackagingEntry In ListBox5.Items
+                ListBox6.Items.Add(PackagingEntry)
             Next
 
         Catch ex As Exception
@@ -293,132 +293,132 @@ Partial Public Class Form7
             FileClose(13)
         End Try
 
-        Dim GenBunruiShit As String = ""
+        Dim GenBunruiName As String = ""
         ' The top-level nodes of TreeView1 to TreeView32 are the categories, in enumeration order.
         ' The child-node loops further down find a category's node by its position in
         ' Module1.GenBunrui, so both lists must enumerate in the same order.
-        For Each GenBunruiShit In GenBunrui
-            TreeView1.Nodes.Add(GenBunruiShit)
+        For Each GenBunruiName In GenBunrui
+            TreeView1.Nodes.Add(GenBunruiName)
         Next
-        For Each GenBunruiShit In GenBunrui
-            TreeView2.Nodes.Add(GenBunruiShit)
+        For Each GenBunruiName In GenBunrui
+            TreeView2.Nodes.Add(GenBunruiName)
         Next
-        For Each GenBunruiShit In GenBunrui
-            TreeView3.Nodes.Add(GenBunruiShit)
+        For Each GenBunruiName In GenBunrui
+            TreeView3.Nodes.Add(GenBunruiName)
         Next
-        For Each GenBunruiShit In GenBunrui
-            TreeView4.Nodes.Add(GenBunruiShit)
+        For Each GenBunruiName In GenBunrui
+            TreeView4.Nodes.Add(GenBunruiName)
         Next
-        For Each GenBunruiShit In GenBunrui
-            TreeView5.Nodes.Add(GenBunruiShit)
+        For Each GenBunruiName In GenBunrui
+            TreeView5.Nodes.Add(GenBunruiName)
         Next
-        For Each GenBunruiShit In GenBunrui
-            TreeView6.Nodes.Add(GenBunruiShit)
+        For Each GenBunruiName In GenBunrui
+            TreeView6.Nodes.Add(GenBunruiName)
         Next
-        For Each GenBunruiShit In GenBunrui
-            TreeView7.Nodes.Add(GenBunruiShit)
+        For Each GenBunruiName In GenBunrui
+            TreeView7.Nodes.Add(GenBunruiName)
         Next
-        For Each GenBunruiShit In GenBunrui
-            TreeView8.Nodes.Add(GenBunruiShit)
+        For Each GenBunruiName In GenBunrui
+            TreeView8.Nodes.Add(GenBunruiName)
         Next
-        For Each GenBunruiShit In GenBunrui
-            TreeView9.Nodes.Add(GenBunruiShit)
+        For Each GenBunruiName In GenBunrui
+            TreeView9.Nodes.Add(GenBunruiName)
         Next
-        For Each GenBunruiShit In GenBunrui
-            TreeView10.Nodes.Add(GenBunruiShit)
-        Next
-
-        For Each GenBunruiShit In GenBunrui
-            TreeView11.Nodes.Add(GenBunruiShit)
-        Next
-        For Each GenBunruiShit In GenBunrui
-            TreeView12.Nodes.Add(GenBunruiShit)
-        Next
-        For Each GenBunruiShit In GenBunrui
-            TreeView13.Nodes.Add(GenBunruiShit)
-        Next
-        For Each GenBunruiShit In GenBunrui
-            TreeView14.Nodes.Add(GenBunruiShit)
-        Next
-        For Each GenBunruiShit In GenBunrui
-            TreeView15.Nodes.Add(GenBunruiShit)
-        Next
-        For Each GenBunruiShit In GenBunrui
-            TreeView16.Nodes.Add(GenBunruiShit)
-        Next
-        For Each GenBunruiShit In GenBunrui
-            TreeView17.Nodes.Add(GenBunruiShit)
-        Next
-        For Each GenBunruiShit In GenBunrui
-            TreeView18.Nodes.Add(GenBunruiShit)
-        Next
-        For Each GenBunruiShit In GenBunrui
-            TreeView19.Nodes.Add(GenBunruiShit)
-        Next
-        For Each GenBunruiShit In GenBunrui
-            TreeView20.Nodes.Add(GenBunruiShit)
+        For Each GenBunruiName In GenBunrui
+            TreeView10.Nodes.Add(GenBunruiName)
         Next
 
-        For Each GenBunruiShit In GenBunrui
-            TreeView21.Nodes.Add(GenBunruiShit)
+        For Each GenBunruiName In GenBunrui
+            TreeView11.Nodes.Add(GenBunruiName)
         Next
-        For Each GenBunruiShit In GenBunrui
-            TreeView22.Nodes.Add(GenBunruiShit)
+        For Each GenBunruiName In GenBunrui
+            TreeView12.Nodes.Add(GenBunruiName)
         Next
-        For Each GenBunruiShit In GenBunrui
-            TreeView23.Nodes.Add(GenBunruiShit)
+        For Each GenBunruiName In GenBunrui
+            TreeView13.Nodes.Add(GenBunruiName)
         Next
-        For Each GenBunruiShit In GenBunrui
-            TreeView24.Nodes.Add(GenBunruiShit)
+        For Each GenBunruiName In GenBunrui
+            TreeView14.Nodes.Add(GenBunruiName)
         Next
-        For Each GenBunruiShit In GenBunrui
-            TreeView25.Nodes.Add(GenBunruiShit)
+        For Each GenBunruiName In GenBunrui
+            TreeView15.Nodes.Add(GenBunruiName)
         Next
-        For Each GenBunruiShit In GenBunrui
-            TreeView26.Nodes.Add(GenBunruiShit)
+        For Each GenBunruiName In GenBunrui
+            TreeView16.Nodes.Add(GenBunruiName)
         Next
-        For Each GenBunruiShit In GenBunrui
-            TreeView27.Nodes.Add(GenBunruiShit)
+        For Each GenBunruiName In GenBunrui
+            TreeView17.Nodes.Add(GenBunruiName)
         Next
-        For Each GenBunruiShit In GenBunrui
-            TreeView28.Nodes.Add(GenBunruiShit)
+        For Each GenBunruiName In GenBunrui
+            TreeView18.Nodes.Add(GenBunruiName)
         Next
-        For Each GenBunruiShit In GenBunrui
-            TreeView29.Nodes.Add(GenBunruiShit)
+        For Each GenBunruiName In GenBunrui
+            TreeView19.Nodes.Add(GenBunruiName)
         Next
-        For Each GenBunruiShit In GenBunrui
-            TreeView30.Nodes.Add(GenBunruiShit)
+        For Each GenBunruiName In GenBunrui
+            TreeView20.Nodes.Add(GenBunruiName)
         Next
 
-        For Each GenBunruiShit In GenBunrui
-            TreeView31.Nodes.Add(GenBunruiShit)
+        For Each GenBunruiName In GenBunrui
+            TreeView21.Nodes.Add(GenBunruiName)
         Next
-        For Each GenBunruiShit In GenBunrui
-            TreeView32.Nodes.Add(GenBunruiShit)
+        For Each GenBunruiName In GenBunrui
+            TreeView22.Nodes.Add(GenBunruiName)
         Next
-        Dim PkgBunruiShit As String = ""
+        For Each GenBunruiName In GenBunrui
+            TreeView23.Nodes.Add(GenBunruiName)
+        Next
+        For Each GenBunruiName In GenBunrui
+            TreeView24.Nodes.Add(GenBunruiName)
+        Next
+        For Each GenBunruiName In GenBunrui
+            TreeView25.Nodes.Add(GenBunruiName)
+        Next
+        For Each GenBunruiName In GenBunrui
+            TreeView26.Nodes.Add(GenBunruiName)
+        Next
+        For Each GenBunruiName In GenBunrui
+            TreeView27.Nodes.Add(GenBunruiName)
+        Next
+        For Each GenBunruiName In GenBunrui
+            TreeView28.Nodes.Add(GenBunruiName)
+        Next
+        For Each GenBunruiName In GenBunrui
+            TreeView29.Nodes.Add(GenBunruiName)
+        Next
+        For Each GenBunruiName In GenBunrui
+            TreeView30.Nodes.Add(GenBunruiName)
+        Next
+
+        For Each GenBunruiName In GenBunrui
+            TreeView31.Nodes.Add(GenBunruiName)
+        Next
+        For Each GenBunruiName In GenBunrui
+            TreeView32.Nodes.Add(GenBunruiName)
+        Next
+        Dim PkgBunruiName As String = ""
         ' TreeView33 to TreeView37 get the packaging categories instead. The same position rule
         ' applies with Module1.PkgBunrui.
-        For Each PkgBunruiShit In PkgBunrui
-            TreeView33.Nodes.Add(PkgBunruiShit)
+        For Each PkgBunruiName In PkgBunrui
+            TreeView33.Nodes.Add(PkgBunruiName)
         Next
-        For Each PkgBunruiShit In PkgBunrui
-            TreeView34.Nodes.Add(PkgBunruiShit)
+        For Each PkgBunruiName In PkgBunrui
+            TreeView34.Nodes.Add(PkgBunruiName)
         Next
-        For Each PkgBunruiShit In PkgBunrui
-            TreeView35.Nodes.Add(PkgBunruiShit)
+        For Each PkgBunruiName In PkgBunrui
+            TreeView35.Nodes.Add(PkgBunruiName)
         Next
-        For Each PkgBunruiShit In PkgBunrui
-            TreeView36.Nodes.Add(PkgBunruiShit)
+        For Each PkgBunruiName In PkgBunrui
+            TreeView36.Nodes.Add(PkgBunruiName)
         Next
-        For Each PkgBunruiShit In PkgBunrui
-            TreeView37.Nodes.Add(PkgBunruiShit)
+        For Each PkgBunruiName In PkgBunrui
+            TreeView37.Nodes.Add(PkgBunruiName)
         Next
         ' Each ListBox3 entry has the form "key,code,name,category". Splitting it gives index 1 =
         ' code, 2 = name, 3 = category. For example, "A,P1,Nut,Cat" becomes the combo entry
         ' "P1,Nut" under category "Cat".
-        For Each Shit In ListBox3.Items
-            Dim CutArray As String() = Split(Shit, ",")
+        For Each RowEntry In ListBox3.Items
+            Dim CutArray As String() = Split(RowEntry, ",")
             ' The test is a case-sensitive substring check on the code. The suffix is applied
             ' before any combo box or tree gets the entry, so every place shows the same text. For
             ' example, code J100 with name Bolt becomes "J100,Bolt" followed by JikaAddWord.
@@ -501,229 +501,229 @@ Partial Public Class Form7
             ' category that is not in the list puts the row in the combo boxes but in no tree. A
             ' category listed twice puts the row under both nodes.
             Dim NodeNumber = 0
-            Dim JSKT As String = ""
-            For Each JSKT In Module1.GenBunrui
-                If CutArray(3) = JSKT Then
+            Dim BunruiName As String = ""
+            For Each BunruiName In Module1.GenBunrui
+                If CutArray(3) = BunruiName Then
                     TreeView1.Nodes(NodeNumber).Nodes.Add(CutArray(1) & "," & CutArray(2))
                 End If
                 NodeNumber += 1
             Next
             NodeNumber = 0
-            For Each JSKT In Module1.GenBunrui
-                If CutArray(3) = JSKT Then
+            For Each BunruiName In Module1.GenBunrui
+                If CutArray(3) = BunruiName Then
                     TreeView2.Nodes(NodeNumber).Nodes.Add(CutArray(1) & "," & CutArray(2))
                 End If
                 NodeNumber += 1
             Next
             NodeNumber = 0
-            For Each JSKT In Module1.GenBunrui
-                If CutArray(3) = JSKT Then
+            For Each BunruiName In Module1.GenBunrui
+                If CutArray(3) = BunruiName Then
                     TreeView3.Nodes(NodeNumber).Nodes.Add(CutArray(1) & "," & CutArray(2))
                 End If
                 NodeNumber += 1
             Next
             NodeNumber = 0
-            For Each JSKT In Module1.GenBunrui
-                If CutArray(3) = JSKT Then
+            For Each BunruiName In Module1.GenBunrui
+                If CutArray(3) = BunruiName Then
                     TreeView4.Nodes(NodeNumber).Nodes.Add(CutArray(1) & "," & CutArray(2))
                 End If
                 NodeNumber += 1
             Next
             NodeNumber = 0
-            For Each JSKT In Module1.GenBunrui
-                If CutArray(3) = JSKT Then
+            For Each BunruiName In Module1.GenBunrui
+                If CutArray(3) = BunruiName Then
                     TreeView5.Nodes(NodeNumber).Nodes.Add(CutArray(1) & "," & CutArray(2))
                 End If
                 NodeNumber += 1
             Next
             NodeNumber = 0
-            For Each JSKT In Module1.GenBunrui
-                If CutArray(3) = JSKT Then
+            For Each BunruiName In Module1.GenBunrui
+                If CutArray(3) = BunruiName Then
                     TreeView6.Nodes(NodeNumber).Nodes.Add(CutArray(1) & "," & CutArray(2))
                 End If
                 NodeNumber += 1
             Next
             NodeNumber = 0
-            For Each JSKT In Module1.GenBunrui
-                If CutArray(3) = JSKT Then
+            For Each BunruiName In Module1.GenBunrui
+                If CutArray(3) = BunruiName Then
                     TreeView7.Nodes(NodeNumber).Nodes.Add(CutArray(1) & "," & CutArray(2))
                 End If
                 NodeNumber += 1
             Next
             NodeNumber = 0
-            For Each JSKT In Module1.GenBunrui
-                If CutArray(3) = JSKT Then
+            For Each BunruiName In Module1.GenBunrui
+                If CutArray(3) = BunruiName Then
                     TreeView8.Nodes(NodeNumber).Nodes.Add(CutArray(1) & "," & CutArray(2))
                 End If
                 NodeNumber += 1
             Next
             NodeNumber = 0
-            For Each JSKT In Module1.GenBunrui
-                If CutArray(3) = JSKT Then
+            For Each BunruiName In Module1.GenBunrui
+                If CutArray(3) = BunruiName Then
                     TreeView9.Nodes(NodeNumber).Nodes.Add(CutArray(1) & "," & CutArray(2))
                 End If
                 NodeNumber += 1
             Next
             NodeNumber = 0
-            For Each JSKT In Module1.GenBunrui
-                If CutArray(3) = JSKT Then
+            For Each BunruiName In Module1.GenBunrui
+                If CutArray(3) = BunruiName Then
                     TreeView10.Nodes(NodeNumber).Nodes.Add(CutArray(1) & "," & CutArray(2))
                 End If
                 NodeNumber += 1
             Next
 
             NodeNumber = 0
-            For Each JSKT In Module1.GenBunrui
-                If CutArray(3) = JSKT Then
+            For Each BunruiName In Module1.GenBunrui
+                If CutArray(3) = BunruiName Then
                     TreeView11.Nodes(NodeNumber).Nodes.Add(CutArray(1) & "," & CutArray(2))
                 End If
                 NodeNumber += 1
             Next
             NodeNumber = 0
-            For Each JSKT In Module1.GenBunrui
-                If CutArray(3) = JSKT Then
+            For Each BunruiName In Module1.GenBunrui
+                If CutArray(3) = BunruiName Then
                     TreeView12.Nodes(NodeNumber).Nodes.Add(CutArray(1) & "," & CutArray(2))
                 End If
                 NodeNumber += 1
             Next
             NodeNumber = 0
-            For Each JSKT In Module1.GenBunrui
-                If CutArray(3) = JSKT Then
+            For Each BunruiName In Module1.GenBunrui
+                If CutArray(3) = BunruiName Then
                     TreeView13.Nodes(NodeNumber).Nodes.Add(CutArray(1) & "," & CutArray(2))
                 End If
                 NodeNumber += 1
             Next
             NodeNumber = 0
-            For Each JSKT In Module1.GenBunrui
-                If CutArray(3) = JSKT Then
+            For Each BunruiName In Module1.GenBunrui
+                If CutArray(3) = BunruiName Then
                     TreeView14.Nodes(NodeNumber).Nodes.Add(CutArray(1) & "," & CutArray(2))
                 End If
                 NodeNumber += 1
             Next
             NodeNumber = 0
-            For Each JSKT In Module1.GenBunrui
-                If CutArray(3) = JSKT Then
+            For Each BunruiName In Module1.GenBunrui
+                If CutArray(3) = BunruiName Then
                     TreeView15.Nodes(NodeNumber).Nodes.Add(CutArray(1) & "," & CutArray(2))
                 End If
                 NodeNumber += 1
             Next
             NodeNumber = 0
-            For Each JSKT In Module1.GenBunrui
-                If CutArray(3) = JSKT Then
+            For Each BunruiName In Module1.GenBunrui
+                If CutArray(3) = BunruiName Then
                     TreeView16.Nodes(NodeNumber).Nodes.Add(CutArray(1) & "," & CutArray(2))
                 End If
                 NodeNumber += 1
             Next
             NodeNumber = 0
-            For Each JSKT In Module1.GenBunrui
-                If CutArray(3) = JSKT Then
+            For Each BunruiName In Module1.GenBunrui
+                If CutArray(3) = BunruiName Then
                     TreeView17.Nodes(NodeNumber).Nodes.Add(CutArray(1) & "," & CutArray(2))
                 End If
                 NodeNumber += 1
             Next
             NodeNumber = 0
-            For Each JSKT In Module1.GenBunrui
-                If CutArray(3) = JSKT Then
+            For Each BunruiName In Module1.GenBunrui
+                If CutArray(3) = BunruiName Then
                     TreeView18.Nodes(NodeNumber).Nodes.Add(CutArray(1) & "," & CutArray(2))
                 End If
                 NodeNumber += 1
             Next
             NodeNumber = 0
-            For Each JSKT In Module1.GenBunrui
-                If CutArray(3) = JSKT Then
+            For Each BunruiName In Module1.GenBunrui
+                If CutArray(3) = BunruiName Then
                     TreeView19.Nodes(NodeNumber).Nodes.Add(CutArray(1) & "," & CutArray(2))
                 End If
                 NodeNumber += 1
             Next
             NodeNumber = 0
-            For Each JSKT In Module1.GenBunrui
-                If CutArray(3) = JSKT Then
+            For Each BunruiName In Module1.GenBunrui
+                If CutArray(3) = BunruiName Then
                     TreeView20.Nodes(NodeNumber).Nodes.Add(CutArray(1) & "," & CutArray(2))
                 End If
                 NodeNumber += 1
             Next
 
             NodeNumber = 0
-            For Each JSKT In Module1.GenBunrui
-                If CutArray(3) = JSKT Then
+            For Each BunruiName In Module1.GenBunrui
+                If CutArray(3) = BunruiName Then
                     TreeView21.Nodes(NodeNumber).Nodes.Add(CutArray(1) & "," & CutArray(2))
                 End If
                 NodeNumber += 1
             Next
             NodeNumber = 0
-            For Each JSKT In Module1.GenBunrui
-                If CutArray(3) = JSKT Then
+            For Each BunruiName In Module1.GenBunrui
+                If CutArray(3) = BunruiName Then
                     TreeView22.Nodes(NodeNumber).Nodes.Add(CutArray(1) & "," & CutArray(2))
                 End If
                 NodeNumber += 1
             Next
             NodeNumber = 0
-            For Each JSKT In Module1.GenBunrui
-                If CutArray(3) = JSKT Then
+            For Each BunruiName In Module1.GenBunrui
+                If CutArray(3) = BunruiName Then
                     TreeView23.Nodes(NodeNumber).Nodes.Add(CutArray(1) & "," & CutArray(2))
                 End If
                 NodeNumber += 1
             Next
             NodeNumber = 0
-            For Each JSKT In Module1.GenBunrui
-                If CutArray(3) = JSKT Then
+            For Each BunruiName In Module1.GenBunrui
+                If CutArray(3) = BunruiName Then
                     TreeView24.Nodes(NodeNumber).Nodes.Add(CutArray(1) & "," & CutArray(2))
                 End If
                 NodeNumber += 1
             Next
             NodeNumber = 0
-            For Each JSKT In Module1.GenBunrui
-                If CutArray(3) = JSKT Then
+            For Each BunruiName In Module1.GenBunrui
+                If CutArray(3) = BunruiName Then
                     TreeView25.Nodes(NodeNumber).Nodes.Add(CutArray(1) & "," & CutArray(2))
                 End If
                 NodeNumber += 1
             Next
             NodeNumber = 0
-            For Each JSKT In Module1.GenBunrui
-                If CutArray(3) = JSKT Then
+            For Each BunruiName In Module1.GenBunrui
+                If CutArray(3) = BunruiName Then
                     TreeView26.Nodes(NodeNumber).Nodes.Add(CutArray(1) & "," & CutArray(2))
                 End If
                 NodeNumber += 1
             Next
             NodeNumber = 0
-            For Each JSKT In Module1.GenBunrui
-                If CutArray(3) = JSKT Then
+            For Each BunruiName In Module1.GenBunrui
+                If CutArray(3) = BunruiName Then
                     TreeView27.Nodes(NodeNumber).Nodes.Add(CutArray(1) & "," & CutArray(2))
                 End If
                 NodeNumber += 1
             Next
             NodeNumber = 0
-            For Each JSKT In Module1.GenBunrui
-                If CutArray(3) = JSKT Then
+            For Each BunruiName In Module1.GenBunrui
+                If CutArray(3) = BunruiName Then
                     TreeView28.Nodes(NodeNumber).Nodes.Add(CutArray(1) & "," & CutArray(2))
                 End If
                 NodeNumber += 1
             Next
             NodeNumber = 0
-            For Each JSKT In Module1.GenBunrui
-                If CutArray(3) = JSKT Then
+            For Each BunruiName In Module1.GenBunrui
+                If CutArray(3) = BunruiName Then
                     TreeView29.Nodes(NodeNumber).Nodes.Add(CutArray(1) & "," & CutArray(2))
                 End If
                 NodeNumber += 1
             Next
             NodeNumber = 0
-            For Each JSKT In Module1.GenBunrui
-                If CutArray(3) = JSKT Then
+            For Each BunruiName In Module1.GenBunrui
+                If CutArray(3) = BunruiName Then
                     TreeView30.Nodes(NodeNumber).Nodes.Add(CutArray(1) & "," & CutArray(2))
                 End If
                 NodeNumber += 1
             Next
 
             NodeNumber = 0
-            For Each JSKT In Module1.GenBunrui
-                If CutArray(3) = JSKT Then
+            For Each BunruiName In Module1.GenBunrui
+                If CutArray(3) = BunruiName Then
                     TreeView31.Nodes(NodeNumber).Nodes.Add(CutArray(1) & "," & CutArray(2))
                 End If
                 NodeNumber += 1
             Next
             NodeNumber = 0
-            For Each JSKT In Module1.GenBunrui
-                If CutArray(3) = JSKT Then
+            For Each BunruiName In Module1.GenBunrui
+                If CutArray(3) = BunruiName Then
                     TreeView32.Nodes(NodeNumber).Nodes.Add(CutArray(1) & "," & CutArray(2))
                 End If
                 NodeNumber += 1
@@ -732,8 +732,8 @@ Partial Public Class Form7
 
         ' Packaging rows follow the same "key,code,name,category" layout. Index 3 holds field 7 of
         ' the packaging file.
-        For Each Shit In ListBox6.Items
-            Dim CutArray As String() = Split(Shit, ",")
+        For Each RowEntry In ListBox6.Items
+            Dim CutArray As String() = Split(RowEntry, ",")
             ' Unlike parts, every packaging name gets HouAddWord, whatever its code.
             CutArray(2) += HouAddWord
             ComboBox31.Items.Add(CutArray(1) & "," & CutArray(2))
@@ -749,41 +749,41 @@ Partial Public Class Form7
             ComboBox34.Text = ComboBox34Text
             ComboBox35.Text = ComboBox35Text
             Dim NodeNumber = 0
-            Dim JSKT As String = ""
+            Dim BunruiName As String = ""
             ' The node index here assumes TreeView33 to TreeView37 were filled from PkgBunrui in
             ' this same order. A category missing from the list leaves the row out of the trees
             ' only.
-            For Each JSKT In Module1.PkgBunrui
+            For Each BunruiName In Module1.PkgBunrui
 
-                If CutArray(3) = JSKT Then
+                If CutArray(3) = BunruiName Then
                     TreeView33.Nodes(NodeNumber).Nodes.Add(CutArray(1) & "," & CutArray(2))
                 End If
                 NodeNumber += 1
             Next
             NodeNumber = 0
-            For Each JSKT In Module1.PkgBunrui
-                If CutArray(3) = JSKT Then
+            For Each BunruiName In Module1.PkgBunrui
+                If CutArray(3) = BunruiName Then
                     TreeView34.Nodes(NodeNumber).Nodes.Add(CutArray(1) & "," & CutArray(2))
                 End If
                 NodeNumber += 1
             Next
             NodeNumber = 0
-            For Each JSKT In Module1.PkgBunrui
-                If CutArray(3) = JSKT Then
+            For Each BunruiName In Module1.PkgBunrui
+                If CutArray(3) = BunruiName Then
                     TreeView35.Nodes(NodeNumber).Nodes.Add(CutArray(1) & "," & CutArray(2))
                 End If
                 NodeNumber += 1
             Next
             NodeNumber = 0
-            For Each JSKT In Module1.PkgBunrui
-                If CutArray(3) = JSKT Then
+            For Each BunruiName In Module1.PkgBunrui
+                If CutArray(3) = BunruiName Then
                     TreeView36.Nodes(NodeNumber).Nodes.Add(CutArray(1) & "," & CutArray(2))
                 End If
                 NodeNumber += 1
             Next
             NodeNumber = 0
-            For Each JSKT In Module1.PkgBunrui
-                If CutArray(3) = JSKT Then
+            For Each BunruiName In Module1.PkgBunrui
+                If CutArray(3) = BunruiName Then
                     TreeView37.Nodes(NodeNumber).Nodes.Add(CutArray(1) & "," & CutArray(2))
                 End If
                 NodeNumber += 1

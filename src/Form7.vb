@@ -3,7 +3,7 @@ Partial Public Class Form7
 
     ''' <summary>
     ''' Saves this form's edits to the product line in File2. It validates every box, confirms the
-    ''' key still exists, builds Haigo, Haigo2 and Haigo3, rebuilds the whole file in GGG while
+    ''' key still exists, builds Haigo, Haigo2 and Haigo3, rebuilds the whole file in NewFileText while
     ''' handling the image, writes it back and refreshes Form1. Each stage shows a message and exits
     ''' on its first failure.
     ''' </summary>
@@ -1067,9 +1067,9 @@ Partial Public Class Form7
             My.Computer.FileSystem.CreateDirectory(Dir)
         End If
 
-        ' GGG is not local to this method, so it is cleared on every click. Without this, a second
+        ' NewFileText is not local to this method, so it is cleared on every click. Without this, a second
         ' save would write the previous click's lines again in front of the new ones.
-        GGG = ""
+        NewFileText = ""
 
         ' Atta is cleared on each click so a match from an earlier click cannot count.
         Atta = ""
@@ -1109,7 +1109,7 @@ Partial Public Class Form7
             End Try
 
             Try
-                ' Haigo, Haigo2 and Haigo3 are not local, like GGG. Each is cleared before its
+                ' Haigo, Haigo2 and Haigo3 are not local, like NewFileText. Each is cleared before its
                 ' build so nothing carries over from an earlier click.
                 Haigo = ""
 
@@ -1478,7 +1478,7 @@ Partial Public Class Form7
 
             Try
 
-                ' Second pass: every line is read into GGG, with the matching line replaced by the
+                ' Second pass: every line is read into NewFileText, with the matching line replaced by the
                 ' edited values.
                 FileOpen(1, File2, OpenMode.Input)
 
@@ -1621,10 +1621,10 @@ Partial Public Class Form7
                         ' the same marker, so both branches keep 28 fields. A stored line with
                         ' fewer than 27 fields throws there, lands in the Catch and stops the save
                         ' before File2 is written.
-                        GGG = GGG + SearchBuff(0) + "," + TextBox1.Text + "," + TextBox2.Text + "," + TextBox3.Text + "," + TextBox4.Text + "," + Haigo + "," + TextBox20.Text + "," + SetterName + "," + SetterName2 + "," + SetterName3 + "," + Haigo2 + "," + TextBox26.Text + "," + PERORG + "," + ComboBox29.Text + "," + TextBox55.Text + "," + TextBox56.Text + "," + TextBox57.Text + "," + GETREVENUE + "," + PERSTR + "," + ImageName2 + "," + Haigo3 + "," & "," & "," & "," & "," & "," & ",削除厳禁" + vbCrLf
+                        NewFileText = NewFileText + SearchBuff(0) + "," + TextBox1.Text + "," + TextBox2.Text + "," + TextBox3.Text + "," + TextBox4.Text + "," + Haigo + "," + TextBox20.Text + "," + SetterName + "," + SetterName2 + "," + SetterName3 + "," + Haigo2 + "," + TextBox26.Text + "," + PERORG + "," + ComboBox29.Text + "," + TextBox55.Text + "," + TextBox56.Text + "," + TextBox57.Text + "," + GETREVENUE + "," + PERSTR + "," + ImageName2 + "," + Haigo3 + "," & "," & "," & "," & "," & "," & ",削除厳禁" + vbCrLf
                     Else
                         '修正されていないものであれば
-                        GGG = GGG + SearchBuff(0) + "," + SearchBuff(1) + "," + SearchBuff(2) + "," + SearchBuff(3) + "," + SearchBuff(4) + "," + SearchBuff(5) + "," + SearchBuff(6) + "," + SearchBuff(7) + "," + SearchBuff(8) + "," + SearchBuff(9) + "," + SearchBuff(10) + "," + SearchBuff(11) + "," + SearchBuff(12) + "," + SearchBuff(13) + "," + SearchBuff(14) + "," + SearchBuff(15) + "," + SearchBuff(16) + "," + SearchBuff(17) + "," + SearchBuff(18) + "," + SearchBuff(19) + "," + SearchBuff(20) + "," + SearchBuff(21) + "," + SearchBuff(22) + "," + SearchBuff(23) + "," + SearchBuff(24) + "," + SearchBuff(25) + "," + SearchBuff(26) + ",削除厳禁" + vbCrLf
+                        NewFileText = NewFileText + SearchBuff(0) + "," + SearchBuff(1) + "," + SearchBuff(2) + "," + SearchBuff(3) + "," + SearchBuff(4) + "," + SearchBuff(5) + "," + SearchBuff(6) + "," + SearchBuff(7) + "," + SearchBuff(8) + "," + SearchBuff(9) + "," + SearchBuff(10) + "," + SearchBuff(11) + "," + SearchBuff(12) + "," + SearchBuff(13) + "," + SearchBuff(14) + "," + SearchBuff(15) + "," + SearchBuff(16) + "," + SearchBuff(17) + "," + SearchBuff(18) + "," + SearchBuff(19) + "," + SearchBuff(20) + "," + SearchBuff(21) + "," + SearchBuff(22) + "," + SearchBuff(23) + "," + SearchBuff(24) + "," + SearchBuff(25) + "," + SearchBuff(26) + ",削除厳禁" + vbCrLf
                     End If
                 End While
 
@@ -1653,11 +1653,11 @@ Partial Public Class Form7
 
             Try
                 ' Opening File2 for Output empties it at once. That is why this open waits until
-                ' GGG holds every line. Any failure before this point exits with File2 unchanged.
+                ' NewFileText holds every line. Any failure before this point exits with File2 unchanged.
                 FileOpen(2, File2, OpenMode.Output)
                 ' Print, unlike PrintLine, adds no line end of its own. Each record already ends
                 ' with vbCrLf, so the file ends right after the last record.
-                Print(2, GGG)
+                Print(2, NewFileText)
             Catch ex As Exception
                 MsgBox(ex.Message)
                 Exit Sub

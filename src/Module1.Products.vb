@@ -13,12 +13,12 @@ Partial Module Module1
         End If
 
         ' The lines to keep are gathered first, unchanged, and File2 is rewritten only after a Yes.
-        Dim GGG As New List(Of String)
+        Dim Nokori As New List(Of String)
         Dim Kesu As New List(Of String())
         If My.Computer.FileSystem.FileExists(File2) Then
             Try
-                GGG = SakujoLines(File2)
-                Kesu = SakujoWake(GGG, id)
+                Nokori = SakujoLines(File2)
+                Kesu = SakujoWake(Nokori, id)
             Catch ex As Exception
                 MsgBox(ex.Message)
                 Exit Sub
@@ -36,7 +36,7 @@ Partial Module Module1
         End If
 
         Try
-            DataWrite(File2, GGG)
+            DataWrite(File2, Nokori)
         Catch ex As Exception
             MsgBox(ex.Message)
             Exit Sub
