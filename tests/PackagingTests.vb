@@ -15,9 +15,6 @@ Public Class PackagingTests
         CloseAll()
     End Sub
 
-    ''' <summary>Set when the last press of Form26's 登録 has ended.</summary>
-    Private clicked As Threading.ManualResetEventSlim
-
     ''' <summary>Fills Form26 and presses 登録 (the message box it opens is left to the caller).</summary>
     Private Sub Register(ByVal name As String, ByVal price As String, ByVal count As String)
         Menu("包材等の登録RToolStripMenuItem")
@@ -27,7 +24,7 @@ Public Class PackagingTests
                 App.Form26.TextBox5.Text = count
                 App.Form26.ComboBox1.Text = "袋"
             End Sub)
-        clicked = Post(Sub() App.Form26.Button1.PerformClick())
+        Post(Sub() App.Form26.Button1.PerformClick())
     End Sub
 
     Private Function Items() As String()
@@ -55,8 +52,6 @@ Public Class PackagingTests
         Assert.Equal("登録しました。", Answer())
         Register("紙,袋", "", "")
         Assert.Equal("登録しました。", Answer())
-        ' Form26 says 登録しました。 before it reloads the list: wait for the click to end.
-        Assert.True(clicked.Wait(30000))
         Assert.Equal({"H1,パン袋,,500,100,,,袋,,,,540,0.08,,,,,,,,削除厳禁", "H2,紙，袋,,,,,,袋,,,,,0.08,,,,,,,,削除厳禁"}, ReadData(File12))
         Assert.Equal({"H1,パン袋" & HouAddWord, "H2,紙，袋" & HouAddWord}, Items())
     End Sub

@@ -77,10 +77,8 @@ Public Class ProductTests
     <Fact>
     Public Sub RegisteringAProductWritesItsRecordAndSelectsIt()
         FillForm3("メロンパン")
-        ' Form3 says 登録しました。 before it closes File2 and selects the product: wait for the click to end.
-        Dim done = Post(Sub() App.Form3.Button1.PerformClick())
+        Post(Sub() App.Form3.Button1.PerformClick())
         Assert.Equal("登録しました。", Answer())
-        Assert.True(done.Wait(30000))
         Dim selected = Run(Function() App.Form1.ListBox1.SelectedItem)
         Dim rec = Split(ReadData(File2).Single(), ",")
         Assert.Equal(28, rec.Length)

@@ -22,6 +22,7 @@ Friend Module Ui
     Private marshal As Control
     Private ReadOnly ready As New ManualResetEventSlim(False)
     Private server As Process
+    Private lastPosted As ManualResetEventSlim
 
     ''' <summary>The Shift_JIS encoding the program's data files are written in.</summary>
     Public ReadOnly Sjis As Encoding = Encoding.GetEncoding("shift_jis")
@@ -100,6 +101,7 @@ Friend Module Ui
                                     done.Set()
                                 End Try
                             End Sub)
+        lastPosted = done
         Return done
     End Function
 
@@ -114,16 +116,26 @@ Friend Module Ui
         Throw New TimeoutException("no such window opened")
     End Function
 
-    ''' <summary>Waits for a message box, answers it and returns its message.</summary>
+    ''' <summary>
+    ''' Waits for a message box, answers it and returns its message once the posted action that showed
+    ''' it has ended or opened another window, so that what it does after the box is done.
+    ''' </summary>
     Public Function Answer(Optional ByVal result As DialogResult = DialogResult.OK) As String
         Dim box = WaitForm(Function(x) x.GetType().Name.Contains("MessageBox"))
-        Return Run(Function()
-                       Dim text = box.GetType().GetFields(BindingFlags.Instance Or BindingFlags.NonPublic).
-                           Where(Function(fi) fi.FieldType Is GetType(String) AndAlso fi.Name.Contains("text")).
-                           Select(Function(fi) CStr(fi.GetValue(box))).FirstOrDefault()
-                       box.DialogResult = result
-                       Return text
-                   End Function)
+        Dim before = Run(Function() Application.OpenForms.Cast(Of Form).ToList())
+        Dim posted = lastPosted
+        Dim text = Run(Function()
+                           Dim message = box.GetType().GetFields(BindingFlags.Instance Or BindingFlags.NonPublic).
+                               Where(Function(fi) fi.FieldType Is GetType(String) AndAlso fi.Name.Contains("text")).
+                               Select(Function(fi) CStr(fi.GetValue(box))).FirstOrDefault()
+                           box.DialogResult = result
+                           Return message
+                       End Function)
+        Dim until = DateTime.Now.AddSeconds(30)
+        Do While posted IsNot Nothing AndAlso Not posted.Wait(50) AndAlso DateTime.Now < until
+            If Run(Function() Application.OpenForms.Cast(Of Form).Any(Function(f) f.Visible AndAlso Not before.Contains(f))) Then Exit Do
+        Loop
+        Return text
     End Function
 
     ''' <summary>An empty data folder, with its image folders, and no settings file.</summary>
