@@ -137,11 +137,11 @@ Partial Public Class Form1
                                 FileOpen(101, Dir & "\" & "ItemsData_ImportCheck.csv", OpenMode.Input)
                                 Do Until EOF(101)
                                     tempstr = LineInput(101)
-                                    Dim bunrui() As String = Split(tempstr, ",")
+                                    Dim LineFields() As String = Split(tempstr, ",")
                                     ' Each line must split into exactly 28 fields, which means 27
                                     ' commas. A field value that contains a comma also makes the
                                     ' line fail.
-                                    If bunrui.Length <> 28 Then
+                                    If LineFields.Length <> 28 Then
                                         MsgBox("インポートできない形式のデータをインポートしようとしたので、インポートは行われませんでした。", vbOKOnly)
                                         ToolStripProgressBar1.Visible = False
                                         ToolStripStatusLabel1.Text = ""
@@ -152,8 +152,8 @@ Partial Public Class Form1
                                 FileClose(101)
                                 ' Re-checks the last line read. For an empty file, tempstr stays
                                 ' "", Split returns one element, and the import is rejected.
-                                Dim bunrui2() As String = Split(tempstr, ",")
-                                If bunrui2.Length <> 28 Then
+                                Dim LastLineFields() As String = Split(tempstr, ",")
+                                If LastLineFields.Length <> 28 Then
                                     MsgBox("インポートできない形式のデータをインポートしようとしたので、インポートは行われませんでした。", vbOKOnly)
                                     ToolStripProgressBar1.Visible = False
                                     ToolStripStatusLabel1.Text = ""

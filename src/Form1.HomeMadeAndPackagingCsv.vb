@@ -97,27 +97,27 @@ Partial Public Class Form1
                 ToolStripProgressBar1.Value = 1
                 ToolStripProgressBar1.Step = 1
 
-                Dim Zeinuki As String = ""
-                Dim Zeikomi As String = ""
+                Dim ZeiLabel1 As String = ""
+                Dim ZeiLabel2 As String = ""
 
                 ' Only the header labels swap. Item index 3 always fills the first price column
                 ' and index 25 the second. Any other Config1 value leaves both labels empty,
                 ' giving two columns headed "価格(円/g)".
                 If Config1 = "税抜き" Or Config1 = "" Then
                     '従来通り
-                    Zeinuki = "税抜き"
-                    Zeikomi = "税込み"
+                    ZeiLabel1 = "税抜き"
+                    ZeiLabel2 = "税込み"
                 ElseIf Config1 = "税込み" Then
                     '並び順が変わるだけ
-                    Zeinuki = "税込み"
-                    Zeikomi = "税抜き"
+                    ZeiLabel1 = "税込み"
+                    ZeiLabel2 = "税抜き"
                 End If
 
                 ' 書き込み
                 Dim GCount As Integer = 0
                 ' Sixteen columns with a trailing comma; each data row below must keep the same
                 ' count.
-                Dim Sendstr As String = "通し番号,ID,自家製原材料名,分類,仕上り重量比(%)," & Zeinuki & "価格(円/g)," & Zeikomi & "価格(円/g),熱量(kcal/g),脂質(g/g),食物繊維総量(g/g),食塩相当量(g/g),蛋白質(g/g),炭水化物(g/g),予備項目1(g/g),予備項目2(g/g),予備項目3(g/g),"
+                Dim Sendstr As String = "通し番号,ID,自家製原材料名,分類,仕上り重量比(%)," & ZeiLabel1 & "価格(円/g)," & ZeiLabel2 & "価格(円/g),熱量(kcal/g),脂質(g/g),食物繊維総量(g/g),食塩相当量(g/g),蛋白質(g/g),炭水化物(g/g),予備項目1(g/g),予備項目2(g/g),予備項目3(g/g),"
                 Sendstr = Sendstr & vbCr & vbLf
                 For Each Item1 As String In ComboBox7.Items
                     GCount += 1   '通し番号
@@ -375,25 +375,25 @@ Partial Public Class Form1
                 ToolStripProgressBar1.Value = 1
                 ToolStripProgressBar1.Step = 1
 
-                Dim Zeinuki As String = ""
-                Dim Zeikomi As String = ""
+                Dim ZeiLabel1 As String = ""
+                Dim ZeiLabel2 As String = ""
 
                 ' As in the homemade export, only the header labels swap. Item index 3 always
                 ' fills the first price column and index 11 the second.
                 If Config1 = "税抜き" Or Config1 = "" Then
                     '従来通り
-                    Zeinuki = "税抜き"
-                    Zeikomi = "税込み"
+                    ZeiLabel1 = "税抜き"
+                    ZeiLabel2 = "税込み"
                 ElseIf Config1 = "税込み" Then
                     '並び順が変わるだけ
-                    Zeinuki = "税込み"
-                    Zeikomi = "税抜き"
+                    ZeiLabel1 = "税込み"
+                    ZeiLabel2 = "税抜き"
                 End If
 
                 ' 書き込み
                 Dim GCount As Integer = 0
                 ' Nine columns with a trailing comma, matching the row built below.
-                Dim Sendstr As String = "通し番号,ID,包材等名,分類,税率(%)," & Zeinuki & "価格(円)," & Zeikomi & "価格(円),単位枚数,単位枚数当たり重量,"
+                Dim Sendstr As String = "通し番号,ID,包材等名,分類,税率(%)," & ZeiLabel1 & "価格(円)," & ZeiLabel2 & "価格(円),単位枚数,単位枚数当たり重量,"
                 Sendstr = Sendstr & vbCr & vbLf
                 For Each Item1 As String In ComboBox7.Items
                     GCount += 1   '通し番号

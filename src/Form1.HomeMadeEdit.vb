@@ -428,33 +428,33 @@ Partial Public Class Form1
                                     End If
                                 Next
 
-                                Dim ary As Integer = 0
+                                Dim width1 As Integer = 0
 
                                 For Each addTreeItem As String In Form13.ComboBox1.Items
-                                    ary = Math.Max(ary, TextRenderer.MeasureText(addTreeItem, Form13.ComboBox1.Font).Width)
+                                    width1 = Math.Max(width1, TextRenderer.MeasureText(addTreeItem, Form13.ComboBox1.Font).Width)
                                 Next
 
                                 ' The widest text plus 20 pixels: for a widest item of 180
                                 ' pixels the drop-downs become 200 wide. Only ComboBox1 is
                                 ' measured because all fifteen combos hold the same items, and
                                 ' the width is only ever widened.
-                                ary = ary + 20
-                                If Form13.ComboBox1.DropDownWidth < ary Then
-                                    Form13.ComboBox1.DropDownWidth = ary
-                                    Form13.ComboBox2.DropDownWidth = ary
-                                    Form13.ComboBox3.DropDownWidth = ary
-                                    Form13.ComboBox4.DropDownWidth = ary
-                                    Form13.ComboBox5.DropDownWidth = ary
-                                    Form13.ComboBox6.DropDownWidth = ary
-                                    Form13.ComboBox7.DropDownWidth = ary
-                                    Form13.ComboBox8.DropDownWidth = ary
-                                    Form13.ComboBox9.DropDownWidth = ary
-                                    Form13.ComboBox10.DropDownWidth = ary
-                                    Form13.ComboBox11.DropDownWidth = ary
-                                    Form13.ComboBox12.DropDownWidth = ary
-                                    Form13.ComboBox13.DropDownWidth = ary
-                                    Form13.ComboBox14.DropDownWidth = ary
-                                    Form13.ComboBox15.DropDownWidth = ary
+                                width1 = width1 + 20
+                                If Form13.ComboBox1.DropDownWidth < width1 Then
+                                    Form13.ComboBox1.DropDownWidth = width1
+                                    Form13.ComboBox2.DropDownWidth = width1
+                                    Form13.ComboBox3.DropDownWidth = width1
+                                    Form13.ComboBox4.DropDownWidth = width1
+                                    Form13.ComboBox5.DropDownWidth = width1
+                                    Form13.ComboBox6.DropDownWidth = width1
+                                    Form13.ComboBox7.DropDownWidth = width1
+                                    Form13.ComboBox8.DropDownWidth = width1
+                                    Form13.ComboBox9.DropDownWidth = width1
+                                    Form13.ComboBox10.DropDownWidth = width1
+                                    Form13.ComboBox11.DropDownWidth = width1
+                                    Form13.ComboBox12.DropDownWidth = width1
+                                    Form13.ComboBox13.DropDownWidth = width1
+                                    Form13.ComboBox14.DropDownWidth = width1
+                                    Form13.ComboBox15.DropDownWidth = width1
                                 End If
 
 
@@ -688,11 +688,11 @@ Partial Public Class Form1
                                 ' exists; otherwise the picture stays empty without an error.
                                 If field(9) <> "" And My.Computer.FileSystem.FileExists(Dir & "\IngImage\" & field(0) & field(9)) Then
 
-                                    Using IsStream As New FileStream(Dir & "\IngImage\" & field(0) & field(9), FileMode.Open, FileAccess.Read)
-                                        Using tmpImage As Image = Image.FromStream(IsStream)
+                                    Using imageStream As New FileStream(Dir & "\IngImage\" & field(0) & field(9), FileMode.Open, FileAccess.Read)
+                                        Using tmpImage As Image = Image.FromStream(imageStream)
                                             Form13.PictureBox1.Image = New Bitmap(tmpImage)
                                         End Using
-                                        IsStream.Close()
+                                        imageStream.Close()
                                     End Using
                                     Exit For
 

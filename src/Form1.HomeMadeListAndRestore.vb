@@ -232,18 +232,18 @@ Partial Public Class Form1
                     End If
 
 
-                    Dim ZEIKOMI_Price As String = ""
-                    Dim ZEINUKI_Price As String = ""
-                    ' When Config1 is "税抜き" or empty, ZEIKOMI_Price holds the 税抜き label and goes
-                    ' on the first price line (display field 3). ZEINUKI_Price goes on the second
+                    Dim ZeiLabel1 As String = ""
+                    Dim ZeiLabel2 As String = ""
+                    ' When Config1 is "税抜き" or empty, ZeiLabel1 holds the 税抜き label and goes
+                    ' on the first price line (display field 3). ZeiLabel2 goes on the second
                     ' line (display field 25). Both lines share the suffix in field 4. Any other
                     ' Config1 value leaves both labels empty.
                     If Config1 = "税抜き" Or Config1 = "" Then
-                        ZEIKOMI_Price = " (税抜き)"
-                        ZEINUKI_Price = " (税込み)"
+                        ZeiLabel1 = " (税抜き)"
+                        ZeiLabel2 = " (税込み)"
                     ElseIf Config1 = "税込み" Then
-                        ZEIKOMI_Price = " (税込み)"
-                        ZEINUKI_Price = " (税抜き)"
+                        ZeiLabel1 = " (税込み)"
+                        ZeiLabel2 = " (税抜き)"
                     End If
 
                     Dim Color1 As String
@@ -258,7 +258,7 @@ Partial Public Class Form1
                     ' Cell text is inserted as-is, without escaping. That is what lets the <SMALL>
                     ' placeholder render as markup.
                     RowsHtml = RowsHtml & "<TR bgcolor=" & Color1 & ">" _
-& "<TD>" & NumHyoji & "</TD><TD>" & fields(1) & "</TD><TD>" & fields(2) & "</TD><TD>" & fields(13) & "</TD><TD>" & fields(24) & "</TD><TD>" & fields(3) & "/" & fields(4) & ZEIKOMI_Price & "<br>" & fields(25) & "/" & fields(4) & ZEINUKI_Price & "</TD><TD>" & fields(5) & "/" & fields(6) & "</TD><TD>" & fields(7) & "/" & fields(8) & "</TD><TD>" & fields(9) & "/" & fields(10) & "</TD><TD>" & fields(11) & "/" & fields(12) & "</TD><TD>" & fields(14) & "/" & fields(15) & "</TD><TD>" & fields(16) & "/" & fields(17) & "</TD><TD>" & fields(18) & "/" & fields(19) & "</TD><TD>" & fields(20) & "/" & fields(21) & "</TD><TD>" & fields(22) & "/" & fields(23) & "</TD>" _
+& "<TD>" & NumHyoji & "</TD><TD>" & fields(1) & "</TD><TD>" & fields(2) & "</TD><TD>" & fields(13) & "</TD><TD>" & fields(24) & "</TD><TD>" & fields(3) & "/" & fields(4) & ZeiLabel1 & "<br>" & fields(25) & "/" & fields(4) & ZeiLabel2 & "</TD><TD>" & fields(5) & "/" & fields(6) & "</TD><TD>" & fields(7) & "/" & fields(8) & "</TD><TD>" & fields(9) & "/" & fields(10) & "</TD><TD>" & fields(11) & "/" & fields(12) & "</TD><TD>" & fields(14) & "/" & fields(15) & "</TD><TD>" & fields(16) & "/" & fields(17) & "</TD><TD>" & fields(18) & "/" & fields(19) & "</TD><TD>" & fields(20) & "/" & fields(21) & "</TD><TD>" & fields(22) & "/" & fields(23) & "</TD>" _
                    & "</TR>"
 
                 Next

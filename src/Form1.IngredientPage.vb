@@ -966,7 +966,7 @@ Partial Public Class Form1
                                         i2 = " <small>(税率" & Tax1 & "%)</small>"
                                     End If
 
-                                    Dim labelblack As String = "no"
+                                    Dim drawnYellow As String = "no"
 
                                     ' An entry whose ID is in List3 is drawn yellow. It always
                                     ' shows a tax note and never shows the i4 marker. Because
@@ -975,11 +975,11 @@ Partial Public Class Form1
                                     For Each ti As String In List3
                                         If ti = s11(0) Then
                                             HaigoShow = HaigoShow & "<TR bgcolor=yellow><TD width=50%>" & s11(1) & i1 & " <small>(税率" & Tax1 & "%)</small></TD><TD>" & s11(2) & s9(12) & "</TD></TR>"
-                                            labelblack = "yes"
+                                            drawnYellow = "yes"
                                         End If
                                     Next
 
-                                    If labelblack = "no" Then
+                                    If drawnYellow = "no" Then
                                         HaigoShow = HaigoShow + "<TR><TD width=50%>" + s11(1) + i1 + i2 + i4 + "</TD><TD>" + s11(2) + s9(12) + "</TD></TR>"
                                     End If
 

@@ -109,18 +109,18 @@ Partial Public Class Form1
                     ToolStripProgressBar1.Visible = True
                     ' Value is reset so that a second export starts from an empty bar.
                     ToolStripProgressBar1.Value = 0
-                    Dim LB5 As String
+                    Dim CsvText As String
                     ' The header has nine columns and ends with a comma, as every data row does,
                     ' so each line carries an empty trailing field. Rows fill them in this order:
-                    ' SetNum, Nutrient(0), Nutrient(1), Nutrient(13), KalorieKilo, TanpakuKilo,
+                    ' SetNum, ItemField(0), ItemField(1), ItemField(13), KalorieKilo, TanpakuKilo,
                     ' FatKilo (fat), TansuiKilo, SeniKilo (salt). Changing the header without
                     ' changing the row concatenation shifts every value into the wrong column.
-                    LB5 = "通し番号,製品ID,製品名,分類,エネルギー(kcal)(製品100g),たんぱく質(g)(製品100g),脂質(g)(製品100g),炭水化物(g)(製品100g),食塩相当量(g)(製品100g)," & vbCrLf
+                    CsvText = "通し番号,製品ID,製品名,分類,エネルギー(kcal)(製品100g),たんぱく質(g)(製品100g),脂質(g)(製品100g),炭水化物(g)(製品100g),食塩相当量(g)(製品100g)," & vbCrLf
                     SetNum = 0
                     For Each KGT As String In ComboBox5.Items
                         Dim ItemID As String
                         Dim ItemName As String
-                        Dim Nutrient() As String
+                        Dim ItemField() As String
                         Dim differenceShokuen As Double = 0
                         Dim differenceFooSnap As Double = 0
                         Dim HirituChosei As Double = 0
@@ -132,7 +132,7 @@ Partial Public Class Form1
                         SetNum = SetNum + 1
                         ' Fields 0, 1 and 13 of this split supply the ID, name and category
                         ' columns.
-                        Nutrient = Split(KGT, ",")
+                        ItemField = Split(KGT, ",")
 
                         Dim TanpakuDecimal As Double = 0
                         Dim SeniDecimal As String = ""
@@ -143,27 +143,27 @@ Partial Public Class Form1
                         Dim YobiDecimal As Double = 0
                         Dim SansenkakuAfterDecimal As Double = 0
 
-                        If Nutrient(7) <> "" And Nutrient(8) <> "" And Nutrient(9) <> "" Then
-                            If Nutrient(7) > 400 Or Nutrient(8) > 400 Then
-                                Dim TanpakuHiritsu As Double
-                                Dim ShiboHiritsu As Double
-                                TanpakuHiritsu = 400 / Nutrient(7)
-                                ShiboHiritsu = 400 / Nutrient(8)
-                                If TanpakuHiritsu < ShiboHiritsu Then
+                        If ItemField(7) <> "" And ItemField(8) <> "" And ItemField(9) <> "" Then
+                            If ItemField(7) > 400 Or ItemField(8) > 400 Then
+                                Dim resize1 As Double
+                                Dim resize2 As Double
+                                resize1 = 400 / ItemField(7)
+                                resize2 = 400 / ItemField(8)
+                                If resize1 < resize2 Then
 
-                                    HirituChosei = TanpakuHiritsu
+                                    HirituChosei = resize1
                                 Else
-                                    HirituChosei = ShiboHiritsu
+                                    HirituChosei = resize2
                                 End If
-                                Dim PlusFillTanpaku As Integer
-                                PlusFillTanpaku = Int(Nutrient(7) * HirituChosei)
-                                Dim PlusFillSibo As Integer
-                                PlusFillSibo = Int(Nutrient(8) * HirituChosei)
+                                Dim resizeW As Integer
+                                resizeW = Int(ItemField(7) * HirituChosei)
+                                Dim resizeH As Integer
+                                resizeH = Int(ItemField(8) * HirituChosei)
                             Else
-                                Dim PlusFillTanpaku As Integer
-                                PlusFillTanpaku = Nutrient(7)
-                                Dim PlusFillSibo As Integer
-                                PlusFillSibo = Nutrient(8)
+                                Dim resizeW As Integer
+                                resizeW = ItemField(7)
+                                Dim resizeH As Integer
+                                resizeH = ItemField(8)
                             End If
                         End If
 
@@ -173,19 +173,19 @@ Partial Public Class Form1
                         ItemKeisan(KGT)
 
 
-                        If Nutrient(11) <> "" Then
+                        If ItemField(11) <> "" Then
 
                             If Convert.ToDouble(HaigoAll) <> "0" Then
-                                KalorieDecimal = Nutrient(11)
+                                KalorieDecimal = ItemField(11)
                             Else
-                                KalorieDecimal = Nutrient(11)
+                                KalorieDecimal = ItemField(11)
                             End If
                         End If
-                        If Nutrient(17) <> "" Then
+                        If ItemField(17) <> "" Then
                             If Convert.ToDouble(HaigoAll) <> "0" Then
-                                SeniDecimal = Nutrient(17)
+                                SeniDecimal = ItemField(17)
                             Else
-                                SeniDecimal = Nutrient(17)
+                                SeniDecimal = ItemField(17)
                             End If
 
                         End If
@@ -550,7 +550,7 @@ Partial Public Class Form1
                         '標準PKG量ではないときはみんなのW設定するーはじまり
                         Dim PKGWJuryoSiyou As Decimal
                         PKGWJuryoSiyou = 0
-                        If Not (Nutrient(20) = "" Or Public_J_nashi = "yes" Or Public_PkgDel >= 1) Then
+                        If Not (ItemField(20) = "" Or Public_J_nashi = "yes" Or Public_PkgDel >= 1) Then
                             PKGWJuryoSiyou = ItemJuryo + PkgJ
                             PKGWJuryoSiyou = Math.Round(PKGWJuryoSiyou, 2, MidpointRounding.AwayFromZero)
                             PKGWJuryoSiyou = Double.Parse(PKGWJuryoSiyou)
@@ -561,7 +561,7 @@ Partial Public Class Form1
                         '標準PKG量ではないときはみんなのW設定するーおわり
 
 
-                        LB5 = LB5 & SetNum & "," & Nutrient(0) & "," & Nutrient(1) & "," & Nutrient(13) & "," & KalorieKilo & "," & TanpakuKilo & "," & FatKilo & "," & TansuiKilo & "," & SeniKilo & "," & vbCrLf
+                        CsvText = CsvText & SetNum & "," & ItemField(0) & "," & ItemField(1) & "," & ItemField(13) & "," & KalorieKilo & "," & TanpakuKilo & "," & FatKilo & "," & TansuiKilo & "," & SeniKilo & "," & vbCrLf
 
                     Next
 
@@ -570,7 +570,7 @@ Partial Public Class Form1
                     ' path untouched. False overwrites rather than appends, and "sjis" selects the
                     ' Shift-JIS encoding.
                     Using sw As New StreamWriter(sfd.FileName, False, System.Text.Encoding.GetEncoding("sjis"))
-                        sw.Write(LB5)
+                        sw.Write(CsvText)
                         sw.Close()
                     End Using
 

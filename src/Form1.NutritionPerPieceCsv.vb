@@ -30,7 +30,7 @@ Partial Public Class Form1
             If sfd.ShowDialog() = DialogResult.OK AndAlso System.IO.File.Exists(File2) Then
                 ' This is reached only when the user confirmed a path and File2 exists. If File2
                 ' is missing, the method ends with no message and writes nothing.
-                Dim Sent As String = ""
+                Dim CsvText As String = ""
                 ' File number 1 is opened here and closed by FileClose(1) in the outer Finally, so
                 ' every exit path, including the Exit Sub below, releases it. Any other code using
                 ' file number 1 must not overlap with this method.
@@ -120,11 +120,11 @@ Partial Public Class Form1
                     ' Header with nine named columns. The trailing comma adds an empty tenth
                     ' column, matching the trailing comma on every data row. Change the header and
                     ' the row builder below together.
-                    Dim Sio2 As String = "通し番号,製品ID,製品名,分類,エネルギー(kcal)(製品1個),たんぱく質(g)(製品1個),脂質(g)(製品1個),炭水化物(g)(製品1個),食塩相当量(g)(製品1個),"
-                    ' Sent accumulates the whole file in memory. Nothing is written to disk until
+                    Dim CsvHeader As String = "通し番号,製品ID,製品名,分類,エネルギー(kcal)(製品1個),たんぱく質(g)(製品1個),脂質(g)(製品1個),炭水化物(g)(製品1個),食塩相当量(g)(製品1個),"
+                    ' CsvText accumulates the whole file in memory. Nothing is written to disk until
                     ' every product has been processed, so an exception in the loop leaves no
                     ' partial CSV.
-                    Sent = Sio2 & vbCrLf
+                    CsvText = CsvHeader & vbCrLf
 
 
                     ' i1 is the 1-based serial number written in the first column. It follows the
@@ -563,11 +563,11 @@ Partial Public Class Form1
                         ' salt. Note that fat comes third here although it is the third nutrient,
                         ' after protein, not next to energy. Empty strings from the "計算不可" rule
                         ' become empty cells.
-                        Dim Sioi As String = i1 & "," & (rl(0)) & "," &
+                        Dim CsvRow As String = i1 & "," & (rl(0)) & "," &
                             (rl(1)) & "," & (rl(13)) & "," &
                             (StShowCalory22) & "," & (StShowTanpaku22) & "," & (StShowFat22) & "," & (StShowTansui22) & "," & (StShowShio22) & "," & vbCrLf
 
-                        Sent = Sent & Sioi
+                        CsvText = CsvText & CsvRow
                     Next
 
                     ' Shift-JIS is what the CSV is meant to be read as. Characters it cannot
@@ -577,7 +577,7 @@ Partial Public Class Form1
                     ' False means an existing file at the chosen path is replaced, not appended
                     ' to. The dialog has already asked before overwriting.
                     Using sw As New StreamWriter(sfd.FileName, False, csvCode)
-                        sw.Write(Sent)
+                        sw.Write(CsvText)
                     End Using
 
                     'ToolStripProgressBar1を非表示にする

@@ -163,16 +163,16 @@ Partial Public Class Form1
                     If cols(17) = "" Then cols(17) = "未入力"
                     If cols(18) = "" Then cols(18) = "未入力"
                     If cols(19) = "" Then cols(19) = "未入力"
-                    Dim ZeiHuku As String = ""
-                    Dim ZeiKomi As String = ""
+                    Dim ZeiLabel1 As String = ""
+                    Dim ZeiLabel2 As String = ""
                     ' An empty Config1 is treated as tax-exclusive. Any other value leaves both
                     ' labels empty.
                     If Config1 = "税抜き" Or Config1 = "" Then
-                        ZeiHuku = "<small> (税抜き)</small>"
-                        ZeiKomi = "<small> (税込み)</small>"
+                        ZeiLabel1 = "<small> (税抜き)</small>"
+                        ZeiLabel2 = "<small> (税込み)</small>"
                     ElseIf Config1 = "税込み" Then
-                        ZeiHuku = "<small> (税込み)</small>"
-                        ZeiKomi = "<small> (税抜き)</small>"
+                        ZeiLabel1 = "<small> (税込み)</small>"
+                        ZeiLabel2 = "<small> (税抜き)</small>"
                     End If
                     Dim BgColor As String
                     HojoLoopCount = HojoLoopCount + 1
@@ -186,7 +186,7 @@ Partial Public Class Form1
                     ' Cell order follows the header: HojoNo, then index 1 (ID), index 2 (name) and
                     ' index 0 (reading). The price cell shows index 3 / index 4 = index 5 on the
                     ' first line and index 11 / index 4 = index 5 on the second.
-                    RowsHtml = RowsHtml & "<TR bgcolor=" & BgColor & ">" & "<TD>" & HojoNo & "</TD>" & "<TD>" & cols(1) & "</TD>" & "<TD>" & cols(2) & "</TD>" & "<TD>" & cols(0) & "</TD>" & "<TD>" & kakeru & "</TD>" & "<TD>" & cols(3) & "/" & cols(4) & "=" & cols(5) & ZeiHuku & "<br>" & cols(11) & "/" & cols(4) & "=" & cols(5) & ZeiKomi & "</TD>" & "</TR>"
+                    RowsHtml = RowsHtml & "<TR bgcolor=" & BgColor & ">" & "<TD>" & HojoNo & "</TD>" & "<TD>" & cols(1) & "</TD>" & "<TD>" & cols(2) & "</TD>" & "<TD>" & cols(0) & "</TD>" & "<TD>" & kakeru & "</TD>" & "<TD>" & cols(3) & "/" & cols(4) & "=" & cols(5) & ZeiLabel1 & "<br>" & cols(11) & "/" & cols(4) & "=" & cols(5) & ZeiLabel2 & "</TD>" & "</TR>"
                 Next
 
                 FileOpen(2, File5, OpenMode.Output, OpenAccess.Default, OpenShare.Default)

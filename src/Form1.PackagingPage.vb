@@ -66,12 +66,12 @@ Partial Public Class Form1
                 Config4 = Regex.Replace(Config4, "^([^<>]*<>[^<>]*<>)$", "$1<>")
             End If
 
-            Dim SaisyuHenkou = Split(Config4, "<>")
+            Dim SeizoushaParts = Split(Config4, "<>")
 
             Form22.Show()
-            Form22.TextBox1.Text = SaisyuHenkou(0)
-            Form22.TextBox2.Text = SaisyuHenkou(1)
-            Form22.TextBox3.Text = SaisyuHenkou(2)
+            Form22.TextBox1.Text = SeizoushaParts(0)
+            Form22.TextBox2.Text = SeizoushaParts(1)
+            Form22.TextBox3.Text = SeizoushaParts(2)
 
         Catch ex As Exception
             MsgBox(ex.Message)

@@ -205,7 +205,7 @@ Partial Public Class Form1
                     ComboBox5.Items.Add(strArr2(1))
                 Next
                 Dim ItemNo2 As Integer = 0
-                Dim bunrui As Integer = 0
+                Dim ItemPos As Integer = 0
                 Dim existsflag As String = "no"
                 Dim tuushiNo As Integer = 0
                 Dim strArr3 As String = ""
@@ -237,8 +237,8 @@ Partial Public Class Form1
                     ' position in the whole sorted list, not within the chosen range.
                     tuushiNo += 1
 
-                    bunrui += 1
-                    If bunrui >= StrMushimeNo And bunrui <= EndMushimeNo Then
+                    ItemPos += 1
+                    If ItemPos >= StrMushimeNo And ItemPos <= EndMushimeNo Then
                         ' This call must come before the row is written. The StShow values and
                         ' HaigoAll printed below are read as they stand after it.
                         ItemKeisan(strArr3)
@@ -277,41 +277,41 @@ Partial Public Class Form1
                             End If
                         End If
 
-                        Dim util99 As String = ""
-                        Dim util99utiwake1 As String = ""
+                        Dim ZeiLabel1 As String = ""
+                        Dim ZeiLabel2 As String = ""
                         ' An empty setting is treated as tax-excluded. The second price line
                         ' always carries the opposite label.
                         If Config1 = "税抜き" Or Config1 = "" Then
-                            util99 = " (税抜き)"
-                            util99utiwake1 = " (税込み)"
+                            ZeiLabel1 = " (税抜き)"
+                            ZeiLabel2 = " (税込み)"
                         ElseIf Config1 = "税込み" Then
-                            util99 = " (税込み)"
-                            util99utiwake1 = " (税抜き)"
+                            ZeiLabel1 = " (税込み)"
+                            ZeiLabel2 = " (税抜き)"
                         End If
 
-                        Dim visan1 As String = ""
+                        Dim BaikaText1 As String = ""
 
                         If strbunkatu(11) = "" Then
-                            visan1 = "未入力"
+                            BaikaText1 = "未入力"
                         ElseIf CDbl(HaigoAll) <> 0 Then
-                            visan1 = strbunkatu(11) & "円" & util99 & "/1個 (重量" & StShowItemJuryo & "g)"
+                            BaikaText1 = strbunkatu(11) & "円" & ZeiLabel1 & "/1個 (重量" & StShowItemJuryo & "g)"
                         Else
-                            visan1 = strbunkatu(11) & "円" & util99 & "/1個(配合量が0か、すべて削除されていて、１個の実体がありません)"
+                            BaikaText1 = strbunkatu(11) & "円" & ZeiLabel1 & "/1個(配合量が0か、すべて削除されていて、１個の実体がありません)"
                         End If
 
-                        Dim visan2 As String = ""
+                        Dim BaikaText2 As String = ""
                         If strbunkatu(17) = "" Then
-                            visan2 = "未入力"
+                            BaikaText2 = "未入力"
                         ElseIf CDbl(HaigoAll) <> 0 Then
-                            visan2 = strbunkatu(17) & "円" & util99utiwake1 & "/1個(重量" & StShowItemJuryo & "g)"
+                            BaikaText2 = strbunkatu(17) & "円" & ZeiLabel2 & "/1個(重量" & StShowItemJuryo & "g)"
                         Else
-                            visan2 = strbunkatu(17) & "円" & util99utiwake1 & "/1個(配合量が0か、すべて削除されていて、１個の実体がありません)"
+                            BaikaText2 = strbunkatu(17) & "円" & ZeiLabel2 & "/1個(配合量が0か、すべて削除されていて、１個の実体がありません)"
                         End If
-                        Dim tb2buff1 As String = ""
+                        Dim ZeiritsuText As String = ""
                         If strbunkatu(18) <> "" Then
                             ' Field 18 is a ratio shown as a percent. For example, 0.5 shows as
                             ' (50%).
-                            tb2buff1 = "(" & CDbl(strbunkatu(18)) * 100 & "%)"
+                            ZeiritsuText = "(" & CDbl(strbunkatu(18)) * 100 & "%)"
                         End If
                         PrintLine(2, "<TABLE width=""100%"" cellpadding=""3"" cellspacing=""0"" style=""border-width : 1px 1px 1px 1px;border-style : solid solid solid solid;border-color : #800000 #800000 #800000 #800000;""><TBODY>")
                         PrintLine(2, "<TR bgcolor=""#ed7a1d""><TD><B><FONT color=#FFFFFF>" & strbunkatu(1) & "</FONT></B></TD><TD align=right><FONT color=#ffffff>通し番号：" & tuushiNo & "／製品ID：" & strbunkatu(0) & "／分類：" & strbunkatu(13) & "</FONT></TD></TR><TR><TD colspan=2>")
@@ -320,7 +320,7 @@ Partial Public Class Form1
                         PrintLine(2, "<TR><TD width=""25%"" valign=""top""><B>製品原価：</B><BR>" & StShowGenka22 & "<br>" & StShowDai2Genka22 & "</TD>")
                         PrintLine(2, "<TD width=""25%"" valign=""top""><B>包材等原価：</B><BR>" & StShowPkgP & "<br>" & StShowPkgP2 & "</TD>")
                         PrintLine(2, "<TD width=""25%"" valign=""top""><B>製品原価(包材等込み)：</B><BR>" & StShowPkgKomiGenka & "<br>" & StShowDai2PkgKomiGenka & "</TD>")
-                        PrintLine(2, "<TD width=""25%"" valign=""top""><B>製品売価" & tb2buff1 & "： </B><BR>" & visan1 & "<br>" & visan2 & "</TD></TR>")
+                        PrintLine(2, "<TD width=""25%"" valign=""top""><B>製品売価" & ZeiritsuText & "： </B><BR>" & BaikaText1 & "<br>" & BaikaText2 & "</TD></TR>")
                         PrintLine(2, "<TR><TD width=""25%"" valign=""top""><B>製品原価率：</B><BR>" & StShowGenkaRitsu & "<br>" & StShowDai2GenkaRitsu & "</TD>")
                         PrintLine(2, "<TD width=""25%"" valign=""top""><B>製品原価率(包材等込み)：</B><BR>" & StShowPkgKomiGenkaRitsu & "<br>" & StShowPkgKomiDai2GenkaRitsu & "</TD>")
                         PrintLine(2, "<TD width=""25%"" valign=""top""><B>製品熱量：</B><BR>" & StShowCalory22 & "</TD>")

@@ -117,7 +117,7 @@ Partial Public Class Form1
                 Kaisi1 = 0
                 Shuryo1 = 0
                 Loopindex = 0
-                Dim NoneAnswer As String = "no"
+                Dim existsflag As String = "no"
                 ' Text that matches none of these ranges leaves both bounds at 0. Loopindex starts
                 ' at 1, so no row is printed and the "no products in range" message follows.
                 ' "1001-" stops at 10000.
@@ -184,7 +184,7 @@ Partial Public Class Form1
                         ' The row below reads the StShow* and HaigoAll values as they stand after
                         ' this call, so the call must stay ahead of building the row.
                         Call ItemKeisan(Nyuryoku)
-                        NoneAnswer = "yes"
+                        existsflag = "yes"
                         Dim DArray9() As String
                         DArray9 = Split(Nyuryoku, ",")     'カンマごとに分割
 
@@ -221,49 +221,49 @@ Partial Public Class Form1
                         End If
                         '*****
 
-                        Dim Template1 As String
-                        Dim Template2 As String
-                        Template1 = ""
-                        Template2 = ""
+                        Dim ZeiLabel1 As String
+                        Dim ZeiLabel2 As String
+                        ZeiLabel1 = ""
+                        ZeiLabel2 = ""
 
                         ' An empty setting counts as tax-excluded. The configured basis is printed
                         ' first and the other basis second. Any other setting leaves both labels
                         ' empty.
                         If Config1 = "税抜き" Or Config1 = "" Then
-                            Template1 = " (税抜き)"
-                            Template2 = " (税込み)"
+                            ZeiLabel1 = " (税抜き)"
+                            ZeiLabel2 = " (税込み)"
                         Else
                             If Config1 = "税込み" Then
-                                Template1 = " (税込み)"
-                                Template2 = " (税抜き)"
+                                ZeiLabel1 = " (税込み)"
+                                ZeiLabel2 = " (税抜き)"
                             End If
                         End If
 
-                        Dim TemplateT As String
-                        TemplateT = ""
+                        Dim BaikaText1 As String
+                        BaikaText1 = ""
 
                         If DArray9(11) = "" Then
-                            TemplateT = "未入力"
+                            BaikaText1 = "未入力"
                         Else
                             ' A total blend amount of zero means one item has no weight, so an
                             ' explanatory note replaces the weight.
                             If Convert.ToDouble(HaigoAll) <> "0" Then
-                                TemplateT = DArray9(11) & "円" & Template1 & "1個 (重量" & StShowItemJuryo & "g)"
+                                BaikaText1 = DArray9(11) & "円" & ZeiLabel1 & "1個 (重量" & StShowItemJuryo & "g)"
                             Else
-                                TemplateT = DArray9(11) & "円" & Template1 & "/1個(配合量が0か、すべて削除されていて、１個の実体がありません)"
+                                BaikaText1 = DArray9(11) & "円" & ZeiLabel1 & "/1個(配合量が0か、すべて削除されていて、１個の実体がありません)"
                             End If
                         End If
 
-                        Dim TemplateT2 As String
-                        TemplateT2 = ""
+                        Dim BaikaText2 As String
+                        BaikaText2 = ""
 
                         If DArray9(17) = "" Then
-                            TemplateT2 = "未入力"
+                            BaikaText2 = "未入力"
                         Else
                             If Convert.ToDouble(HaigoAll) <> "0" Then
-                                TemplateT2 = DArray9(17) & "円" & Template2 & "/1個(重量" & StShowItemJuryo & "g)"
+                                BaikaText2 = DArray9(17) & "円" & ZeiLabel2 & "/1個(重量" & StShowItemJuryo & "g)"
                             Else
-                                TemplateT2 = DArray9(17) & "円" & Template2 & "/1個(配合量が0か、すべて削除されていて、１個の実体がありません)"
+                                BaikaText2 = DArray9(17) & "円" & ZeiLabel2 & "/1個(配合量が0か、すべて削除されていて、１個の実体がありません)"
                             End If
                         End If
 
@@ -271,7 +271,7 @@ Partial Public Class Form1
                         ' Each cell holds two values separated by <br>, in the same
                         ' configured-basis-first order as the price cell.
                         PrintLine(2, "<TR><TD align=center>" & CStr(i) & "</TD><TD align=center>" & DArray9(0) _
-                            & "</TD><TD align=center>" & DArray9(1) & "</TD><TD align=center>" & DArray9(13) & "</TD><TD align=center>" & TemplateT & "<br>" & TemplateT2 & "</TD><TD align=center>" _
+                            & "</TD><TD align=center>" & DArray9(1) & "</TD><TD align=center>" & DArray9(13) & "</TD><TD align=center>" & BaikaText1 & "<br>" & BaikaText2 & "</TD><TD align=center>" _
                             & StShowGenka2 & "<br>" & StShowDai2Genka2 & "</TD><TD align=center>" _
                             & StShowGenka22 & "<br>" & StShowDai2Genka22 & "</TD><TD align=center>" _
                             & StShowPkgP & "<br>" & StShowPkgP2 & "</TD><TD align=center>" _
@@ -290,7 +290,7 @@ Partial Public Class Form1
 
                 ' The HTML file has already been written in full at this point. Only the browser
                 ' navigation is skipped.
-                If NoneAnswer <> "yes" Then
+                If existsflag <> "yes" Then
                     MsgBox("指定した範囲内に製品がありません。", , "お知らせ")
                     ToolStripProgressBar1.Visible = False
                     ToolStripStatusLabel1.Text = ""

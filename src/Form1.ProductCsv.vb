@@ -168,28 +168,28 @@ Partial Public Class Form1
                         ' comma-separated fields. A shorter line throws, and the outer Catch
                         ' aborts the whole export.
                         datapole = Split(ComboBox5Kensaku, ",")
-                        Dim NewPkgWeight1 As Double = 0
-                        Dim NewPkgWeight2 As Double = 0
-                        Dim pointAry As Double = 0
+                        Dim resize1 As Double = 0
+                        Dim resize2 As Double = 0
+                        Dim resize3 As Double = 0
 
                         If datapole(7) <> "" And datapole(8) <> "" And datapole(9) <> "" Then
                             If CDbl(datapole(7)) > 400 Or CDbl(datapole(8)) > 400 Then
 
-                                NewPkgWeight1 = 400 / CDbl(datapole(7))
-                                NewPkgWeight2 = 400 / CDbl(datapole(8))
+                                resize1 = 400 / CDbl(datapole(7))
+                                resize2 = 400 / CDbl(datapole(8))
 
-                                If NewPkgWeight1 < NewPkgWeight2 Then
-                                    pointAry = NewPkgWeight1
+                                If resize1 < resize2 Then
+                                    resize3 = resize1
                                 Else
-                                    pointAry = NewPkgWeight2
+                                    resize3 = resize2
                                 End If
 
-                                Dim NewPkgWeight21 As Integer = Int(CDbl(datapole(7)) * pointAry)
-                                Dim NewPkgWeight22 As Integer = Int(CDbl(datapole(8)) * pointAry)
+                                Dim resizeW As Integer = Int(CDbl(datapole(7)) * resize3)
+                                Dim resizeH As Integer = Int(CDbl(datapole(8)) * resize3)
 
                             Else
-                                Dim NewPkgWeight21 As Integer = CInt(datapole(7))
-                                Dim NewPkgWeight22 As Integer = CInt(datapole(8))
+                                Dim resizeW As Integer = CInt(datapole(7))
+                                Dim resizeH As Integer = CInt(datapole(8))
                             End If
                         End If
 

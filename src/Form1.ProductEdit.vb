@@ -204,13 +204,13 @@ Partial Public Class Form1
                             FileOpen(22, File6, OpenMode.Input)
                             Do While Not EOF(22)
                                 IngStrBuff = LineInput(22)
-                                Dim CoopItem As String() = Split(IngStrBuff, ",")
+                                Dim JikaGenItem As String() = Split(IngStrBuff, ",")
 
-                                If CoopItem(2) <> "" Then
-                                    Form7.ListBox1.Items.Add(CoopItem(2) & "," & CoopItem(0) & "," & CoopItem(1) & "," & CoopItem(13))
+                                If JikaGenItem(2) <> "" Then
+                                    Form7.ListBox1.Items.Add(JikaGenItem(2) & "," & JikaGenItem(0) & "," & JikaGenItem(1) & "," & JikaGenItem(13))
 
                                 Else
-                                    Form7.ListBox2.Items.Add(CoopItem(2) & "," & CoopItem(0) & "," & CoopItem(1) & "," & CoopItem(13))
+                                    Form7.ListBox2.Items.Add(JikaGenItem(2) & "," & JikaGenItem(0) & "," & JikaGenItem(1) & "," & JikaGenItem(13))
 
                                 End If
 
@@ -239,13 +239,13 @@ Partial Public Class Form1
                             FileOpen(23, File12, OpenMode.Input)
                             Do While Not EOF(23)
                                 IngStrBuff = LineInput(23)
-                                Dim LeaItem As String() = Split(IngStrBuff, ",")
+                                Dim PkgItem As String() = Split(IngStrBuff, ",")
 
-                                If LeaItem(2) <> "" Then
-                                    Form7.ListBox4.Items.Add(LeaItem(2) & "," & LeaItem(0) & "," & LeaItem(1) & "," & LeaItem(7))
+                                If PkgItem(2) <> "" Then
+                                    Form7.ListBox4.Items.Add(PkgItem(2) & "," & PkgItem(0) & "," & PkgItem(1) & "," & PkgItem(7))
 
                                 Else
-                                    Form7.ListBox5.Items.Add(LeaItem(2) & "," & LeaItem(0) & "," & LeaItem(1) & "," & LeaItem(7))
+                                    Form7.ListBox5.Items.Add(PkgItem(2) & "," & PkgItem(0) & "," & PkgItem(1) & "," & PkgItem(7))
 
                                 End If
 

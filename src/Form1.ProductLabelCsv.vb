@@ -106,18 +106,18 @@ Partial Public Class Form1
                         'item kijun find
 
                         Dim jfields() As String = Split(Fields15(19), "<>")
-                        Dim Totalshizai As String = ""
+                        Dim Seizousha As String = ""
 
-                        Dim shizaiarray() As String = Split(Config4, "<>")
-                        Dim GenryoTotal As String = ""
-                        Dim TenkabutsuTotal As String = ""
+                        Dim SeizoushaParts() As String = Split(Config4, "<>")
+                        Dim Naiyoryo As String = ""
+                        Dim ShohiKigen As String = ""
                         ' With no manufacturer in jfields(4), the first three "<>" parts of
                         ' Config4 are used, joined by "<br>" and later turned into full-width
                         ' spaces. Config4 must then have at least three parts.
                         If jfields(4) = "" Then
-                            Totalshizai = shizaiarray(0) & "<br>" & shizaiarray(1) & "<br>" & shizaiarray(2)
+                            Seizousha = SeizoushaParts(0) & "<br>" & SeizoushaParts(1) & "<br>" & SeizoushaParts(2)
                         Else
-                            Totalshizai = jfields(4)
+                            Seizousha = jfields(4)
                         End If
                         Dim GenryoA As Decimal = 0
                         Dim GenryoB As Decimal = 0
@@ -284,24 +284,24 @@ Partial Public Class Form1
                         ' "40.74g". An empty Fields15(16) counts as 100; a non-numeric one throws,
                         ' and the outer Catch ends the whole export.
                         If jfields(5) <> "" Then
-                            GenryoTotal = jfields(5)
+                            Naiyoryo = jfields(5)
                         ElseIf Fields15(6) <> "" Then
-                            Dim dTensaryo As Decimal = 0
+                            Dim dNaiyoryo As Decimal = 0
                             If Fields15(16) = "" Then Fields15(16) = "100"
-                            dTensaryo = CDec(Fields15(6) * (Fields15(16) / 100))
-                            dTensaryo = Math.Round(dTensaryo, 2, System.MidpointRounding.AwayFromZero)
+                            dNaiyoryo = CDec(Fields15(6) * (Fields15(16) / 100))
+                            dNaiyoryo = Math.Round(dNaiyoryo, 2, System.MidpointRounding.AwayFromZero)
 
                             ' Going through Double drops trailing zeros from the text, so 200.00
                             ' prints as "200g". The digits are formatted in the current culture.
-                            Dim Genryo_str As String = System.Convert.ToDouble(dTensaryo) & "g"
-                            GenryoTotal = Genryo_str
+                            Dim Naiyoryo_str As String = System.Convert.ToDouble(dNaiyoryo) & "g"
+                            Naiyoryo = Naiyoryo_str
                         Else
-                            GenryoTotal = ""
+                            Naiyoryo = ""
                         End If
                         If jfields(6) <> "" Then
-                            TenkabutsuTotal = jfields(6)
+                            ShohiKigen = jfields(6)
                         Else
-                            TenkabutsuTotal = ""
+                            ShohiKigen = ""
                         End If
                         ' Replace "<br>" with a full-width space before stripping other tags. In
                         ' the other order the generic pattern would delete "<br>" and run the
@@ -315,20 +315,20 @@ Partial Public Class Form1
                         jfields(1) = Regex.Replace(jfields(1), "<.*?>", "")
                         jfields(2) = Regex.Replace(jfields(2), "<br>", "　")
                         jfields(2) = Regex.Replace(jfields(2), "<.*?>", "")
-                        GenryoTotal = Regex.Replace(GenryoTotal, "<br>", "　")
-                        GenryoTotal = Regex.Replace(GenryoTotal, "<.*?>", "")
-                        TenkabutsuTotal = Regex.Replace(TenkabutsuTotal, "<br>", "　")
-                        TenkabutsuTotal = Regex.Replace(TenkabutsuTotal, "<.*?>", "")
+                        Naiyoryo = Regex.Replace(Naiyoryo, "<br>", "　")
+                        Naiyoryo = Regex.Replace(Naiyoryo, "<.*?>", "")
+                        ShohiKigen = Regex.Replace(ShohiKigen, "<br>", "　")
+                        ShohiKigen = Regex.Replace(ShohiKigen, "<.*?>", "")
                         jfields(3) = Regex.Replace(jfields(3), "<br>", "　")
                         jfields(3) = Regex.Replace(jfields(3), "<.*?>", "")
-                        Totalshizai = Regex.Replace(Totalshizai, "<br>", "　")
-                        Totalshizai = Regex.Replace(Totalshizai, "<.*?>", "")
-                        ' Columns follow the header: 内容量 is GenryoTotal, 消費期限 is TenkabutsuTotal
-                        ' (jfields(6)), 保存方法 is jfields(3) and 製造者 is Totalshizai. Values are not
-                        ' quoted. Every value except Totalshizai comes from a comma split, so it
+                        Seizousha = Regex.Replace(Seizousha, "<br>", "　")
+                        Seizousha = Regex.Replace(Seizousha, "<.*?>", "")
+                        ' Columns follow the header: 内容量 is Naiyoryo, 消費期限 is ShohiKigen
+                        ' (jfields(6)), 保存方法 is jfields(3) and 製造者 is Seizousha. Values are not
+                        ' quoted. Every value except Seizousha comes from a comma split, so it
                         ' cannot contain a comma. A comma inside Config4 would shift the columns.
                         ' Each row ends with a comma to match the header.
-                        csv = csv & j & "," & Fields15(0) & "," & Fields15(1) & "," & Fields15(13) & "," & jfields(0) & "," & jfields(1) & "," & jfields(2) & "," & GenryoTotal & "," & TenkabutsuTotal & "," & jfields(3) & "," & Totalshizai & "," & vbCrLf
+                        csv = csv & j & "," & Fields15(0) & "," & Fields15(1) & "," & Fields15(13) & "," & jfields(0) & "," & jfields(1) & "," & jfields(2) & "," & Naiyoryo & "," & ShohiKigen & "," & jfields(3) & "," & Seizousha & "," & vbCrLf
                     Next str
                     ' Shift-JIS output. Characters it cannot encode are written as replacement
                     ' characters.

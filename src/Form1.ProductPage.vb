@@ -66,11 +66,11 @@ Partial Public Class Form1
                         If itemArray(0) = listboxArray(0) Then
 
                             'イメージの表示サイズ
-                            Dim kankaku_W As Double = 0
-                            Dim kankaku_H As Double = 0
-                            Dim kankaku As Double = 0
-                            Dim kankaku_w2 As Integer = 0
-                            Dim kankaku_H2 As Integer = 0
+                            Dim resize1 As Double = 0
+                            Dim resize2 As Double = 0
+                            Dim resize3 As Double = 0
+                            Dim resizeW As Integer = 0
+                            Dim resizeH As Integer = 0
 
                             ' Fields 7 and 8 are the image width and height, and field 9 is the
                             ' image file suffix. If any of the three is empty, both sizes stay 0.
@@ -81,18 +81,18 @@ Partial Public Class Form1
                                 ' Int drops the .5. Images within 290 on both sides keep their
                                 ' stored size.
                                 If itemArray(7) > 290 Or itemArray(8) > 290 Then
-                                    kankaku_W = 290 / itemArray(7)
-                                    kankaku_H = 290 / itemArray(8)
-                                    If kankaku_W < kankaku_H Then
-                                        kankaku = kankaku_W
+                                    resize1 = 290 / itemArray(7)
+                                    resize2 = 290 / itemArray(8)
+                                    If resize1 < resize2 Then
+                                        resize3 = resize1
                                     Else
-                                        kankaku = kankaku_H
+                                        resize3 = resize2
                                     End If
-                                    kankaku_w2 = Int(itemArray(7) * kankaku)
-                                    kankaku_H2 = Int(itemArray(8) * kankaku)
+                                    resizeW = Int(itemArray(7) * resize3)
+                                    resizeH = Int(itemArray(8) * resize3)
                                 Else
-                                    kankaku_w2 = itemArray(7)
-                                    kankaku_H2 = itemArray(8)
+                                    resizeW = itemArray(7)
+                                    resizeH = itemArray(8)
                                 End If
                             End If
                             ' The code below reads HaigoAll, FillHaigoAll, StShowItemJuryo and the
@@ -172,7 +172,7 @@ Partial Public Class Form1
                                 ' The image file is <Dir>\ItemsImage\ followed by the product ID
                                 ' and then field 9. Field 9 must therefore hold everything after
                                 ' the ID in the file name.
-                                picture_str = "<IMG src=" & ControlChars.Quote & "file://" & Dir & "\ItemsImage\" & itemArray(0) & itemArray(9) & ControlChars.Quote & " width=" & kankaku_w2 & " height=" & kankaku_H2 & " border=0>"
+                                picture_str = "<IMG src=" & ControlChars.Quote & "file://" & Dir & "\ItemsImage\" & itemArray(0) & itemArray(9) & ControlChars.Quote & " width=" & resizeW & " height=" & resizeH & " border=0>"
                             Else
                                 picture_str = "写真なし"
                             End If
@@ -290,8 +290,8 @@ Partial Public Class Form1
                                 Dim Nyuryoku2 As String = ""
                                 Dim total1 As Decimal = 0.0
                                 Dim total2 As Decimal = 0.0
-                                Dim juryo1 As String = ""
-                                Dim juryo2 As String = ""
+                                Dim genka1 As String = ""
+                                Dim genka2 As String = ""
                                 Dim juryo3 As Decimal = 0.0
                                 Dim juryo4 As String = 0
                                 Dim count1 As Integer = 0
@@ -329,18 +329,18 @@ Partial Public Class Form1
                                             ' 10.00 would print with trailing zeros. Passing the
                                             ' value through Double drops them, and the cell shows
                                             ' 10.
-                                            juryo1 = Convert.ToDouble(total1)
+                                            genka1 = Convert.ToDouble(total1)
                                             ' When the quantity is missing, the unit price is
                                             ' still shown. Only the row's per-piece cost becomes
                                             ' '-', and count1 makes the column total '-'.
                                             Nyuryoku1 = Convert.ToDouble(System.Math.Round(CDec(haigoSplit(3)), 2, MidpointRounding.AwayFromZero))
                                         Else
-                                            juryo1 = "-"
+                                            genka1 = "-"
                                             Nyuryoku1 = Convert.ToDouble(System.Math.Round(CDec(haigoSplit(3)), 2, MidpointRounding.AwayFromZero))
                                             count1 = count1 + 1
                                         End If
                                     Else
-                                        juryo1 = "-"
+                                        genka1 = "-"
                                         Nyuryoku1 = "-"
                                         count1 = count1 + 1
                                     End If
@@ -350,15 +350,15 @@ Partial Public Class Form1
                                             total2 = haigoSplit(4) * haigoSplit(14)
                                             total4 = total4 + total2
                                             total2 = System.Math.Round(total2, 2, MidpointRounding.AwayFromZero)
-                                            juryo2 = Convert.ToDouble(total2)
+                                            genka2 = Convert.ToDouble(total2)
                                             Nyuryoku2 = Convert.ToDouble(System.Math.Round(CDec(haigoSplit(4)), 2, MidpointRounding.AwayFromZero))
                                         Else
-                                            juryo2 = "-"
+                                            genka2 = "-"
                                             Nyuryoku2 = Convert.ToDouble(System.Math.Round(CDec(haigoSplit(4)), 2, MidpointRounding.AwayFromZero))
                                             count2 = count2 + 1
                                         End If
                                     Else
-                                        juryo2 = "-"
+                                        genka2 = "-"
                                         Nyuryoku2 = "-"
                                         count2 = count2 + 1
                                     End If
@@ -383,8 +383,8 @@ Partial Public Class Form1
                                         Nyuryoku1 & "</td><td>" &
                                         Nyuryoku2 & "</td><td>" &
                                         juryo4 & "</td><td>" &
-                                        juryo1 & "</td><td>" &
-                                        juryo2 & "</td><td>" &
+                                        genka1 & "</td><td>" &
+                                        genka2 & "</td><td>" &
                                         haigoSplit(15) & "</td></tr>"
 
                                     Else
@@ -392,8 +392,8 @@ Partial Public Class Form1
                                         Nyuryoku1 & "</td><td>" &
                                         Nyuryoku2 & "</td><td>" &
                                         juryo4 & "</td><td>" &
-                                        juryo1 & "</td><td>" &
-                                        juryo2 & "</td><td>" &
+                                        genka1 & "</td><td>" &
+                                        genka2 & "</td><td>" &
                                         haigoSplit(15) & "</td></tr>"
                                     End If
                                 Next
@@ -412,13 +412,13 @@ Partial Public Class Form1
                                             total1 = haigoSplit(3) * haigoSplit(14)
                                             total3 = total3 + total1
                                             total1 = System.Math.Round(total1, 2, MidpointRounding.AwayFromZero)
-                                            juryo1 = Convert.ToDouble(total1)
+                                            genka1 = Convert.ToDouble(total1)
                                         Else
-                                            juryo1 = "-"
+                                            genka1 = "-"
                                             count1 = count1 + 1
                                         End If
                                     Else
-                                        juryo1 = "-"
+                                        genka1 = "-"
                                         Nyuryoku1 = "-"
                                         count1 = count1 + 1
                                     End If
@@ -430,13 +430,13 @@ Partial Public Class Form1
                                             total2 = haigoSplit(4) * haigoSplit(14)
                                             total4 = total4 + total2
                                             total2 = System.Math.Round(total2, 2, MidpointRounding.AwayFromZero)
-                                            juryo2 = Convert.ToDouble(total2)
+                                            genka2 = Convert.ToDouble(total2)
                                         Else
-                                            juryo2 = "-"
+                                            genka2 = "-"
                                             count2 = count2 + 1
                                         End If
                                     Else
-                                        juryo2 = "-"
+                                        genka2 = "-"
                                         Nyuryoku2 = "-"
                                         count2 = count2 + 1
                                     End If
@@ -456,16 +456,16 @@ Partial Public Class Form1
                                         Nyuryoku1 & "</td><td>" &
                                         Nyuryoku2 & "</td><td>" &
                                         juryo4 & "</td><td>" &
-                                        juryo1 & "</td><td>" &
-                                        juryo2 & "</td><td>" &
+                                        genka1 & "</td><td>" &
+                                        genka2 & "</td><td>" &
                                         haigoSplit(15) & "</td></tr>"
                                     Else
                                         KoumokuA = KoumokuA & "<tr bgcolor=pink>" & "<td>" & haigoSplit(2) & "</td><td>" &
                                         Nyuryoku1 & "</td><td>" &
                                         Nyuryoku2 & "</td><td>" &
                                         juryo4 & "</td><td>" &
-                                        juryo1 & "</td><td>" &
-                                        juryo2 & "</td><td>" &
+                                        genka1 & "</td><td>" &
+                                        genka2 & "</td><td>" &
                                         haigoSplit(15) & "</td></tr>"
                                     End If
                                 Next

@@ -78,20 +78,20 @@ Partial Public Class Form1
                 End While
 
                 ComboBox7.Items.Clear()
-                Dim Flag2 As Integer = 0
+                Dim RowCount As Integer = 0
                 Dim strcombo As String = ""
 
                 ' ComboBox1 is copied before ComboBox6, so rows with a non-empty field 6 are
-                ' always exported ahead of rows without one. Flag2 ends as the total row count.
+                ' always exported ahead of rows without one. RowCount ends as the total row count.
                 For Each strcombo In ComboBox1.Items
                     ComboBox7.Items.Add(strcombo)
-                    Flag2 = Flag2 + 1
+                    RowCount = RowCount + 1
 
                 Next
 
                 For Each strcombo In ComboBox6.Items
                     ComboBox7.Items.Add(strcombo)
-                    Flag2 = Flag2 + 1
+                    RowCount = RowCount + 1
                 Next
 
                 ToolStripStatusLabel1.Visible = True
@@ -102,11 +102,11 @@ Partial Public Class Form1
 
                 ToolStripProgressBar1.Visible = True
 
-                ' Flag2 is at least 1 here, because a non-empty file adds at least one entry, so
+                ' RowCount is at least 1 here, because a non-empty file adds at least one entry, so
                 ' the range is valid.
                 ToolStripProgressBar1.Minimum = 1  'プログレスバーの最小値を設定
 
-                ToolStripProgressBar1.Maximum = Flag2 'プログレスバーの最大値を設定
+                ToolStripProgressBar1.Maximum = RowCount 'プログレスバーの最大値を設定
 
                 ToolStripProgressBar1.Value = 1 'プログレスバーの値を初期化
 
@@ -129,7 +129,7 @@ Partial Public Class Form1
                 End If
 
                 Dim Flag3 As Integer = 0
-                Dim Flag4 As Integer = 0
+                Dim SerialNo As Integer = 0
 
                 ' There are 32 header columns. The data row built below must produce the same
                 ' count in the same order.
@@ -140,7 +140,7 @@ Partial Public Class Form1
 
 
                     Flag3 = Flag3 + 1
-                    Flag4 = Flag4 + 1
+                    SerialNo = SerialNo + 1
 
                     output = Split(strcombo2, ",")
 
@@ -379,10 +379,10 @@ Partial Public Class Form1
                     End If
 
                     ' Columns follow the header order, and indices refer to the reordered entry.
-                    ' Flag4 supplies the serial number, starting at 1. The trailing comma matches
+                    ' SerialNo supplies the serial number, starting at 1. The trailing comma matches
                     ' the one at the end of the header, so every row has the same column count as
                     ' the header.
-                    outStr = outStr & Flag4 & "," & output(1) & "," & output(2) & "," & output(13) & "," & output(24) & "," & Tax & "," & output(3) & "," & output(4) & "," & output(25) & "," & output(4) & "," & output(27) & "," & output(4) & "," & output(28) & "," & output(4) & "," & output(5) & "," & output(6) & "," & output(7) & "," & output(8) & "," & output(9) & "," & output(10) & "," & output(11) & "," & output(12) & "," & output(14) & "," & output(15) & "," & output(16) & "," & output(17) & "," & output(18) & "," & output(19) & "," & output(20) &
+                    outStr = outStr & SerialNo & "," & output(1) & "," & output(2) & "," & output(13) & "," & output(24) & "," & Tax & "," & output(3) & "," & output(4) & "," & output(25) & "," & output(4) & "," & output(27) & "," & output(4) & "," & output(28) & "," & output(4) & "," & output(5) & "," & output(6) & "," & output(7) & "," & output(8) & "," & output(9) & "," & output(10) & "," & output(11) & "," & output(12) & "," & output(14) & "," & output(15) & "," & output(16) & "," & output(17) & "," & output(18) & "," & output(19) & "," & output(20) &
                         "," & output(21) & "," & output(22) & "," & output(23) & "," & vbNewLine
 
                     ToolStripProgressBar1.PerformStep()

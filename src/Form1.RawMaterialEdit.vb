@@ -18,86 +18,86 @@ Partial Public Class Form1
                     Form5.ComboBox1.Items.Add(str15)
                 Next str15
 
-                Dim Array() As String
+                Dim GenRec() As String
                 If My.Computer.FileSystem.FileExists(File) Then
 
                     Try
                         FileOpen(1, File, OpenMode.Input)
                         Do While Not EOF(1)
-                            Dim Mix() As String
+                            Dim SelectedParts() As String
                             StrBuff = LineInput(1)
                             ' A matching line needs at least 31 comma fields, because index 30 is
                             ' read. A shorter one throws, and the Catch below shows the message.
-                            Array = Split(StrBuff, ",")
-                            Mix = Split(CStr(ListBox2.SelectedItem), ",")
+                            GenRec = Split(StrBuff, ",")
+                            SelectedParts = Split(CStr(ListBox2.SelectedItem), ",")
                             ' This check runs inside the loop, so it happens only if the file has
                             ' at least one line. A selection whose first field contains "J" is
                             ' turned away before any record is matched.
-                            If Mix(0).Contains("J") Then
+                            If SelectedParts(0).Contains("J") Then
                                 MsgBox("自家製原材料は「自家製原材料の修正・削除」から修正または削除してください。", MsgBoxStyle.Information, "お知らせ")
                                 Exit Sub
                             End If
                             ' The loop does not stop at a match. If an id appears on several
                             ' lines, the last one fills the form.
-                            If Array(0) = Mix(0) Then
+                            If GenRec(0) = SelectedParts(0) Then
 
 
                                 Form5.Show()
                                 Form5.Activate()
                                 ' Line breaks are stored as "<br>" because each record must stay
                                 ' on one comma-split line.
-                                Array(10) = Replace(Array(10), "<br>", vbCrLf)
-                                Form5.TextBox1.Text = Array(1)
-                                Form5.TextBox2.Text = Array(2)
-                                Form5.TextBox3.Text = Array(3)
-                                Form5.TextBox4.Text = Array(4)
-                                Form5.TextBox5.Text = Array(5)
-                                Form5.TextBox12.Text = Array(11)
-                                Form5.TextBox13.Text = Array(12)
-                                Form5.TextBox14.Text = Array(13)
-                                Form5.TextBox15.Text = Array(14)
-                                Form5.TextBox16.Text = Array(15)
-                                Form5.TextBox17.Text = Array(16)
-                                Form5.TextBox6.Text = Array(6)
-                                Form5.TextBox7.Text = Array(10)
-                                Form5.TextBox20.Text = Array(0)
-                                Form5.ComboBox1.Text = Array(17)
-                                Form5.TextBox21.Text = Array(18)
-                                Form5.TextBox22.Text = Array(19)
-                                Form5.TextBox18.Text = Array(20)
-                                Form5.TextBox19.Text = Array(21)
+                                GenRec(10) = Replace(GenRec(10), "<br>", vbCrLf)
+                                Form5.TextBox1.Text = GenRec(1)
+                                Form5.TextBox2.Text = GenRec(2)
+                                Form5.TextBox3.Text = GenRec(3)
+                                Form5.TextBox4.Text = GenRec(4)
+                                Form5.TextBox5.Text = GenRec(5)
+                                Form5.TextBox12.Text = GenRec(11)
+                                Form5.TextBox13.Text = GenRec(12)
+                                Form5.TextBox14.Text = GenRec(13)
+                                Form5.TextBox15.Text = GenRec(14)
+                                Form5.TextBox16.Text = GenRec(15)
+                                Form5.TextBox17.Text = GenRec(16)
+                                Form5.TextBox6.Text = GenRec(6)
+                                Form5.TextBox7.Text = GenRec(10)
+                                Form5.TextBox20.Text = GenRec(0)
+                                Form5.ComboBox1.Text = GenRec(17)
+                                Form5.TextBox21.Text = GenRec(18)
+                                Form5.TextBox22.Text = GenRec(19)
+                                Form5.TextBox18.Text = GenRec(20)
+                                Form5.TextBox19.Text = GenRec(21)
 
-                                Form5.TextBox27.Text = Array(22)
-                                Form5.TextBox28.Text = Array(23)
-                                Form5.TextBox25.Text = Array(24)
-                                Form5.TextBox26.Text = Array(25)
-                                Form5.TextBox23.Text = Array(26)
-                                Form5.TextBox24.Text = Array(27)
-                                Form5.TextBox29.Text = Array(28)
-                                Form5.TextBox30.Text = Array(7)
-                                Form5.TextBox31.Text = Array(8)
-                                Form5.TextBox32.Text = Array(9)
+                                Form5.TextBox27.Text = GenRec(22)
+                                Form5.TextBox28.Text = GenRec(23)
+                                Form5.TextBox25.Text = GenRec(24)
+                                Form5.TextBox26.Text = GenRec(25)
+                                Form5.TextBox23.Text = GenRec(26)
+                                Form5.TextBox24.Text = GenRec(27)
+                                Form5.TextBox29.Text = GenRec(28)
+                                Form5.TextBox30.Text = GenRec(7)
+                                Form5.TextBox31.Text = GenRec(8)
+                                Form5.TextBox32.Text = GenRec(9)
 
                                 ' For example, id A12 and field 9 ".jpg" give
                                 ' Dir\IngImage\A12.jpg.
-                                If Array(9) <> "" Then Form5.TextBox33.Text = Dir & "\IngImage\" & Array(0) & Array(9)
+                                If GenRec(9) <> "" Then Form5.TextBox33.Text = Dir & "\IngImage\" & GenRec(0) & GenRec(9)
 
                                 ' An empty field 28 defaults to 100.
                                 If Form5.TextBox29.Text = "" Then Form5.TextBox29.Text = "100"
 
                                 ' Field 30 "0.1" shows 10%, while "0.08" or empty shows 8%. Any
                                 ' other value leaves ComboBox2 unchanged.
-                                If Array(30) = "0.1" Then
+                                If GenRec(30) = "0.1" Then
                                     Form5.ComboBox2.Text = "10%"
-                                ElseIf Array(30) = "0.08" Or Array(30) = "" Then
+                                ElseIf GenRec(30) = "0.08" Or GenRec(30) = "" Then
                                     Form5.ComboBox2.Text = "8%"
                                 End If
 
                                 Form5.Label50.Text = "(" & Config1 & ")"
 
-                                If Array(9) <> "" And My.Computer.FileSystem.FileExists(Dir & "\IngImage\" & Array(0) & Array(9)) Then
+                                If GenRec(9) <> "" And My.Computer.FileSystem.FileExists(Dir & "\IngImage\" & GenRec(0) & GenRec(9)) Then
                                     Dim fsBmp As System.IO.FileStream = _
-          New System.IO.FileStream(Dir & "\IngImage\" & Array(0) & Array(9), IO.FileMode.Open, IO.FileAccess.Read)
+          New System.IO.FileStream(Dir & "\IngImage\" & GenRec(0) & GenRec(9), IO.FileMode.Open, IO.FileAccess.Read)
                                     Try
                                         Using loaded As System.Drawing.Image = System.Drawing.Image.FromStream(fsBmp)
                                             Form5.PictureBox1.Image = New System.Drawing.Bitmap(loaded)

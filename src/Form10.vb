@@ -63,11 +63,11 @@ Public Class Form10
             Exit Sub
         End If
 
-        Dim Form7EnabledIndex As Integer = Form7.ComboBox1.Items.Count
-        Dim EnabledItemIndex As Integer = 0
+        Dim ItemCount As Integer = Form7.ComboBox1.Items.Count
+        Dim ItemPosition As Integer = 0
         ' アイテムをすべて調べる
         For Each KariryoName In Form7.ComboBox1.Items
-            EnabledItemIndex = EnabledItemIndex + 1
+            ItemPosition = ItemPosition + 1
             Kensaku = ""
             If KensakuAtari(KariryoName, TextBox1.Text) Then
                 Kensaku = "yes"
@@ -79,7 +79,7 @@ Public Class Form10
                 If msgret = MsgBoxResult.Yes Then
                     Exit For
                 ElseIf msgret = MsgBoxResult.No Then
-                    If Form7EnabledIndex <> EnabledItemIndex Then
+                    If ItemCount <> ItemPosition Then
                         Continue For
                     End If
                     MsgBox("見つかりませんでした。", MsgBoxStyle.Information, "お知らせ")

@@ -809,8 +809,8 @@ Partial Public Class Form13
                     FileOpen(3, File6, OpenMode.Input)
                     Do Until EOF(3) = True
                         PreStrBuff = LineInput(3)
-                        Dim ZairyoSeihin As String() = Split(PreStrBuff, ",")
-                        If ZairyoSeihin(0) = TextBox21.Text Then
+                        Dim RecordFields As String() = Split(PreStrBuff, ",")
+                        If RecordFields(0) = TextBox21.Text Then
                             Attayo = "a"
                         End If
                     Loop
@@ -1000,10 +1000,10 @@ Partial Public Class Form13
                 End Try
 
                 Dim Rewrite As String = "no"
-                Dim seihinID As String = ""
+                Dim OldID As String = ""
 
                 Dim seihin2 As String = ""
-                Dim zairyoSS As String = ""
+                Dim OldName As String = ""
 
                 Try
                     Dim str As String = ""
@@ -1025,9 +1025,9 @@ Partial Public Class Form13
                             Exit For
                         End If
 
-                        Dim Seihin As String() = Split(str1, ",")
+                        Dim RecordFields As String() = Split(str1, ",")
 
-                        If Seihin(0) = TextBox21.Text Then
+                        If RecordFields(0) = TextBox21.Text Then
 
                             If Not Haigo = "" Then
                                 If TextBox20.Text = "" Then
@@ -1055,9 +1055,9 @@ Partial Public Class Form13
 
                             Else
 
-                                ImgW = Seihin(7)
-                                ImgH = Seihin(8)
-                                ImgExt = Seihin(9)
+                                ImgW = RecordFields(7)
+                                ImgH = RecordFields(8)
+                                ImgExt = RecordFields(9)
 
                             End If
 
@@ -1065,8 +1065,8 @@ Partial Public Class Form13
                             ' is moved to the Recycle Bin and fields 7–9 are blanked. If that file
                             ' is already gone, the old field values are kept.
                             If PictureBox1.Image Is Nothing Then
-                                If My.Computer.FileSystem.FileExists(Dir + "\IngImage\" + Seihin(0) + Seihin(9)) Then
-                                    My.Computer.FileSystem.DeleteFile(Dir + "\IngImage\" + Seihin(0) + Seihin(9), Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.SendToRecycleBin, Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing)
+                                If My.Computer.FileSystem.FileExists(Dir + "\IngImage\" + RecordFields(0) + RecordFields(9)) Then
+                                    My.Computer.FileSystem.DeleteFile(Dir + "\IngImage\" + RecordFields(0) + RecordFields(9), Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.SendToRecycleBin, Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing)
                                     ImgW = ""
                                     ImgH = ""
                                     ImgExt = ""
@@ -1080,10 +1080,10 @@ Partial Public Class Form13
                             ' is rewritten, so a later failure leaves the picture changed while
                             ' the record is not.
                             If Not TextBox25.Text = "" Then
-                                If My.Computer.FileSystem.FileExists(Dir + "\IngImage\" + Seihin(0) + TextBox24.Text) Then
-                                    My.Computer.FileSystem.DeleteFile(Dir + "\IngImage\" + Seihin(0) + TextBox24.Text, Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.SendToRecycleBin, Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing)
+                                If My.Computer.FileSystem.FileExists(Dir + "\IngImage\" + RecordFields(0) + TextBox24.Text) Then
+                                    My.Computer.FileSystem.DeleteFile(Dir + "\IngImage\" + RecordFields(0) + TextBox24.Text, Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.SendToRecycleBin, Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing)
                                 End If
-                                My.Computer.FileSystem.CopyFile(TextBox25.Text, Dir + "\IngImage\" + Seihin(0) + TextBox24.Text)
+                                My.Computer.FileSystem.CopyFile(TextBox25.Text, Dir + "\IngImage\" + RecordFields(0) + TextBox24.Text)
                             End If
 
                             ' The edited record is rebuilt field by field and must keep the same
@@ -1094,14 +1094,14 @@ Partial Public Class Form13
                             ' with a constant "1000". Then come 33 yield, 34 StShowDai2Genka1,
                             ' 35–42 empty, and 43 the fixed trailing marker. Adding or moving a
                             ' column means changing both branches.
-                            NewFileText += Seihin(0) + "," + TextBox1.Text + "," + TextBox2.Text + "," + TextBox3.Text + "," + TextBox4.Text + "," + Haigo + "," + TextBox56.Text + "," + ImgW + "," + ImgH + "," + ImgExt + "," + StShowGenka1 + "," + "1000" + "," + PERORG + "," + ComboBox29.Text + "," + TextBox55.Text + "," + StShowCalory1 + "," + "1000" + "," + StShowFat1 + "," + "1000" + "," + StShowSeni1 + "," + "1000" + "," + StShowShio1 + "," + "1000" + "," + StShowTanpaku1 + "," + "1000" + "," + StShowTansui1 + "," + "1000" + "," + StShowYobi11 + "," + "1000" + "," + StShowYobi21 + "," + "1000" + "," + StShowYobi31 + "," + "1000" + "," + TextBox20.Text + "," + StShowDai2Genka1 + "," + "," + "," + "," + "," + "," + "," + "," + ",削除厳禁" + vbCrLf
+                            NewFileText += RecordFields(0) + "," + TextBox1.Text + "," + TextBox2.Text + "," + TextBox3.Text + "," + TextBox4.Text + "," + Haigo + "," + TextBox56.Text + "," + ImgW + "," + ImgH + "," + ImgExt + "," + StShowGenka1 + "," + "1000" + "," + PERORG + "," + ComboBox29.Text + "," + TextBox55.Text + "," + StShowCalory1 + "," + "1000" + "," + StShowFat1 + "," + "1000" + "," + StShowSeni1 + "," + "1000" + "," + StShowShio1 + "," + "1000" + "," + StShowTanpaku1 + "," + "1000" + "," + StShowTansui1 + "," + "1000" + "," + StShowYobi11 + "," + "1000" + "," + StShowYobi21 + "," + "1000" + "," + StShowYobi31 + "," + "1000" + "," + TextBox20.Text + "," + StShowDai2Genka1 + "," + "," + "," + "," + "," + "," + "," + "," + ",削除厳禁" + vbCrLf
 
-                            seihinID = Seihin(0)
-                            zairyoSS = Seihin(1)
+                            OldID = RecordFields(0)
+                            OldName = RecordFields(1)
 
                             ' A changed name triggers the rename pass after File6 is saved;
-                            ' seihinID and zairyoSS keep the old ID and name pair to search for.
-                            If zairyoSS <> TextBox1.Text Then
+                            ' OldID and OldName keep the old ID and name pair to search for.
+                            If OldName <> TextBox1.Text Then
                                 Rewrite = "yes"
                             End If
 
@@ -1110,7 +1110,7 @@ Partial Public Class Form13
                             ' marker again, so any field past 42 is dropped. A line with fewer
                             ' than 43 fields throws; the Catch below then reports it and File6 is
                             ' not rewritten.
-                            NewFileText += Seihin(0) + "," + Seihin(1) + "," + Seihin(2) + "," + Seihin(3) + "," + Seihin(4) + "," + Seihin(5) + "," + Seihin(6) + "," + Seihin(7) + "," + Seihin(8) + "," + Seihin(9) + "," + Seihin(10) + "," + Seihin(11) + "," + Seihin(12) + "," + Seihin(13) + "," + Seihin(14) + "," + Seihin(15) + "," + Seihin(16) + "," + Seihin(17) + "," + Seihin(18) + "," + Seihin(19) + "," + Seihin(20) + "," + Seihin(21) + "," + Seihin(22) + "," + Seihin(23) + "," + Seihin(24) + "," + Seihin(25) + "," + Seihin(26) + "," + Seihin(27) + "," + Seihin(28) + "," + Seihin(29) + "," + Seihin(30) + "," + Seihin(31) + "," + Seihin(32) + "," + Seihin(33) + "," + Seihin(34) + "," + Seihin(35) + "," + Seihin(36) + "," + Seihin(37) + "," + Seihin(38) + "," + Seihin(39) + "," + Seihin(40) + "," + Seihin(41) + "," + Seihin(42) + ",削除厳禁" + vbCrLf
+                            NewFileText += RecordFields(0) + "," + RecordFields(1) + "," + RecordFields(2) + "," + RecordFields(3) + "," + RecordFields(4) + "," + RecordFields(5) + "," + RecordFields(6) + "," + RecordFields(7) + "," + RecordFields(8) + "," + RecordFields(9) + "," + RecordFields(10) + "," + RecordFields(11) + "," + RecordFields(12) + "," + RecordFields(13) + "," + RecordFields(14) + "," + RecordFields(15) + "," + RecordFields(16) + "," + RecordFields(17) + "," + RecordFields(18) + "," + RecordFields(19) + "," + RecordFields(20) + "," + RecordFields(21) + "," + RecordFields(22) + "," + RecordFields(23) + "," + RecordFields(24) + "," + RecordFields(25) + "," + RecordFields(26) + "," + RecordFields(27) + "," + RecordFields(28) + "," + RecordFields(29) + "," + RecordFields(30) + "," + RecordFields(31) + "," + RecordFields(32) + "," + RecordFields(33) + "," + RecordFields(34) + "," + RecordFields(35) + "," + RecordFields(36) + "," + RecordFields(37) + "," + RecordFields(38) + "," + RecordFields(39) + "," + RecordFields(40) + "," + RecordFields(41) + "," + RecordFields(42) + ",削除厳禁" + vbCrLf
                         End If
 
                     Next
@@ -1161,7 +1161,7 @@ Partial Public Class Form13
                                 ' "X1#New". The '#' after the ID keeps X1 from matching inside
                                 ' "X12#Old". This record's own name field is stored as "ID,Name"
                                 ' and is not touched.
-                                StrBuff = Replace(StrBuff, seihinID + "#" + zairyoSS, TextBox21.Text + "#" + TextBox1.Text)
+                                StrBuff = Replace(StrBuff, OldID + "#" + OldName, TextBox21.Text + "#" + TextBox1.Text)
 
                                 ' LineInput drops the line terminator, so vbCrLf is added back to
                                 ' keep one record per line.
@@ -1188,7 +1188,7 @@ Partial Public Class Form13
                             Do While EOF(72) = False
 
                                 StrBuff = LineInput(72)
-                                StrBuff = Replace(StrBuff, seihinID + "#" + zairyoSS, TextBox21.Text + "#" + TextBox1.Text)
+                                StrBuff = Replace(StrBuff, OldID + "#" + OldName, TextBox21.Text + "#" + TextBox1.Text)
 
                                 After_touroku = After_touroku + StrBuff + vbCrLf
 

@@ -216,19 +216,19 @@ Public Class Form26
                 TaxAdd = 0.08
             End If
 
-            Dim Tax As Decimal = 0
-            Dim Tax2 As String = ""
+            Dim OtherBasisPrice As Decimal = 0
+            Dim OtherBasisPriceText As String = ""
             If TextBox4.Text <> "" Then
                 ' The stored price is in the other tax mode. At 8%, an entered 100 without tax
                 ' becomes 108, and an entered 108 with tax becomes 100.
                 If Config1 = "税抜き" Or Config1 = "" Then
-                    Tax = TextBox4.Text + (TextBox4.Text * CDbl(TaxAdd))
+                    OtherBasisPrice = TextBox4.Text + (TextBox4.Text * CDbl(TaxAdd))
                 ElseIf Config1 = "税込み" Then
-                    Tax = TextBox4.Text / CDbl(TaxAdd + 1)
+                    OtherBasisPrice = TextBox4.Text / CDbl(TaxAdd + 1)
                 End If
-                Tax2 = Tax
+                OtherBasisPriceText = OtherBasisPrice
             Else
-                Tax2 = ""
+                OtherBasisPriceText = ""
             End If
 
             ' Line breaks become "<br>" so the record stays on one line.
@@ -241,7 +241,7 @@ Public Class Form26
             ' field 20 is fixed.
             PrintLine(3, Seq & "," & TextBox1.Text & "," & TextBox2.Text & "," & TextBox4.Text & "," & TextBox5.Text &
                       "," & TextBox6.Text & "," & TextBox3.Text & "," & ComboBox1.Text & "," &
-                      TextBox7.Text & "," & TextBox8.Text & "," & TextBox9.Text & "," & Tax2 & "," & TaxAdd &
+                      TextBox7.Text & "," & TextBox8.Text & "," & TextBox9.Text & "," & OtherBasisPriceText & "," & TaxAdd &
                       "," & "," & "," & "," & "," & "," & "," & ",削除厳禁")
             FileClose(3)
             TextBox3.Text = Replace(TextBox3.Text, "<br>", vbCrLf)

@@ -82,17 +82,17 @@ Public Class Form27
             End If
 
             ' Field 11 is the price in the other tax mode, as Form26 computes it.
-            Dim Tax As Decimal = 0
-            Dim Tax2 As String = ""
+            Dim OtherBasisPrice As Decimal = 0
+            Dim OtherBasisPriceText As String = ""
             If TextBox4.Text <> "" Then
                 If Config1 = "税抜き" Or Config1 = "" Then
-                    Tax = TextBox4.Text + (TextBox4.Text * CDbl(TaxAdd))
+                    OtherBasisPrice = TextBox4.Text + (TextBox4.Text * CDbl(TaxAdd))
                 ElseIf Config1 = "税込み" Then
-                    Tax = TextBox4.Text / CDbl(TaxAdd + 1)
+                    OtherBasisPrice = TextBox4.Text / CDbl(TaxAdd + 1)
                 End If
-                Tax2 = Tax
+                OtherBasisPriceText = OtherBasisPrice
             Else
-                Tax2 = ""
+                OtherBasisPriceText = ""
             End If
 
             If My.Computer.FileSystem.FileExists(File12) = False Then
@@ -132,7 +132,7 @@ Public Class Form27
                         OldName = Stext(1)
                         NewFileText = NewFileText & TextBox11.Text & "," & TextBox1.Text & "," & TextBox2.Text & "," & TextBox4.Text & "," & TextBox5.Text &
                               "," & TextBox6.Text & "," & TextBox3.Text & "," & ComboBox1.Text & "," &
-                              ImgW & "," & ImgH & "," & ImgExt & "," & Tax2 & "," & TaxAdd &
+                              ImgW & "," & ImgH & "," & ImgExt & "," & OtherBasisPriceText & "," & TaxAdd &
                               "," & "," & "," & "," & "," & "," & "," & ",削除厳禁" & vbCrLf
                     Else
                         NewFileText = NewFileText & StrBuff & vbCrLf

@@ -654,63 +654,63 @@ Partial Public Class Form3
             Next
 
             'ドロップダウンの幅を広げる
-            Dim addHeight As Integer = 0
+            Dim itemDropDownWidth As Integer = 0
             ' Only ComboBox1 is measured, because ComboBox1 to ComboBox27 and ComboBox15_1 to
             ' ComboBox15_5 all hold the same items. If the longest item measures 180 pixels, every
             ' box gets 200. A box is only ever widened, never narrowed below its designed width.
             For Each item As String In ComboBox1.Items
-                addHeight = System.Math.Max(addHeight, TextRenderer.MeasureText(item, ComboBox1.Font).Width)
+                itemDropDownWidth = System.Math.Max(itemDropDownWidth, TextRenderer.MeasureText(item, ComboBox1.Font).Width)
             Next
-            addHeight += 20
-            If ComboBox1.DropDownWidth < addHeight Then
+            itemDropDownWidth += 20
+            If ComboBox1.DropDownWidth < itemDropDownWidth Then
 
-                ComboBox1.DropDownWidth = addHeight
-                ComboBox2.DropDownWidth = addHeight
-                ComboBox3.DropDownWidth = addHeight
-                ComboBox4.DropDownWidth = addHeight
-                ComboBox5.DropDownWidth = addHeight
-                ComboBox6.DropDownWidth = addHeight
-                ComboBox7.DropDownWidth = addHeight
-                ComboBox8.DropDownWidth = addHeight
-                ComboBox9.DropDownWidth = addHeight
-                ComboBox10.DropDownWidth = addHeight
-                ComboBox11.DropDownWidth = addHeight
-                ComboBox12.DropDownWidth = addHeight
-                ComboBox13.DropDownWidth = addHeight
-                ComboBox14.DropDownWidth = addHeight
-                ComboBox15.DropDownWidth = addHeight
-                ComboBox15_1.DropDownWidth = addHeight
-                ComboBox15_2.DropDownWidth = addHeight
-                ComboBox15_3.DropDownWidth = addHeight
-                ComboBox15_4.DropDownWidth = addHeight
-                ComboBox15_5.DropDownWidth = addHeight
-                ComboBox16.DropDownWidth = addHeight
-                ComboBox17.DropDownWidth = addHeight
-                ComboBox18.DropDownWidth = addHeight
-                ComboBox19.DropDownWidth = addHeight
-                ComboBox20.DropDownWidth = addHeight
-                ComboBox21.DropDownWidth = addHeight
-                ComboBox22.DropDownWidth = addHeight
-                ComboBox23.DropDownWidth = addHeight
-                ComboBox24.DropDownWidth = addHeight
-                ComboBox25.DropDownWidth = addHeight
-                ComboBox26.DropDownWidth = addHeight
-                ComboBox27.DropDownWidth = addHeight
+                ComboBox1.DropDownWidth = itemDropDownWidth
+                ComboBox2.DropDownWidth = itemDropDownWidth
+                ComboBox3.DropDownWidth = itemDropDownWidth
+                ComboBox4.DropDownWidth = itemDropDownWidth
+                ComboBox5.DropDownWidth = itemDropDownWidth
+                ComboBox6.DropDownWidth = itemDropDownWidth
+                ComboBox7.DropDownWidth = itemDropDownWidth
+                ComboBox8.DropDownWidth = itemDropDownWidth
+                ComboBox9.DropDownWidth = itemDropDownWidth
+                ComboBox10.DropDownWidth = itemDropDownWidth
+                ComboBox11.DropDownWidth = itemDropDownWidth
+                ComboBox12.DropDownWidth = itemDropDownWidth
+                ComboBox13.DropDownWidth = itemDropDownWidth
+                ComboBox14.DropDownWidth = itemDropDownWidth
+                ComboBox15.DropDownWidth = itemDropDownWidth
+                ComboBox15_1.DropDownWidth = itemDropDownWidth
+                ComboBox15_2.DropDownWidth = itemDropDownWidth
+                ComboBox15_3.DropDownWidth = itemDropDownWidth
+                ComboBox15_4.DropDownWidth = itemDropDownWidth
+                ComboBox15_5.DropDownWidth = itemDropDownWidth
+                ComboBox16.DropDownWidth = itemDropDownWidth
+                ComboBox17.DropDownWidth = itemDropDownWidth
+                ComboBox18.DropDownWidth = itemDropDownWidth
+                ComboBox19.DropDownWidth = itemDropDownWidth
+                ComboBox20.DropDownWidth = itemDropDownWidth
+                ComboBox21.DropDownWidth = itemDropDownWidth
+                ComboBox22.DropDownWidth = itemDropDownWidth
+                ComboBox23.DropDownWidth = itemDropDownWidth
+                ComboBox24.DropDownWidth = itemDropDownWidth
+                ComboBox25.DropDownWidth = itemDropDownWidth
+                ComboBox26.DropDownWidth = itemDropDownWidth
+                ComboBox27.DropDownWidth = itemDropDownWidth
             End If
 
-            Dim addHeight2 As Integer = 0
+            Dim pkgDropDownWidth As Integer = 0
             ' ComboBox31 to ComboBox35 hold the same packaging items, so one measurement serves
             ' all five, with the same 20-pixel margin.
             For Each itemx As String In ComboBox31.Items
-                addHeight2 = System.Math.Max(addHeight2, TextRenderer.MeasureText(itemx, ComboBox31.Font).Width)
+                pkgDropDownWidth = System.Math.Max(pkgDropDownWidth, TextRenderer.MeasureText(itemx, ComboBox31.Font).Width)
             Next
-            addHeight2 += 20
-            If ComboBox31.DropDownWidth < addHeight2 Then
-                ComboBox31.DropDownWidth = addHeight2
-                ComboBox32.DropDownWidth = addHeight2
-                ComboBox33.DropDownWidth = addHeight2
-                ComboBox34.DropDownWidth = addHeight2
-                ComboBox35.DropDownWidth = addHeight2
+            pkgDropDownWidth += 20
+            If ComboBox31.DropDownWidth < pkgDropDownWidth Then
+                ComboBox31.DropDownWidth = pkgDropDownWidth
+                ComboBox32.DropDownWidth = pkgDropDownWidth
+                ComboBox33.DropDownWidth = pkgDropDownWidth
+                ComboBox34.DropDownWidth = pkgDropDownWidth
+                ComboBox35.DropDownWidth = pkgDropDownWidth
             End If
 
             ' This is reached only if every earlier step succeeded, since any exception leaves the

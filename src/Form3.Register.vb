@@ -168,66 +168,66 @@ Partial Public Class Form3
             ' digits as the only allowed characters. A minus sign, exponent, comma or space
             ' anywhere rejects the save, which keeps negative values out of every numeric field at
             ' once. Empty boxes add nothing and pass.
-            Dim HaigoTotal As String = ""
-            HaigoTotal &= TextBox5.Text
-            HaigoTotal &= TextBox6.Text
-            HaigoTotal &= TextBox7.Text
-            HaigoTotal &= TextBox8.Text
-            HaigoTotal &= TextBox9.Text
-            HaigoTotal &= TextBox10.Text
-            HaigoTotal &= TextBox11.Text
-            HaigoTotal &= TextBox12.Text
-            HaigoTotal &= TextBox13.Text
-            HaigoTotal &= TextBox14.Text
-            HaigoTotal &= TextBox15.Text
-            HaigoTotal &= TextBox16.Text
-            HaigoTotal &= TextBox17.Text
-            HaigoTotal &= TextBox18.Text
-            HaigoTotal &= TextBox19.Text
-            HaigoTotal &= TextBox19_1.Text
-            HaigoTotal &= TextBox19_2.Text
-            HaigoTotal &= TextBox19_3.Text
-            HaigoTotal &= TextBox19_4.Text
-            HaigoTotal &= TextBox19_5.Text
-            HaigoTotal &= TextBox20.Text
-            HaigoTotal &= TextBox52.Text
-            HaigoTotal &= TextBox25.Text
-            HaigoTotal &= TextBox26.Text
-            HaigoTotal &= TextBox27.Text
-            HaigoTotal &= TextBox28.Text
-            HaigoTotal &= TextBox29.Text
-            HaigoTotal &= TextBox30.Text
-            HaigoTotal &= TextBox31.Text
-            HaigoTotal &= TextBox32.Text
-            HaigoTotal &= TextBox33.Text
-            HaigoTotal &= TextBox34.Text
-            HaigoTotal &= TextBox35.Text
-            HaigoTotal &= TextBox36.Text
-            HaigoTotal &= TextBox37.Text
-            HaigoTotal &= TextBox38.Text
-            HaigoTotal &= TextBox39.Text
-            HaigoTotal &= TextBox40.Text
-            HaigoTotal &= TextBox41.Text
-            HaigoTotal &= TextBox42.Text
-            HaigoTotal &= TextBox43.Text
-            HaigoTotal &= TextBox44.Text
-            HaigoTotal &= TextBox45.Text
-            HaigoTotal &= TextBox46.Text
-            HaigoTotal &= TextBox47.Text
-            HaigoTotal &= TextBox48.Text
-            HaigoTotal &= TextBox49.Text
-            HaigoTotal &= TextBox60.Text
-            HaigoTotal &= TextBox61.Text
-            HaigoTotal &= TextBox62.Text
-            HaigoTotal &= TextBox63.Text
-            HaigoTotal &= TextBox64.Text
+            Dim NumericInputs As String = ""
+            NumericInputs &= TextBox5.Text
+            NumericInputs &= TextBox6.Text
+            NumericInputs &= TextBox7.Text
+            NumericInputs &= TextBox8.Text
+            NumericInputs &= TextBox9.Text
+            NumericInputs &= TextBox10.Text
+            NumericInputs &= TextBox11.Text
+            NumericInputs &= TextBox12.Text
+            NumericInputs &= TextBox13.Text
+            NumericInputs &= TextBox14.Text
+            NumericInputs &= TextBox15.Text
+            NumericInputs &= TextBox16.Text
+            NumericInputs &= TextBox17.Text
+            NumericInputs &= TextBox18.Text
+            NumericInputs &= TextBox19.Text
+            NumericInputs &= TextBox19_1.Text
+            NumericInputs &= TextBox19_2.Text
+            NumericInputs &= TextBox19_3.Text
+            NumericInputs &= TextBox19_4.Text
+            NumericInputs &= TextBox19_5.Text
+            NumericInputs &= TextBox20.Text
+            NumericInputs &= TextBox52.Text
+            NumericInputs &= TextBox25.Text
+            NumericInputs &= TextBox26.Text
+            NumericInputs &= TextBox27.Text
+            NumericInputs &= TextBox28.Text
+            NumericInputs &= TextBox29.Text
+            NumericInputs &= TextBox30.Text
+            NumericInputs &= TextBox31.Text
+            NumericInputs &= TextBox32.Text
+            NumericInputs &= TextBox33.Text
+            NumericInputs &= TextBox34.Text
+            NumericInputs &= TextBox35.Text
+            NumericInputs &= TextBox36.Text
+            NumericInputs &= TextBox37.Text
+            NumericInputs &= TextBox38.Text
+            NumericInputs &= TextBox39.Text
+            NumericInputs &= TextBox40.Text
+            NumericInputs &= TextBox41.Text
+            NumericInputs &= TextBox42.Text
+            NumericInputs &= TextBox43.Text
+            NumericInputs &= TextBox44.Text
+            NumericInputs &= TextBox45.Text
+            NumericInputs &= TextBox46.Text
+            NumericInputs &= TextBox47.Text
+            NumericInputs &= TextBox48.Text
+            NumericInputs &= TextBox49.Text
+            NumericInputs &= TextBox60.Text
+            NumericInputs &= TextBox61.Text
+            NumericInputs &= TextBox62.Text
+            NumericInputs &= TextBox63.Text
+            NumericInputs &= TextBox64.Text
 
-            HaigoTotal = Replace(HaigoTotal, ".", "")
-            HaigoTotal = Replace(HaigoTotal, "．", "")
+            NumericInputs = Replace(NumericInputs, ".", "")
+            NumericInputs = Replace(NumericInputs, "．", "")
 
-            If HaigoTotal <> "" Then
+            If NumericInputs <> "" Then
 
-                Dim TenKugHaigo As Char() = HaigoTotal.ToCharArray
+                Dim TenKugHaigo As Char() = NumericInputs.ToCharArray
                 For i = 0 To TenKugHaigo.Length - 1
 
                     If Char.IsDigit(TenKugHaigo(i)) = False Then
@@ -1613,28 +1613,28 @@ Partial Public Class Form3
                 TaxRS = TaxR
             End If
 
-            Dim SalesTAX As Decimal = 0.0
-            Dim SalesTAXS As String = ""
+            Dim OtherBasisPrice As Decimal = 0.0
+            Dim OtherBasisPriceText As String = ""
 
             If TextBox25.Text <> "" Then
                 If Config1 = "税抜き" Or Config1 = "" Then
                     ' A Config1 of "税抜き", or an empty one, means the entered price excludes tax,
                     ' so the tax is added: 1000 at 10% gives 1100. "税込み" means the price includes
                     ' tax, so the tax is divided out: 1100 at 10% gives about 1000, since the
-                    ' division runs in Double. For any other Config1 value, SalesTAX stays 0 and
+                    ' division runs in Double. For any other Config1 value, OtherBasisPrice stays 0 and
                     ' "0" is written.
-                    SalesTAX = CDec(CDbl(TextBox25.Text) + CDbl(TextBox25.Text) * CDbl(TaxR))
+                    OtherBasisPrice = CDec(CDbl(TextBox25.Text) + CDbl(TextBox25.Text) * CDbl(TaxR))
                 ElseIf Config1 = "税込み" Then
-                    SalesTAX = CDec(CDbl(TextBox25.Text) / CDbl(TaxR + 1))
+                    OtherBasisPrice = CDec(CDbl(TextBox25.Text) / CDbl(TaxR + 1))
                 End If
                 ' The converted price is stored as text. An empty price leaves this column empty
                 ' rather than writing "0".
-                SalesTAXS = SalesTAX
+                OtherBasisPriceText = OtherBasisPrice
             Else
-                SalesTAXS = ""
+                OtherBasisPriceText = ""
             End If
 
-            Dim TaxRStr As String = ""
+            Dim LabelTexts As String = ""
 
             TextBox54.Text = Replace(TextBox54.Text, vbCrLf, "<br>")
             TextBox55.Text = Replace(TextBox55.Text, vbCrLf, "<br>")
@@ -1661,7 +1661,7 @@ Partial Public Class Form3
             ' and the column always ends in a separator. Because this column sits between commas
             ' and uses "<>" inside, those fields had commas and "<>" converted to full-width forms
             ' earlier.
-            TaxRStr = TextBox53.Text & "<>" & _
+            LabelTexts = TextBox53.Text & "<>" & _
                         TextBox54.Text & "<>" & _
                         TextBox55.Text & "<>" & _
                         TextBox56.Text & "<>" & _
@@ -1687,7 +1687,7 @@ Partial Public Class Form3
                 Haigo2 & "," & _
                 Me.TextBox25.Text & "," & PERORG & "," & Me.ComboBox29.Text & "," & _
                 Me.TextBox50.Text & "," & Me.TextBox51.Text & "," & _
-                Me.TextBox52.Text & "," & SalesTAXS & "," & TaxRS & "," & TaxRStr & "," & _
+                Me.TextBox52.Text & "," & OtherBasisPriceText & "," & TaxRS & "," & LabelTexts & "," & _
                 Haigo3 & "," & "," & "," & "," & "," & "," & ",削除厳禁")
 
             ' After the write, "<br>" is turned back into CRLF so the form shows the user's text

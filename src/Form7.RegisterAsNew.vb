@@ -142,70 +142,70 @@ Partial Public Class Form7
             HaigoKind19.Text = Replace(HaigoKind19.Text, "#", "＃")
             HaigoKind20.Text = Replace(HaigoKind20.Text, "#", "＃")
             '空文字除きカンマチェック
-            Dim SpaceCheck As String = ""
+            Dim NumericInputs As String = ""
             ' Only the numeric fields are gathered. The joined text is tested character by
             ' character, so the message cannot name the field that holds the bad character.
-            SpaceCheck &= TextBox5.Text
-            SpaceCheck &= TextBox6.Text
-            SpaceCheck &= TextBox7.Text
-            SpaceCheck &= TextBox8.Text
-            SpaceCheck &= TextBox9.Text
-            SpaceCheck &= TextBox10.Text
-            SpaceCheck &= TextBox11.Text
-            SpaceCheck &= TextBox12.Text
-            SpaceCheck &= TextBox13.Text
-            SpaceCheck &= TextBox14.Text
-            SpaceCheck &= TextBox15.Text
-            SpaceCheck &= TextBox16.Text
-            SpaceCheck &= TextBox17.Text
-            SpaceCheck &= TextBox18.Text
-            SpaceCheck &= TextBox19.Text
-            SpaceCheck &= TextBox19_1.Text
-            SpaceCheck &= TextBox19_2.Text
-            SpaceCheck &= TextBox19_3.Text
-            SpaceCheck &= TextBox19_4.Text
-            SpaceCheck &= TextBox19_5.Text
-            SpaceCheck &= TextBox20.Text
-            SpaceCheck &= TextBox26.Text
-            SpaceCheck &= TextBox57.Text
-            SpaceCheck &= TextBox27.Text
-            SpaceCheck &= TextBox28.Text
-            SpaceCheck &= TextBox29.Text
-            SpaceCheck &= TextBox30.Text
-            SpaceCheck &= TextBox31.Text
-            SpaceCheck &= TextBox32.Text
-            SpaceCheck &= TextBox33.Text
-            SpaceCheck &= TextBox34.Text
-            SpaceCheck &= TextBox35.Text
-            SpaceCheck &= TextBox36.Text
-            SpaceCheck &= TextBox37.Text
-            SpaceCheck &= TextBox38.Text
-            SpaceCheck &= TextBox39.Text
-            SpaceCheck &= TextBox40.Text
-            SpaceCheck &= TextBox41.Text
-            SpaceCheck &= TextBox42.Text
-            SpaceCheck &= TextBox43.Text
-            SpaceCheck &= TextBox44.Text
-            SpaceCheck &= TextBox45.Text
-            SpaceCheck &= TextBox46.Text
-            SpaceCheck &= TextBox47.Text
-            SpaceCheck &= TextBox48.Text
-            SpaceCheck &= TextBox49.Text
-            SpaceCheck &= TextBox50.Text
-            SpaceCheck &= TextBox65.Text
-            SpaceCheck &= TextBox66.Text
-            SpaceCheck &= TextBox67.Text
-            SpaceCheck &= TextBox68.Text
-            SpaceCheck &= TextBox69.Text
+            NumericInputs &= TextBox5.Text
+            NumericInputs &= TextBox6.Text
+            NumericInputs &= TextBox7.Text
+            NumericInputs &= TextBox8.Text
+            NumericInputs &= TextBox9.Text
+            NumericInputs &= TextBox10.Text
+            NumericInputs &= TextBox11.Text
+            NumericInputs &= TextBox12.Text
+            NumericInputs &= TextBox13.Text
+            NumericInputs &= TextBox14.Text
+            NumericInputs &= TextBox15.Text
+            NumericInputs &= TextBox16.Text
+            NumericInputs &= TextBox17.Text
+            NumericInputs &= TextBox18.Text
+            NumericInputs &= TextBox19.Text
+            NumericInputs &= TextBox19_1.Text
+            NumericInputs &= TextBox19_2.Text
+            NumericInputs &= TextBox19_3.Text
+            NumericInputs &= TextBox19_4.Text
+            NumericInputs &= TextBox19_5.Text
+            NumericInputs &= TextBox20.Text
+            NumericInputs &= TextBox26.Text
+            NumericInputs &= TextBox57.Text
+            NumericInputs &= TextBox27.Text
+            NumericInputs &= TextBox28.Text
+            NumericInputs &= TextBox29.Text
+            NumericInputs &= TextBox30.Text
+            NumericInputs &= TextBox31.Text
+            NumericInputs &= TextBox32.Text
+            NumericInputs &= TextBox33.Text
+            NumericInputs &= TextBox34.Text
+            NumericInputs &= TextBox35.Text
+            NumericInputs &= TextBox36.Text
+            NumericInputs &= TextBox37.Text
+            NumericInputs &= TextBox38.Text
+            NumericInputs &= TextBox39.Text
+            NumericInputs &= TextBox40.Text
+            NumericInputs &= TextBox41.Text
+            NumericInputs &= TextBox42.Text
+            NumericInputs &= TextBox43.Text
+            NumericInputs &= TextBox44.Text
+            NumericInputs &= TextBox45.Text
+            NumericInputs &= TextBox46.Text
+            NumericInputs &= TextBox47.Text
+            NumericInputs &= TextBox48.Text
+            NumericInputs &= TextBox49.Text
+            NumericInputs &= TextBox50.Text
+            NumericInputs &= TextBox65.Text
+            NumericInputs &= TextBox66.Text
+            NumericInputs &= TextBox67.Text
+            NumericInputs &= TextBox68.Text
+            NumericInputs &= TextBox69.Text
             ' Decimal points, half-width and full-width, are removed so "12.5" leaves only digits.
             ' Every remaining character must then be a digit, which rejects minus signs, spaces,
             ' commas and forms such as "1E3". A value like "1.2.3" still passes here and is left
             ' to the IsNumeric checks below.
-            SpaceCheck = Replace(SpaceCheck, ".", "") '.は除外
-            SpaceCheck = Replace(SpaceCheck, "．", "") '.は除外
-            If SpaceCheck <> "" Then
+            NumericInputs = Replace(NumericInputs, ".", "") '.は除外
+            NumericInputs = Replace(NumericInputs, "．", "") '.は除外
+            If NumericInputs <> "" Then
                 Dim NumericChars As Char()
-                NumericChars = SpaceCheck.ToCharArray()
+                NumericChars = NumericInputs.ToCharArray()
                 For i As Integer = 0 To NumericChars.Length - 1
                     ' Char.IsDigit accepts any Unicode decimal digit, so full-width digits pass
                     ' this test too.
@@ -1299,19 +1299,19 @@ st1:
             Exit Sub
         End Try
         Try
-            Dim URLBuff As String = ""
-            Dim URLINBuff As String = ""
-            Dim URLCONBuff As String = ""
+            Dim ImgW As String = ""
+            Dim ImgH As String = ""
+            Dim ImgExt As String = ""
             ' The image given in TextBox25 takes precedence over the one in TextBox54. With both
             ' empty, the three image fields are written empty.
             If TextBox25.Text <> "" Then
-                URLBuff = TextBox22.Text
-                URLINBuff = TextBox23.Text
-                URLCONBuff = TextBox24.Text
+                ImgW = TextBox22.Text
+                ImgH = TextBox23.Text
+                ImgExt = TextBox24.Text
             ElseIf TextBox54.Text <> "" Then
-                URLBuff = TextBox51.Text
-                URLINBuff = TextBox52.Text
-                URLCONBuff = TextBox53.Text
+                ImgW = TextBox51.Text
+                ImgH = TextBox52.Text
+                ImgExt = TextBox53.Text
             End If
 
             ' TaxBuff stays 0 unless a known rate is chosen, and then the price conversion leaves
@@ -1391,7 +1391,7 @@ st1:
             ' TextBox55, TextBox56, finished weight ratio, counterpart price, tax rate, extra
             ' texts, packaging list, six empty fields and the closing marker. The ID must stay
             ' first because the next ID is read from the first field of the last line.
-            PrintLine(2, ID2 & "," & TextBox1.Text & "," & TextBox2.Text & "," & TextBox3.Text & "," & TextBox4.Text & "," & Haigo & "," & TextBox20.Text & "," & URLBuff & "," & URLINBuff & "," & URLCONBuff & "," & Haigo2 & "," & TextBox26.Text & "," & PERORG & "," & ComboBox29.Text & "," & TextBox55.Text & "," & TextBox56.Text & "," & TextBox57.Text & "," & PriceBuff3 & "," & TaxBuff2 & "," & Sonotabuff & "," & Haigo3 & "," & "," & "," & "," & "," & "," & ",削除厳禁")
+            PrintLine(2, ID2 & "," & TextBox1.Text & "," & TextBox2.Text & "," & TextBox3.Text & "," & TextBox4.Text & "," & Haigo & "," & TextBox20.Text & "," & ImgW & "," & ImgH & "," & ImgExt & "," & Haigo2 & "," & TextBox26.Text & "," & PERORG & "," & ComboBox29.Text & "," & TextBox55.Text & "," & TextBox56.Text & "," & TextBox57.Text & "," & PriceBuff3 & "," & TaxBuff2 & "," & Sonotabuff & "," & Haigo3 & "," & "," & "," & "," & "," & "," & ",削除厳禁")
             ' The "<br>" markers are turned back into line breaks so the form shows the text as
             ' typed. A "<br>" the user typed also becomes a line break here.
             TextBox3.Text = Replace(TextBox3.Text, "<br>", vbCrLf)

@@ -39,7 +39,7 @@ Partial Public Class Form7
             TextBox55.Text = Replace(TextBox55.Text, ",", "，")
             TextBox56.Text = Replace(TextBox56.Text, ",", "，")
 
-            ' TextBox58 to TextBox64 are joined into ImageName2 and written as one field, so they
+            ' TextBox58 to TextBox64 are joined into LabelTexts and written as one field, so they
             ' get the same replacements.
             TextBox58.Text = Replace(TextBox58.Text, ",", "，")
             TextBox59.Text = Replace(TextBox59.Text, ",", "，")
@@ -51,7 +51,7 @@ Partial Public Class Form7
 
             '<>は＜＞に変換
             TextBox1.Text = Replace(TextBox1.Text, "<>", "＜＞")
-            ' "<>" separates the entries inside Haigo, Haigo2, Haigo3 and ImageName2, so the pair
+            ' "<>" separates the entries inside Haigo, Haigo2, Haigo3 and LabelTexts, so the pair
             ' is replaced as a unit. A single "<" or ">" is left as typed.
             TextBox2.Text = Replace(TextBox2.Text, "<>", "＜＞")
             TextBox3.Text = Replace(TextBox3.Text, "<>", "＜＞")
@@ -153,76 +153,76 @@ Partial Public Class Form7
             HaigoKind20.Text = Replace(HaigoKind20.Text, "#", "＃")
 
             'ピリオドが入力されていたらピリオドを削除し、すべての項目に数字が入力されているときのみ続行
-            Dim Sample As String = ""
-            ' Sample joins every numeric box into one string so a single pass can test the
+            Dim NumericInputs As String = ""
+            ' NumericInputs joins every numeric box into one string so a single pass can test the
             ' characters. The boxes are checked one by one further down.
-            Sample = Sample + TextBox5.Text
-            Sample = Sample + TextBox6.Text
-            Sample = Sample + TextBox7.Text
-            Sample = Sample + TextBox8.Text
-            Sample = Sample + TextBox9.Text
-            Sample = Sample + TextBox10.Text
-            Sample = Sample + TextBox11.Text
-            Sample = Sample + TextBox12.Text
-            Sample = Sample + TextBox13.Text
-            Sample = Sample + TextBox14.Text
-            Sample = Sample + TextBox15.Text
-            Sample = Sample + TextBox16.Text
-            Sample = Sample + TextBox17.Text
-            Sample = Sample + TextBox18.Text
-            Sample = Sample + TextBox19.Text
-            Sample = Sample + TextBox19_1.Text
-            Sample = Sample + TextBox19_2.Text
-            Sample = Sample + TextBox19_3.Text
-            Sample = Sample + TextBox19_4.Text
-            Sample = Sample + TextBox19_5.Text
+            NumericInputs = NumericInputs + TextBox5.Text
+            NumericInputs = NumericInputs + TextBox6.Text
+            NumericInputs = NumericInputs + TextBox7.Text
+            NumericInputs = NumericInputs + TextBox8.Text
+            NumericInputs = NumericInputs + TextBox9.Text
+            NumericInputs = NumericInputs + TextBox10.Text
+            NumericInputs = NumericInputs + TextBox11.Text
+            NumericInputs = NumericInputs + TextBox12.Text
+            NumericInputs = NumericInputs + TextBox13.Text
+            NumericInputs = NumericInputs + TextBox14.Text
+            NumericInputs = NumericInputs + TextBox15.Text
+            NumericInputs = NumericInputs + TextBox16.Text
+            NumericInputs = NumericInputs + TextBox17.Text
+            NumericInputs = NumericInputs + TextBox18.Text
+            NumericInputs = NumericInputs + TextBox19.Text
+            NumericInputs = NumericInputs + TextBox19_1.Text
+            NumericInputs = NumericInputs + TextBox19_2.Text
+            NumericInputs = NumericInputs + TextBox19_3.Text
+            NumericInputs = NumericInputs + TextBox19_4.Text
+            NumericInputs = NumericInputs + TextBox19_5.Text
 
-            Sample = Sample + TextBox20.Text
-            Sample = Sample + TextBox26.Text
-            Sample = Sample + TextBox27.Text
-            Sample = Sample + TextBox28.Text
-            Sample = Sample + TextBox29.Text
-            Sample = Sample + TextBox30.Text
-            Sample = Sample + TextBox31.Text
-            Sample = Sample + TextBox32.Text
-            Sample = Sample + TextBox33.Text
-            Sample = Sample + TextBox34.Text
-            Sample = Sample + TextBox35.Text
-            Sample = Sample + TextBox36.Text
-            Sample = Sample + TextBox37.Text
-            Sample = Sample + TextBox38.Text
-            Sample = Sample + TextBox39.Text
-            Sample = Sample + TextBox40.Text
-            Sample = Sample + TextBox41.Text
-            Sample = Sample + TextBox42.Text
-            Sample = Sample + TextBox43.Text
-            Sample = Sample + TextBox44.Text
-            Sample = Sample + TextBox45.Text
-            Sample = Sample + TextBox46.Text
-            Sample = Sample + TextBox47.Text
-            Sample = Sample + TextBox48.Text
-            Sample = Sample + TextBox49.Text
-            Sample = Sample + TextBox50.Text
+            NumericInputs = NumericInputs + TextBox20.Text
+            NumericInputs = NumericInputs + TextBox26.Text
+            NumericInputs = NumericInputs + TextBox27.Text
+            NumericInputs = NumericInputs + TextBox28.Text
+            NumericInputs = NumericInputs + TextBox29.Text
+            NumericInputs = NumericInputs + TextBox30.Text
+            NumericInputs = NumericInputs + TextBox31.Text
+            NumericInputs = NumericInputs + TextBox32.Text
+            NumericInputs = NumericInputs + TextBox33.Text
+            NumericInputs = NumericInputs + TextBox34.Text
+            NumericInputs = NumericInputs + TextBox35.Text
+            NumericInputs = NumericInputs + TextBox36.Text
+            NumericInputs = NumericInputs + TextBox37.Text
+            NumericInputs = NumericInputs + TextBox38.Text
+            NumericInputs = NumericInputs + TextBox39.Text
+            NumericInputs = NumericInputs + TextBox40.Text
+            NumericInputs = NumericInputs + TextBox41.Text
+            NumericInputs = NumericInputs + TextBox42.Text
+            NumericInputs = NumericInputs + TextBox43.Text
+            NumericInputs = NumericInputs + TextBox44.Text
+            NumericInputs = NumericInputs + TextBox45.Text
+            NumericInputs = NumericInputs + TextBox46.Text
+            NumericInputs = NumericInputs + TextBox47.Text
+            NumericInputs = NumericInputs + TextBox48.Text
+            NumericInputs = NumericInputs + TextBox49.Text
+            NumericInputs = NumericInputs + TextBox50.Text
 
-            Sample = Sample + TextBox65.Text
-            Sample = Sample + TextBox66.Text
-            Sample = Sample + TextBox67.Text
-            Sample = Sample + TextBox68.Text
-            Sample = Sample + TextBox69.Text
+            NumericInputs = NumericInputs + TextBox65.Text
+            NumericInputs = NumericInputs + TextBox66.Text
+            NumericInputs = NumericInputs + TextBox67.Text
+            NumericInputs = NumericInputs + TextBox68.Text
+            NumericInputs = NumericInputs + TextBox69.Text
 
             ' TextBox57 is included so the yield ratio gets the same digits-only test.
-            Sample = Sample + TextBox57.Text
+            NumericInputs = NumericInputs + TextBox57.Text
 
             ' Both periods are removed before the digit test, so "12.5" is tested as "125". Text
             ' with several periods, such as "1.2.3", also passes here and is left to the IsNumeric
             ' checks below.
-            Sample = Replace(Sample, ".", "")
-            Sample = Replace(Sample, "．", "")
+            NumericInputs = Replace(NumericInputs, ".", "")
+            NumericInputs = Replace(NumericInputs, "．", "")
 
             ' When every numeric box is empty, the character test is skipped. The required yield
             ' ratio is enforced separately below.
-            If Not Sample = "" Then
-                Dim FigureCheck As String = Sample
+            If Not NumericInputs = "" Then
+                Dim FigureCheck As String = NumericInputs
                 For Each FC As Char In FigureCheck.ToCharArray
                     ' Char.IsDigit accepts any Unicode decimal digit, including full-width ones
                     ' such as "０". It rejects "-", "+", spaces, commas and letters, so a negative
@@ -1494,27 +1494,27 @@ Partial Public Class Form7
 
 
                         '修正したものであれば、
-                        Dim SetterName As String
+                        Dim ImgW As String
                         ' A non-empty TextBox25 means a new image file was picked. Fields 7 to 9
                         ' then take TextBox22 to TextBox24; otherwise the stored values are kept.
                         If Not TextBox25.Text = "" Then
-                            SetterName = TextBox22.Text
+                            ImgW = TextBox22.Text
                         Else
-                            SetterName = SearchBuff(7)
+                            ImgW = SearchBuff(7)
                         End If
 
-                        Dim SetterName2 As String
+                        Dim ImgH As String
                         If Not TextBox25.Text = "" Then
-                            SetterName2 = TextBox23.Text
+                            ImgH = TextBox23.Text
                         Else
-                            SetterName2 = SearchBuff(8)
+                            ImgH = SearchBuff(8)
                         End If
 
-                        Dim SetterName3 As String
+                        Dim ImgExt As String
                         If Not TextBox25.Text = "" Then
-                            SetterName3 = TextBox24.Text
+                            ImgExt = TextBox24.Text
                         Else
-                            SetterName3 = SearchBuff(9)
+                            ImgExt = SearchBuff(9)
                         End If
 
                         ' With no picture shown, the stored image file goes to the Recycle Bin and
@@ -1526,9 +1526,9 @@ Partial Public Class Form7
                             ' itself.
                             If My.Computer.FileSystem.FileExists(Dir + "\ItemsImage\" + SearchBuff(0) + SearchBuff(9)) Then
                                 My.Computer.FileSystem.DeleteFile(Dir + "\ItemsImage\" + SearchBuff(0) + SearchBuff(9), Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.SendToRecycleBin, Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing)
-                                SetterName = ""
-                                SetterName2 = ""
-                                SetterName3 = ""
+                                ImgW = ""
+                                ImgH = ""
+                                ImgExt = ""
                             End If
                         End If
 
@@ -1564,7 +1564,7 @@ Partial Public Class Form7
 
 
                         Dim calculated As Decimal = 0
-                        Dim GETREVENUE As String = ""
+                        Dim OtherBasisPriceText As String = ""
                         If Not TextBox26.Text = "" Then
                             ' Config1 decides how the price was entered. Tax-exclusive (or unset):
                             ' 1000 at 10% gives 1000 + 100 = 1100. Tax-inclusive: 1080 at 8% gives
@@ -1577,13 +1577,13 @@ Partial Public Class Form7
                             End If
                             ' The number's text becomes field 17. With no price, field 17 stays
                             ' empty.
-                            GETREVENUE = calculated
+                            OtherBasisPriceText = calculated
                         Else
-                            GETREVENUE = ""
+                            OtherBasisPriceText = ""
                         End If
 
 
-                        Dim ImageName2 As String = ""
+                        Dim LabelTexts As String = ""
 
                         ' TextBox59 to TextBox64 get their line breaks turned into "<br>" only
                         ' when a matching line is found. The three replacements run in the same
@@ -1609,19 +1609,19 @@ Partial Public Class Form7
                         TextBox63.Text = Replace(TextBox63.Text, vbLf, "<br>")
                         TextBox64.Text = Replace(TextBox64.Text, vbLf, "<br>")
 
-                        ' ImageName2 joins TextBox58 to TextBox64 with "<>" and ends with one more
+                        ' LabelTexts joins TextBox58 to TextBox64 with "<>" and ends with one more
                         ' "<>". Splitting it on "<>" gives eight parts, the last one empty.
-                        ImageName2 = TextBox58.Text + "<>" + TextBox59.Text + "<>" + TextBox60.Text + "<>" + TextBox61.Text + "<>" + TextBox62.Text + "<>" + TextBox63.Text + "<>" + TextBox64.Text + "<>"
+                        LabelTexts = TextBox58.Text + "<>" + TextBox59.Text + "<>" + TextBox60.Text + "<>" + TextBox61.Text + "<>" + TextBox62.Text + "<>" + TextBox63.Text + "<>" + TextBox64.Text + "<>"
 
                         ' One record has 28 comma-separated fields: 0 key, 1 to 4 text boxes, 5
                         ' Haigo, 6 TextBox20, 7 to 9 setter values, 10 Haigo2, 11 price, 12
-                        ' PERORG, 13 category, 14 and 15 text, 16 yield ratio, 17 GETREVENUE, 18
-                        ' PERSTR, 19 ImageName2, 20 Haigo3, 21 to 26 empty and 27 the fixed
+                        ' PERORG, 13 category, 14 and 15 text, 16 yield ratio, 17 OtherBasisPriceText, 18
+                        ' PERSTR, 19 LabelTexts, 20 Haigo3, 21 to 26 empty and 27 the fixed
                         ' marker. The Else branch copies fields 0 to 26 of other lines and appends
                         ' the same marker, so both branches keep 28 fields. A stored line with
                         ' fewer than 27 fields throws there, lands in the Catch and stops the save
                         ' before File2 is written.
-                        NewFileText = NewFileText + SearchBuff(0) + "," + TextBox1.Text + "," + TextBox2.Text + "," + TextBox3.Text + "," + TextBox4.Text + "," + Haigo + "," + TextBox20.Text + "," + SetterName + "," + SetterName2 + "," + SetterName3 + "," + Haigo2 + "," + TextBox26.Text + "," + PERORG + "," + ComboBox29.Text + "," + TextBox55.Text + "," + TextBox56.Text + "," + TextBox57.Text + "," + GETREVENUE + "," + PERSTR + "," + ImageName2 + "," + Haigo3 + "," & "," & "," & "," & "," & "," & ",削除厳禁" + vbCrLf
+                        NewFileText = NewFileText + SearchBuff(0) + "," + TextBox1.Text + "," + TextBox2.Text + "," + TextBox3.Text + "," + TextBox4.Text + "," + Haigo + "," + TextBox20.Text + "," + ImgW + "," + ImgH + "," + ImgExt + "," + Haigo2 + "," + TextBox26.Text + "," + PERORG + "," + ComboBox29.Text + "," + TextBox55.Text + "," + TextBox56.Text + "," + TextBox57.Text + "," + OtherBasisPriceText + "," + PERSTR + "," + LabelTexts + "," + Haigo3 + "," & "," & "," & "," & "," & "," & ",削除厳禁" + vbCrLf
                     Else
                         '修正されていないものであれば
                         NewFileText = NewFileText + SearchBuff(0) + "," + SearchBuff(1) + "," + SearchBuff(2) + "," + SearchBuff(3) + "," + SearchBuff(4) + "," + SearchBuff(5) + "," + SearchBuff(6) + "," + SearchBuff(7) + "," + SearchBuff(8) + "," + SearchBuff(9) + "," + SearchBuff(10) + "," + SearchBuff(11) + "," + SearchBuff(12) + "," + SearchBuff(13) + "," + SearchBuff(14) + "," + SearchBuff(15) + "," + SearchBuff(16) + "," + SearchBuff(17) + "," + SearchBuff(18) + "," + SearchBuff(19) + "," + SearchBuff(20) + "," + SearchBuff(21) + "," + SearchBuff(22) + "," + SearchBuff(23) + "," + SearchBuff(24) + "," + SearchBuff(25) + "," + SearchBuff(26) + ",削除厳禁" + vbCrLf

@@ -118,14 +118,14 @@ Public Class Form9
 
         ' Counts ComboBox1's items first so the loop can tell when it is on the last one; with 3
         ' items this ends at 3.
-        Dim Form3EnabledIndex As Integer = 0
+        Dim ItemCount As Integer = 0
 
         ' アイテムをすべて調べる
         For Each KariryoName In Form3.ComboBox1.Items
-            Form3EnabledIndex = Form3EnabledIndex + 1
+            ItemCount = ItemCount + 1
         Next
 
-        Dim EnabledItemIndex As Integer = 0
+        Dim ItemPosition As Integer = 0
         ' アイテムをすべて調べる
         For Each KariryoName In Form3.ComboBox1.Items
             'ひらがな、カタカナ、半角全角の違いは吸収して検索する。
@@ -137,7 +137,7 @@ Public Class Form9
             Zenkaku1 = Zenkaku1.Replace("樂", "楽")
             Zenkaku1 = Zenkaku1.Replace("邊", "辺")
             Zenkaku1 = Zenkaku1.Replace("邉", "辺")
-            EnabledItemIndex = EnabledItemIndex + 1
+            ItemPosition = ItemPosition + 1
             ' Reset for every item, so after a No on one match the flag is empty again. After the
             ' loop, "yes" can only mean the user pressed Yes.
             Kensaku = ""
@@ -156,12 +156,12 @@ Public Class Form9
                     ' the accepted item, which the slot blocks below assign.
                     Exit For
                 ElseIf msgret = MsgBoxResult.No Then
-                    ' Form3EnabledIndex is the item count and EnabledItemIndex is this item's
+                    ' ItemCount is the item count and ItemPosition is this item's
                     ' 1-based position, so this message shows only when No is pressed on the last
                     ' item. If No is pressed on an earlier match and nothing later matches, the
                     ' loop ends normally and any not-found message comes from the slot blocks
                     ' below.
-                    If Form3EnabledIndex <> EnabledItemIndex Then
+                    If ItemCount <> ItemPosition Then
                         Continue For
                     End If
                     msgret = MsgBox("見つかりませんでした。", MsgBoxStyle.Information, "お知らせ")
@@ -751,11 +751,11 @@ Public Class Form9
     Private Sub Form9_Shown(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Shown
         Dim Framewidth As Integer = System.Windows.Forms.SystemInformation.WorkingArea.Width
         Dim Frameheight As Integer = System.Windows.Forms.SystemInformation.WorkingArea.Height
-        Dim Form2width As Integer = Me.Width
-        Dim Form2height As Integer = Me.Height
+        Dim formWidth As Integer = Me.Width
+        Dim formHeight As Integer = Me.Height
 
         'デスクトップのサイズの方が小さい場合
-        If Framewidth < Form2width Or Frameheight < Form2height Then
+        If Framewidth < formWidth Or Frameheight < formHeight Then
             Me.WindowState = FormWindowState.Maximized
         Else
 

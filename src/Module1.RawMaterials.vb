@@ -129,24 +129,24 @@ Partial Module Module1
         Dim TaxAdd As Decimal = 0.08
         If Zeiritsu = "10%" Then TaxAdd = 0.1
 
-        Dim Tax2 As String = ""
+        Dim OtherBasisPriceText As String = ""
         Dim Kashoku As String = ""
         Dim Kashoku2 As String = ""
         If Kakaku <> "" Then
-            Dim Tax As Decimal = 0
+            Dim OtherBasisPrice As Decimal = 0
             ' At 8%, an entered 100 without tax becomes 108, and an entered 108 with tax 100.
             If Config1 = "税抜き" Or Config1 = "" Then
-                Tax = Kakaku + (Kakaku * CDbl(TaxAdd))
+                OtherBasisPrice = Kakaku + (Kakaku * CDbl(TaxAdd))
             ElseIf Config1 = "税込み" Then
-                Tax = Kakaku / CDbl(TaxAdd + 1)
+                OtherBasisPrice = Kakaku / CDbl(TaxAdd + 1)
             End If
             Dim Bud As Double = 100
             If Budomari <> "" Then Bud = CDbl(Budomari)
-            Tax2 = Math.Round(Tax, 2, MidpointRounding.AwayFromZero)
+            OtherBasisPriceText = Math.Round(OtherBasisPrice, 2, MidpointRounding.AwayFromZero)
             Kashoku = Math.Round(CDec(Kakaku * 100 / Bud), 2, MidpointRounding.AwayFromZero)
-            Kashoku2 = Math.Round(CDec(Tax * 100 / Bud), 2, MidpointRounding.AwayFromZero)
+            Kashoku2 = Math.Round(CDec(OtherBasisPrice * 100 / Bud), 2, MidpointRounding.AwayFromZero)
         End If
-        Return {Tax2, CStr(TaxAdd), Kashoku, Kashoku2}
+        Return {OtherBasisPriceText, CStr(TaxAdd), Kashoku, Kashoku2}
     End Function
 
 End Module
