@@ -1739,7 +1739,7 @@ Partial Public Class Form1
 
                                     ' error11_2 and error11_3 are the raw usage sums. error11_6
                                     ' and error11_7 are the ratio-scaled sums placed before the
-                                    ' arrow at 1608.
+                                    ' arrow (&#8658;) in the total rows below.
                                     If error15_2 = 0 Then
                                         error24_2 = Math.Round(error24_2, 2, MidpointRounding.AwayFromZero)
                                         error11_2 = Convert.ToDouble(error24_2)

@@ -9,7 +9,7 @@ Partial Public Class Form13
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
 
         ' These totals are cleared before any check so that values from an earlier save are not
-        ' written into the record at 1010 when this run does not set them.
+        ' written into the File6 record below when this run does not set them.
         StShowGenka1 = ""
         StShowGenka2 = ""
         StShowCalory1 = ""
@@ -833,7 +833,7 @@ Partial Public Class Form13
                         Dim S1() As String = Split(ComboBox1.Text, ",")
                         If S1(0).Contains("J") Then
                             ' House-made entries are listed with JikaAddWord appended to the name
-                            ' (the same form is rebuilt at 1139), so the suffix is cut off to
+                            ' (the same form is rebuilt for SelectThing below), so the suffix is cut off to
                             ' store the bare name. A name shorter than the suffix throws, and so
                             ' does a text with no comma, where S1(1) does not exist. Either case
                             ' is reported by the Catch below before File6 is written.
@@ -1180,9 +1180,9 @@ Partial Public Class Form13
 
                         Try
 
-                            ' File6 is read again only after the write at 1036, so the renamed
+                            ' File6 is read again only after the File6 write above, so the renamed
                             ' text still holds this edit. Reading it before that write and saving
-                            ' at 1112 would put the old record back.
+                            ' below would put the old record back.
                             FileOpen(72, File6, OpenMode.Input)
 
                             Do While EOF(72) = False
@@ -1206,7 +1206,7 @@ Partial Public Class Form13
                         Try
 
                             ' Both files are fully read before either is written, so a read error
-                            ' above leaves File2 and File6 as they were after the save at 1036.
+                            ' above leaves File2 and File6 as they were after the first File6 save.
                             FileOpen(6, File2, OpenMode.Output)
                             Print(6, seihin2)
 
