@@ -175,14 +175,14 @@ Partial Public Class Form1
 
                         If ItemField(11) <> "" Then
 
-                            If Convert.ToDouble(HaigoAll) <> "0" Then
+                            If Convert.ToDouble(HaigoAll) <> 0 Then
                                 KalorieDecimal = ItemField(11)
                             Else
                                 KalorieDecimal = ItemField(11)
                             End If
                         End If
                         If ItemField(17) <> "" Then
-                            If Convert.ToDouble(HaigoAll) <> "0" Then
+                            If Convert.ToDouble(HaigoAll) <> 0 Then
                                 SeniDecimal = ItemField(17)
                             Else
                                 SeniDecimal = ItemField(17)

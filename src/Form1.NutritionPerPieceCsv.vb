@@ -171,7 +171,7 @@ Partial Public Class Form1
                         Call ItemKeisan(SeihinNor)
 
                         If rl(11) <> "" Then
-                            If Convert.ToDouble(HaigoAll) <> CDbl("0") Then
+                            If Convert.ToDouble(HaigoAll) <> 0 Then
                                 Dim Sizelist As String = rl(11)
                             Else
                                 Dim Sizelist As String = rl(11)
@@ -179,7 +179,7 @@ Partial Public Class Form1
                         End If
                         If rl(17) <> "" Then
 
-                            If Convert.ToDouble(HaigoAll) <> CDbl("0") Then
+                            If Convert.ToDouble(HaigoAll) <> 0 Then
                                 Dim Sizelist As String = rl(17)
                             Else
                                 Dim Sizelist As String = rl(17)

@@ -247,7 +247,7 @@ Partial Public Class Form1
                         Else
                             ' A total blend amount of zero means one item has no weight, so an
                             ' explanatory note replaces the weight.
-                            If Convert.ToDouble(HaigoAll) <> "0" Then
+                            If Convert.ToDouble(HaigoAll) <> 0 Then
                                 BaikaText1 = DArray9(11) & "円" & ZeiLabel1 & "1個 (重量" & StShowItemJuryo & "g)"
                             Else
                                 BaikaText1 = DArray9(11) & "円" & ZeiLabel1 & "/1個(配合量が0か、すべて削除されていて、１個の実体がありません)"
@@ -260,7 +260,7 @@ Partial Public Class Form1
                         If DArray9(17) = "" Then
                             BaikaText2 = "未入力"
                         Else
-                            If Convert.ToDouble(HaigoAll) <> "0" Then
+                            If Convert.ToDouble(HaigoAll) <> 0 Then
                                 BaikaText2 = DArray9(17) & "円" & ZeiLabel2 & "/1個(重量" & StShowItemJuryo & "g)"
                             Else
                                 BaikaText2 = DArray9(17) & "円" & ZeiLabel2 & "/1個(配合量が0か、すべて削除されていて、１個の実体がありません)"

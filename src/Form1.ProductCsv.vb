@@ -203,7 +203,7 @@ Partial Public Class Form1
                         ' throws and the export stops.
                         If datapole(11) = "" Then
                             en11 = ""
-                        ElseIf CDbl(HaigoAll) <> CDbl("0") Then
+                        ElseIf CDbl(HaigoAll) <> 0 Then
                             en11 = datapole(11)
                         Else
                             en11 = datapole(11)
@@ -211,7 +211,7 @@ Partial Public Class Form1
                         Dim en17 As String = ""
                         If datapole(17) = "" Then
                             en17 = ""
-                        ElseIf CDbl(HaigoAll) <> CDbl("0") Then
+                        ElseIf CDbl(HaigoAll) <> 0 Then
                             en17 = datapole(17)
                         Else
                             en17 = datapole(17)

@@ -121,13 +121,13 @@ Partial Public Class Form1
                             ' no-piece note when neither does.
                             If itemArray(11) = "" Then
                                 ShokennKakaku = "未入力"
-                            ElseIf Convert.ToDouble(HaigoAll) <> "0" Then
+                            ElseIf Convert.ToDouble(HaigoAll) <> 0 Then
                                 If itemArray(6) <> "" Then
                                     ShokennKakaku = itemArray(11) & "円" & zeiWord & "/1個 (重量" & StShowItemJuryo & "g)"
                                 Else
                                     ShokennKakaku = itemArray(11) & "円" & zeiWord & "/1個 (分割重量が未入力のため重量が定まりません)"
                                 End If
-                            ElseIf Convert.ToDouble(FillHaigoAll) <> "0" Then
+                            ElseIf Convert.ToDouble(FillHaigoAll) <> 0 Then
                                 ShokennKakaku = itemArray(11) & "円" & zeiWord & "/1個(フィリング等のみの数字です)"
                             Else
                                 ShokennKakaku = itemArray(11) & "円" & zeiWord & "/1個(生地またはフィリング等、またはそれらの両方の配合量が0か、すべて削除されていて、１個の実体がありません)"
@@ -138,13 +138,13 @@ Partial Public Class Form1
                             ' rules as field 11, except that an empty value shows 未計算.
                             If itemArray(17) = "" Then
                                 ShokennKakaku2 = "未計算"
-                            ElseIf Convert.ToDouble(HaigoAll) <> "0" Then
+                            ElseIf Convert.ToDouble(HaigoAll) <> 0 Then
                                 If itemArray(6) <> "" Then
                                     ShokennKakaku2 = itemArray(17) & "円" & zeiuchi & "/1個 (重量" & StShowItemJuryo & "g)"
                                 Else
                                     ShokennKakaku2 = itemArray(17) & "円" & zeiuchi & "/1個 (分割重量が未入力のため重量が定まりません)"
                                 End If
-                            ElseIf Convert.ToDouble(FillHaigoAll) <> "0" Then
+                            ElseIf Convert.ToDouble(FillHaigoAll) <> 0 Then
                                 ShokennKakaku2 = itemArray(17) & "円" & zeiuchi & "/1個(フィリング等のみの数字です)"
                             Else
                                 ShokennKakaku2 = itemArray(17) & "円" & zeiuchi & "/1個(生地またはフィリング等、またはそれらの両方の配合量が0か、すべて削除されていて、１個の実体がありません)"
