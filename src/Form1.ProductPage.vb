@@ -552,10 +552,10 @@ Partial Public Class Form1
                                 ' of every check assigns all of its cell strings, so no value
                                 ' carries over from the previous row.
                                 Dim Calory1 As String = 0
-                                Dim Calory2 As String = 0
-                                Dim Calory3 As String = 0
-                                Dim Calory4 As String = 0
-                                Dim Calory5 As String = 0
+                                Dim Tanpaku1 As String = 0
+                                Dim Shibo1 As String = 0
+                                Dim Tansui1 As String = 0
+                                Dim Shio1 As String = 0
                                 Dim shousai1 As Decimal = 0.0
                                 Dim shousai2 As Decimal = 0.0
                                 Dim shousai3 As Decimal = 0.0
@@ -567,15 +567,15 @@ Partial Public Class Form1
                                 Dim shousai9 As Decimal = 0.0
                                 Dim shousai10 As Decimal = 0.0
                                 Dim Calory11 As String = 0
-                                Dim Calory22 As String = 0
-                                Dim Calory33 As String = 0
-                                Dim Calory44 As String = 0
-                                Dim Calory55 As String = 0
+                                Dim Tanpaku11 As String = 0
+                                Dim Shibo11 As String = 0
+                                Dim Tansui11 As String = 0
+                                Dim Shio11 As String = 0
                                 Dim Calory111 As String = 0
-                                Dim Calory222 As String = 0
-                                Dim Calory333 As String = 0
-                                Dim Calory444 As String = 0
-                                Dim Calory555 As String = 0
+                                Dim Tanpaku111 As String = 0
+                                Dim Shibo111 As String = 0
+                                Dim Tansui111 As String = 0
+                                Dim Shio111 As String = 0
                                 Dim count4 As Integer = 0
                                 Dim count5 As Integer = 0
                                 Dim count6 As Integer = 0
@@ -690,25 +690,25 @@ Partial Public Class Form1
                                             shousai2 = haigoSplit(9) * haigoSplit(14)
                                             goukei2 = goukei2 + shousai2
                                             shousai2 = System.Math.Round(shousai2, 2, MidpointRounding.AwayFromZero)
-                                            Calory22 = Convert.ToDouble(shousai2)
-                                            Calory2 = Convert.ToDouble(System.Math.Round(CDec(haigoSplit(9)), 2, MidpointRounding.AwayFromZero))
+                                            Tanpaku11 = Convert.ToDouble(shousai2)
+                                            Tanpaku1 = Convert.ToDouble(System.Math.Round(CDec(haigoSplit(9)), 2, MidpointRounding.AwayFromZero))
                                             shousai7 = haigoSplit(9) * (haigoSplit(14) / (itemArray(16) / 100) * (100 / (itemArray(6) + juryou5)))
                                             goukei8 = goukei8 + shousai7
                                             shousai7 = System.Math.Round(shousai7, 2, MidpointRounding.AwayFromZero)
-                                            Calory222 = Convert.ToDouble(shousai7)
+                                            Tanpaku111 = Convert.ToDouble(shousai7)
                                         Else
-                                            Calory22 = "-"
-                                            Calory222 = "-"
+                                            Tanpaku11 = "-"
+                                            Tanpaku111 = "-"
                                             count5 = count5 + 1
                                             count10 = count10 + 1
-                                            Calory2 = Convert.ToDouble(System.Math.Round(CDec(haigoSplit(9)), 2, MidpointRounding.AwayFromZero))
+                                            Tanpaku1 = Convert.ToDouble(System.Math.Round(CDec(haigoSplit(9)), 2, MidpointRounding.AwayFromZero))
                                         End If
                                     Else
-                                        Calory22 = "-"
-                                        Calory222 = "-"
+                                        Tanpaku11 = "-"
+                                        Tanpaku111 = "-"
                                         count5 = count5 + 1
                                         count10 = count10 + 1
-                                        Calory2 = "-"
+                                        Tanpaku1 = "-"
                                     End If
 
                                     If IsNumeric(haigoSplit(6)) Then
@@ -716,26 +716,26 @@ Partial Public Class Form1
                                             shousai3 = haigoSplit(6) * haigoSplit(14)
                                             goukei3 = goukei3 + shousai3
                                             shousai3 = System.Math.Round(shousai3, 2, MidpointRounding.AwayFromZero)
-                                            Calory33 = Convert.ToDouble(shousai3)
-                                            Calory3 = Convert.ToDouble(System.Math.Round(CDec(haigoSplit(6)), 2, MidpointRounding.AwayFromZero))
+                                            Shibo11 = Convert.ToDouble(shousai3)
+                                            Shibo1 = Convert.ToDouble(System.Math.Round(CDec(haigoSplit(6)), 2, MidpointRounding.AwayFromZero))
                                             shousai8 = haigoSplit(6) * (haigoSplit(14) / (itemArray(16) / 100) * (100 / (itemArray(6) + juryou5)))
                                             goukei9 = goukei9 + shousai8
                                             shousai8 = System.Math.Round(shousai8, 2, MidpointRounding.AwayFromZero)
-                                            Calory333 = Convert.ToDouble(shousai8)
+                                            Shibo111 = Convert.ToDouble(shousai8)
                                         Else
-                                            Calory33 = "-"
-                                            Calory333 = "-"
+                                            Shibo11 = "-"
+                                            Shibo111 = "-"
                                             count6 = count6 + 1
                                             count11 = count11 + 1
-                                            Calory3 = Convert.ToDouble(System.Math.Round(CDec(haigoSplit(6)), 2, MidpointRounding.AwayFromZero))
+                                            Shibo1 = Convert.ToDouble(System.Math.Round(CDec(haigoSplit(6)), 2, MidpointRounding.AwayFromZero))
                                         End If
 
                                     Else
-                                        Calory33 = "-"
-                                        Calory333 = "-"
+                                        Shibo11 = "-"
+                                        Shibo111 = "-"
                                         count6 = count6 + 1
                                         count11 = count11 + 1
-                                        Calory3 = "-"
+                                        Shibo1 = "-"
                                     End If
 
                                     If IsNumeric(haigoSplit(10)) Then
@@ -743,24 +743,24 @@ Partial Public Class Form1
                                             shousai4 = haigoSplit(10) * haigoSplit(14)
                                             goukei4 = goukei4 + shousai4
                                             shousai4 = System.Math.Round(shousai4, 2, MidpointRounding.AwayFromZero)
-                                            Calory44 = Convert.ToDouble(shousai4)
-                                            Calory4 = Convert.ToDouble(System.Math.Round(CDec(haigoSplit(10)), 2, MidpointRounding.AwayFromZero))
+                                            Tansui11 = Convert.ToDouble(shousai4)
+                                            Tansui1 = Convert.ToDouble(System.Math.Round(CDec(haigoSplit(10)), 2, MidpointRounding.AwayFromZero))
                                             shousai9 = haigoSplit(10) * (haigoSplit(14) / (itemArray(16) / 100) * (100 / (itemArray(6) + juryou5)))
                                             goukei10 = goukei10 + shousai9
                                             shousai9 = System.Math.Round(shousai9, 2, MidpointRounding.AwayFromZero)
-                                            Calory444 = Convert.ToDouble(shousai9)
+                                            Tansui111 = Convert.ToDouble(shousai9)
                                         Else
-                                            Calory44 = "-"
-                                            Calory4 = Convert.ToDouble(System.Math.Round(CDec(haigoSplit(10)), 2, MidpointRounding.AwayFromZero))
+                                            Tansui11 = "-"
+                                            Tansui1 = Convert.ToDouble(System.Math.Round(CDec(haigoSplit(10)), 2, MidpointRounding.AwayFromZero))
                                             count7 = count7 + 1
-                                            Calory444 = "-"
+                                            Tansui111 = "-"
                                             count12 = count12 + 1
                                         End If
                                     Else
-                                        Calory44 = "-"
-                                        Calory4 = "-"
+                                        Tansui11 = "-"
+                                        Tansui1 = "-"
                                         count7 = count7 + 1
-                                        Calory444 = "-"
+                                        Tansui111 = "-"
                                         count12 = count12 + 1
                                     End If
 
@@ -769,24 +769,24 @@ Partial Public Class Form1
                                             shousai5 = haigoSplit(8) * haigoSplit(14)
                                             goukei5 = goukei5 + shousai5
                                             shousai5 = System.Math.Round(shousai5, 2, MidpointRounding.AwayFromZero)
-                                            Calory55 = Convert.ToDouble(shousai5)
-                                            Calory5 = Convert.ToDouble(System.Math.Round(CDec(haigoSplit(8)), 2, MidpointRounding.AwayFromZero))
+                                            Shio11 = Convert.ToDouble(shousai5)
+                                            Shio1 = Convert.ToDouble(System.Math.Round(CDec(haigoSplit(8)), 2, MidpointRounding.AwayFromZero))
                                             shousai10 = haigoSplit(8) * (haigoSplit(14) / (itemArray(16) / 100) * (100 / (itemArray(6) + juryou5)))
                                             goukei11 = goukei11 + shousai10
                                             shousai10 = System.Math.Round(shousai10, 2, MidpointRounding.AwayFromZero)
-                                            Calory555 = Convert.ToDouble(shousai10)
+                                            Shio111 = Convert.ToDouble(shousai10)
                                         Else
-                                            Calory55 = "-"
-                                            Calory5 = Convert.ToDouble(System.Math.Round(CDec(haigoSplit(8)), 2, MidpointRounding.AwayFromZero))
+                                            Shio11 = "-"
+                                            Shio1 = Convert.ToDouble(System.Math.Round(CDec(haigoSplit(8)), 2, MidpointRounding.AwayFromZero))
                                             count8 = count8 + 1
-                                            Calory555 = "-"
+                                            Shio111 = "-"
                                             count13 = count13 + 1
                                         End If
                                     Else
-                                        Calory55 = "-"
-                                        Calory5 = "-"
+                                        Shio11 = "-"
+                                        Shio1 = "-"
                                         count8 = count8 + 1
-                                        Calory555 = "-"
+                                        Shio111 = "-"
                                         count13 = count13 + 1
                                     End If
 
@@ -829,57 +829,57 @@ Partial Public Class Form1
                                     If haigoSplit(2).Contains("(削除済)") Then '削除済なら
                                         KoumokuA = KoumokuA & "<tr bgcolor=yellow>" & "<td>" & haigoSplit(2) & "</td><td>" &
                                         Calory1 & "</td><td>" &
-                                        Calory2 & "</td><td>" &
-                                        Calory3 & "</td><td>" &
-                                        Calory4 & "</td><td>" &
-                                        Calory5 & "</td><td>" &
+                                        Tanpaku1 & "</td><td>" &
+                                        Shibo1 & "</td><td>" &
+                                        Tansui1 & "</td><td>" &
+                                        Shio1 & "</td><td>" &
                                         juryoStr1 & "</td><td>" &
                                         Calory11 & "</td><td>" &
-                                        Calory22 & "</td><td>" &
-                                        Calory33 & "</td><td>" &
-                                        Calory44 & "</td><td>" &
-                                        Calory55 & "</td></tr>"
+                                        Tanpaku11 & "</td><td>" &
+                                        Shibo11 & "</td><td>" &
+                                        Tansui11 & "</td><td>" &
+                                        Shio11 & "</td></tr>"
                                     Else
                                         KoumokuA = KoumokuA & "<tr>" & "<td>" & haigoSplit(2) & "</td><td>" &
                                         Calory1 & "</td><td>" &
-                                        Calory2 & "</td><td>" &
-                                        Calory3 & "</td><td>" &
-                                        Calory4 & "</td><td>" &
-                                        Calory5 & "</td><td>" &
+                                        Tanpaku1 & "</td><td>" &
+                                        Shibo1 & "</td><td>" &
+                                        Tansui1 & "</td><td>" &
+                                        Shio1 & "</td><td>" &
                                         juryoStr1 & "</td><td>" &
                                         Calory11 & "</td><td>" &
-                                        Calory22 & "</td><td>" &
-                                        Calory33 & "</td><td>" &
-                                        Calory44 & "</td><td>" &
-                                        Calory55 & "</td></tr>"
+                                        Tanpaku11 & "</td><td>" &
+                                        Shibo11 & "</td><td>" &
+                                        Tansui11 & "</td><td>" &
+                                        Shio11 & "</td></tr>"
                                     End If
 
                                     If haigoSplit(2).Contains("(削除済)") Then '削除済なら
                                         NutritionCalo2 = NutritionCalo2 & "<tr bgcolor=yellow>" & "<td>" & haigoSplit(2) & "</td><td>" &
                                         Calory1 & "</td><td>" &
-                                        Calory2 & "</td><td>" &
-                                        Calory3 & "</td><td>" &
-                                        Calory4 & "</td><td>" &
-                                        Calory5 & "</td><td nowrap>" &
+                                        Tanpaku1 & "</td><td>" &
+                                        Shibo1 & "</td><td>" &
+                                        Tansui1 & "</td><td>" &
+                                        Shio1 & "</td><td nowrap>" &
                                         kosuuG2 & "</td><td>" &
                                         Calory111 & "</td><td>" &
-                                        Calory222 & "</td><td>" &
-                                        Calory333 & "</td><td>" &
-                                        Calory444 & "</td><td>" &
-                                        Calory555 & "</td></tr>"
+                                        Tanpaku111 & "</td><td>" &
+                                        Shibo111 & "</td><td>" &
+                                        Tansui111 & "</td><td>" &
+                                        Shio111 & "</td></tr>"
                                     Else
                                         NutritionCalo2 = NutritionCalo2 & "<tr>" & "<td>" & haigoSplit(2) & "</td><td>" &
                                         Calory1 & "</td><td>" &
-                                        Calory2 & "</td><td>" &
-                                        Calory3 & "</td><td>" &
-                                        Calory4 & "</td><td>" &
-                                        Calory5 & "</td><td nowrap>" &
+                                        Tanpaku1 & "</td><td>" &
+                                        Shibo1 & "</td><td>" &
+                                        Tansui1 & "</td><td>" &
+                                        Shio1 & "</td><td nowrap>" &
                                         kosuuG2 & "</td><td>" &
                                         Calory111 & "</td><td>" &
-                                        Calory222 & "</td><td>" &
-                                        Calory333 & "</td><td>" &
-                                        Calory444 & "</td><td>" &
-                                        Calory555 & "</td></tr>"
+                                        Tanpaku111 & "</td><td>" &
+                                        Shibo111 & "</td><td>" &
+                                        Tansui111 & "</td><td>" &
+                                        Shio111 & "</td></tr>"
                                     End If
                                 Next
 
@@ -915,106 +915,106 @@ Partial Public Class Form1
                                     End If
 
                                     If IsNumeric(haigoSplit(9)) Then
-                                        Calory2 = Convert.ToDouble(System.Math.Round(CDec(haigoSplit(9)), 2, MidpointRounding.AwayFromZero))
+                                        Tanpaku1 = Convert.ToDouble(System.Math.Round(CDec(haigoSplit(9)), 2, MidpointRounding.AwayFromZero))
                                         If IsNumeric(haigoSplit(14)) Then
                                             shousai2 = haigoSplit(9) * haigoSplit(14)
                                             goukei2 = goukei2 + shousai2
                                             shousai2 = System.Math.Round(shousai2, 2, MidpointRounding.AwayFromZero)
-                                            Calory22 = Convert.ToDouble(shousai2)
+                                            Tanpaku11 = Convert.ToDouble(shousai2)
                                             shousai7 = haigoSplit(9) * (haigoSplit(14) / (itemArray(16) / 100) * (100 / (itemArray(6) + juryou5)))
                                             goukei8 = goukei8 + shousai7
                                             shousai7 = System.Math.Round(shousai7, 2, MidpointRounding.AwayFromZero)
-                                            Calory222 = Convert.ToDouble(shousai7)
+                                            Tanpaku111 = Convert.ToDouble(shousai7)
                                         Else
-                                            Calory22 = "-"
+                                            Tanpaku11 = "-"
                                             count5 = count5 + 1
-                                            Calory222 = "-"
+                                            Tanpaku111 = "-"
                                             count10 = count10 + 1
                                         End If
 
                                     Else
-                                        Calory22 = "-"
-                                        Calory2 = "-"
+                                        Tanpaku11 = "-"
+                                        Tanpaku1 = "-"
                                         count5 = count5 + 1
-                                        Calory222 = "-"
+                                        Tanpaku111 = "-"
                                         count10 = count10 + 1
                                     End If
 
                                     If IsNumeric(haigoSplit(6)) Then
-                                        Calory3 = Convert.ToDouble(System.Math.Round(CDec(haigoSplit(6)), 2, MidpointRounding.AwayFromZero))
+                                        Shibo1 = Convert.ToDouble(System.Math.Round(CDec(haigoSplit(6)), 2, MidpointRounding.AwayFromZero))
                                         If IsNumeric(haigoSplit(14)) Then
                                             shousai3 = haigoSplit(6) * haigoSplit(14)
                                             goukei3 = goukei3 + shousai3
                                             shousai3 = System.Math.Round(shousai3, 2, MidpointRounding.AwayFromZero)
-                                            Calory33 = Convert.ToDouble(shousai3)
+                                            Shibo11 = Convert.ToDouble(shousai3)
                                             shousai8 = haigoSplit(6) * (haigoSplit(14) / (itemArray(16) / 100) * (100 / (itemArray(6) + juryou5)))
                                             goukei9 = goukei9 + shousai8
                                             shousai8 = System.Math.Round(shousai8, 2, MidpointRounding.AwayFromZero)
-                                            Calory333 = Convert.ToDouble(shousai8)
+                                            Shibo111 = Convert.ToDouble(shousai8)
                                         Else
-                                            Calory33 = "-"
+                                            Shibo11 = "-"
                                             count6 = count6 + 1
-                                            Calory333 = "-"
+                                            Shibo111 = "-"
                                             count11 = count11 + 1
                                         End If
 
                                     Else
-                                        Calory33 = "-"
-                                        Calory3 = "-"
+                                        Shibo11 = "-"
+                                        Shibo1 = "-"
                                         count6 = count6 + 1
-                                        Calory333 = "-"
+                                        Shibo111 = "-"
                                         count11 = count11 + 1
                                     End If
 
                                     If IsNumeric(haigoSplit(10)) Then
-                                        Calory4 = Convert.ToDouble(System.Math.Round(CDec(haigoSplit(10)), 2, MidpointRounding.AwayFromZero))
+                                        Tansui1 = Convert.ToDouble(System.Math.Round(CDec(haigoSplit(10)), 2, MidpointRounding.AwayFromZero))
                                         If IsNumeric(haigoSplit(14)) Then
                                             shousai4 = haigoSplit(10) * haigoSplit(14)
                                             goukei4 = goukei4 + shousai4
                                             shousai4 = System.Math.Round(shousai4, 2, MidpointRounding.AwayFromZero)
-                                            Calory44 = Convert.ToDouble(shousai4)
+                                            Tansui11 = Convert.ToDouble(shousai4)
                                             shousai9 = haigoSplit(10) * (haigoSplit(14) / (itemArray(16) / 100) * (100 / (itemArray(6) + juryou5)))
                                             goukei10 = goukei10 + shousai9
                                             shousai9 = System.Math.Round(shousai9, 2, MidpointRounding.AwayFromZero)
-                                            Calory444 = Convert.ToDouble(shousai9)
+                                            Tansui111 = Convert.ToDouble(shousai9)
                                         Else
-                                            Calory44 = "-"
+                                            Tansui11 = "-"
                                             count7 = count7 + 1
-                                            Calory444 = "-"
+                                            Tansui111 = "-"
                                             count12 = count12 + 1
                                         End If
 
                                     Else
-                                        Calory44 = "-"
-                                        Calory4 = "-"
+                                        Tansui11 = "-"
+                                        Tansui1 = "-"
                                         count7 = count7 + 1
-                                        Calory444 = "-"
+                                        Tansui111 = "-"
                                         count12 = count12 + 1
                                     End If
 
                                     If IsNumeric(haigoSplit(8)) Then
-                                        Calory5 = Convert.ToDouble(System.Math.Round(CDec(haigoSplit(8)), 2, MidpointRounding.AwayFromZero))
+                                        Shio1 = Convert.ToDouble(System.Math.Round(CDec(haigoSplit(8)), 2, MidpointRounding.AwayFromZero))
                                         If IsNumeric(haigoSplit(14)) Then
                                             shousai5 = haigoSplit(8) * haigoSplit(14)
                                             goukei5 = goukei5 + shousai5
                                             shousai5 = System.Math.Round(shousai5, 2, MidpointRounding.AwayFromZero)
-                                            Calory55 = Convert.ToDouble(shousai5)
+                                            Shio11 = Convert.ToDouble(shousai5)
                                             shousai10 = haigoSplit(8) * (haigoSplit(14) / (itemArray(16) / 100) * (100 / (itemArray(6) + juryou5)))
                                             goukei11 = goukei11 + shousai10
                                             shousai10 = System.Math.Round(shousai10, 2, MidpointRounding.AwayFromZero)
-                                            Calory555 = Convert.ToDouble(shousai10)
+                                            Shio111 = Convert.ToDouble(shousai10)
                                         Else
-                                            Calory55 = "-"
+                                            Shio11 = "-"
                                             count8 = count8 + 1
-                                            Calory555 = "-"
+                                            Shio111 = "-"
                                             count13 = count13 + 1
                                         End If
 
                                     Else
-                                        Calory55 = "-"
-                                        Calory5 = "-"
+                                        Shio11 = "-"
+                                        Shio1 = "-"
                                         count8 = count8 + 1
-                                        Calory555 = "-"
+                                        Shio111 = "-"
                                         count13 = count13 + 1
                                     End If
 
@@ -1048,57 +1048,57 @@ Partial Public Class Form1
                                     If haigoSplit(2).Contains("(削除済)") Then '削除済なら
                                         KoumokuA = KoumokuA & "<tr bgcolor=#cd853f>" & "<td>" & haigoSplit(2) & "</td><td>" &
                                         Calory1 & "</td><td>" &
-                                        Calory2 & "</td><td>" &
-                                        Calory3 & "</td><td>" &
-                                        Calory4 & "</td><td>" &
-                                        Calory5 & "</td><td>" &
+                                        Tanpaku1 & "</td><td>" &
+                                        Shibo1 & "</td><td>" &
+                                        Tansui1 & "</td><td>" &
+                                        Shio1 & "</td><td>" &
                                         juryoStr1 & "</td><td>" &
                                         Calory11 & "</td><td>" &
-                                        Calory22 & "</td><td>" &
-                                        Calory33 & "</td><td>" &
-                                        Calory44 & "</td><td>" &
-                                        Calory55 & "</td></tr>"
+                                        Tanpaku11 & "</td><td>" &
+                                        Shibo11 & "</td><td>" &
+                                        Tansui11 & "</td><td>" &
+                                        Shio11 & "</td></tr>"
                                     Else
                                         KoumokuA = KoumokuA & "<tr bgcolor=pink>" & "<td>" & haigoSplit(2) & "</td><td>" &
                                         Calory1 & "</td><td>" &
-                                        Calory2 & "</td><td>" &
-                                        Calory3 & "</td><td>" &
-                                        Calory4 & "</td><td>" &
-                                        Calory5 & "</td><td>" &
+                                        Tanpaku1 & "</td><td>" &
+                                        Shibo1 & "</td><td>" &
+                                        Tansui1 & "</td><td>" &
+                                        Shio1 & "</td><td>" &
                                         juryoStr1 & "</td><td>" &
                                         Calory11 & "</td><td>" &
-                                        Calory22 & "</td><td>" &
-                                        Calory33 & "</td><td>" &
-                                        Calory44 & "</td><td>" &
-                                        Calory55 & "</td></tr>"
+                                        Tanpaku11 & "</td><td>" &
+                                        Shibo11 & "</td><td>" &
+                                        Tansui11 & "</td><td>" &
+                                        Shio11 & "</td></tr>"
                                     End If
 
                                     If haigoSplit(2).Contains("(削除済)") Then '削除済なら
                                         NutritionCalo2 = NutritionCalo2 & "<tr bgcolor=#cd853f>" & "<td>" & haigoSplit(2) & "</td><td>" &
                                         Calory1 & "</td><td>" &
-                                        Calory2 & "</td><td>" &
-                                        Calory3 & "</td><td>" &
-                                        Calory4 & "</td><td>" &
-                                        Calory5 & "</td><td nowrap>" &
+                                        Tanpaku1 & "</td><td>" &
+                                        Shibo1 & "</td><td>" &
+                                        Tansui1 & "</td><td>" &
+                                        Shio1 & "</td><td nowrap>" &
                                         kosuuG2 & "</td><td>" &
                                         Calory111 & "</td><td>" &
-                                        Calory222 & "</td><td>" &
-                                        Calory333 & "</td><td>" &
-                                        Calory444 & "</td><td>" &
-                                        Calory555 & "</td></tr>"
+                                        Tanpaku111 & "</td><td>" &
+                                        Shibo111 & "</td><td>" &
+                                        Tansui111 & "</td><td>" &
+                                        Shio111 & "</td></tr>"
                                     Else
                                         NutritionCalo2 = NutritionCalo2 & "<tr bgcolor=pink>" & "<td>" & haigoSplit(2) & "</td><td>" &
                                         Calory1 & "</td><td>" &
-                                        Calory2 & "</td><td>" &
-                                        Calory3 & "</td><td>" &
-                                        Calory4 & "</td><td>" &
-                                        Calory5 & "</td><td nowrap>" &
+                                        Tanpaku1 & "</td><td>" &
+                                        Shibo1 & "</td><td>" &
+                                        Tansui1 & "</td><td>" &
+                                        Shio1 & "</td><td nowrap>" &
                                         kosuuG2 & "</td><td>" &
                                         Calory111 & "</td><td>" &
-                                        Calory222 & "</td><td>" &
-                                        Calory333 & "</td><td>" &
-                                        Calory444 & "</td><td>" &
-                                        Calory555 & "</td></tr>"
+                                        Tanpaku111 & "</td><td>" &
+                                        Shibo111 & "</td><td>" &
+                                        Tansui111 & "</td><td>" &
+                                        Shio111 & "</td></tr>"
                                     End If
                                 Next
 
