@@ -689,9 +689,7 @@ Partial Public Class Form1
                                 If field(9) <> "" And My.Computer.FileSystem.FileExists(Dir & "\IngImage\" & field(0) & field(9)) Then
 
                                     Using imageStream As New FileStream(Dir & "\IngImage\" & field(0) & field(9), FileMode.Open, FileAccess.Read)
-                                        Using tmpImage As Image = Image.FromStream(imageStream)
-                                            Form13.PictureBox1.Image = New Bitmap(tmpImage)
-                                        End Using
+                                        Form13.PictureBox1.Image = ImageCopy(imageStream)
                                         imageStream.Close()
                                     End Using
                                     Exit For

@@ -419,9 +419,7 @@ Partial Public Class Form1
 
                                 If Not FStext(10) = "" And My.Computer.FileSystem.FileExists(Dir & "\PkgImage\" & FStext(0) & FStext(10)) Then
                                     Using FileStrm As New System.IO.FileStream(Dir & "\PkgImage\" & FStext(0) & FStext(10), IO.FileMode.Open, IO.FileAccess.Read)
-                                        Using loaded As System.Drawing.Image = System.Drawing.Image.FromStream(FileStrm)
-                                            Form27.PictureBox1.Image = New System.Drawing.Bitmap(loaded)
-                                        End Using
+                                        Form27.PictureBox1.Image = ImageCopy(FileStrm)
                                     End Using
                                 End If
                             End If

@@ -1455,9 +1455,7 @@ Partial Public Class Form1
                             'PictureBox1に画像を表示
                             Using fs1 As System.IO.FileStream =
                           New System.IO.FileStream(Dir & "\ItemsImage\" & cItem(0) & cItem(9), System.IO.FileMode.Open, System.IO.FileAccess.Read)
-                                Using img1 As System.Drawing.Image = System.Drawing.Image.FromStream(fs1)
-                                    Form7.PictureBox1.Image = New System.Drawing.Bitmap(img1)
-                                End Using
+                                Form7.PictureBox1.Image = ImageCopy(fs1)
                             End Using
                         End If
 

@@ -99,9 +99,7 @@ Partial Public Class Form1
                                     Dim fsBmp As System.IO.FileStream = _
           New System.IO.FileStream(Dir & "\IngImage\" & GenRec(0) & GenRec(9), IO.FileMode.Open, IO.FileAccess.Read)
                                     Try
-                                        Using loaded As System.Drawing.Image = System.Drawing.Image.FromStream(fsBmp)
-                                            Form5.PictureBox1.Image = New System.Drawing.Bitmap(loaded)
-                                        End Using
+                                        Form5.PictureBox1.Image = ImageCopy(fsBmp)
                                     Finally
                                         fsBmp.Close()
                                     End Try

@@ -18,9 +18,7 @@ Partial Public Class Form12
             Dim Istream As New System.IO.FileStream(OpenFileDialog1.FileName, IO.FileMode.Open, IO.FileAccess.Read)
             Try
                 'Stream を画像に変換する
-                Using loaded As System.Drawing.Image = System.Drawing.Image.FromStream(Istream)
-                    PictureBox1.Image = New System.Drawing.Bitmap(loaded)
-                End Using
+                PictureBox1.Image = ImageCopy(Istream)
             Catch ex As Exception
                 MsgBox(ex.Message)
                 Exit Sub

@@ -162,9 +162,7 @@ Public Class Form5
         Try
             Dim fs As New System.IO.FileStream(OpenFileDialog1.FileName, System.IO.FileMode.Open, System.IO.FileAccess.Read)
             Try
-                Using loaded As Image = Image.FromStream(fs)
-                    PictureBox1.Image = New Bitmap(loaded)
-                End Using
+                PictureBox1.Image = ImageCopy(fs)
             Catch ex As Exception
                 MsgBox(ex.Message)
                 Exit Sub

@@ -84,6 +84,16 @@ Public Module Module1
     Public JGC_nomore As String = ""
     Public JGC_SelfContainCheck As String = ""
 
+    ''' <summary>
+    ''' A copy of the picture in a stream. An image decoded from a stream needs the stream open for as
+    ''' long as it lives; the copy does not, so the file it was read from can be closed.
+    ''' </summary>
+    Public Function ImageCopy(ByVal s As Stream) As System.Drawing.Image
+        Using loaded As System.Drawing.Image = System.Drawing.Image.FromStream(s)
+            Return New System.Drawing.Bitmap(loaded)
+        End Using
+    End Function
+
     '--- Settings ----------------------------------------------------------------------------
 
     ''' <summary>Reads Config1 (line 1) and Config4 (line 2) from File11; without them, no tax basis and three empty manufacturer parts.</summary>
